@@ -1,0 +1,863 @@
+Imports System.Data.OleDb
+
+Partial Public Class Forma2
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Saves T62 to q62 as a whole number on every edit. Each call opens its own connection and
+    ''' closes it before returning.
+    ''' </summary>
+    Private Sub T62_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        Dim Strr As String = T62.Text
+
+        '参数非空
+        If IsDBNull(Strr) Then
+            Strr = ""
+        Else
+            '非数值型测试
+            If Not IsNumeric(Strr) Then
+                ' Empty text and non-numeric text such as "abc" are stored as an empty string, and
+                ' the box is cleared.
+                Strr = ""
+            Else
+                ' CInt rounds to the nearest integer, and halves go to the even neighbour: "3.7"
+                ' gives 4, "2.5" gives 2. A number outside the Integer range throws here before
+                ' anything is saved.
+                Strr = CInt(Strr)
+            End If
+        End If
+        ' When the normalised text differs, this assignment raises TextChanged again. The nested
+        ' run sees text that is already a whole number, saves it and does not change Text, so it
+        ' goes only one level deep. Typing "3.7" therefore stores "4" twice.
+        T62.Text = Strr
+        cmd = New OleDbCommand
+        ' Every setting lives in the row whose q0 is 1. If no such row exists, the update changes
+        ' nothing and raises no error. The number is written as quoted text.
+        strmgc1 = "update qnbase set [q62]='" & T62.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Saves the state of T63 to q63 each time it toggles.
+    ''' </summary>
+    Private Sub T63_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim AAA As String
+        ' Checked is stored as "0" and unchecked as "1". Code reading q63 must use this inverted
+        ' mapping.
+        If T63.Checked Then
+            AAA = "0"
+        Else
+            AAA = "1"
+        End If
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q63]='" & AAA & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Lets the user pick a font and colour for T64 and stores both in q64 as one comma-separated
+    ''' string.
+    ''' </summary>
+    Private Sub T64_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        FontDialog1.Font = T64.Font
+        FontDialog1.Color = T64.ForeColor
+        ' The dialog result is not checked. On Cancel the dialog still holds the font and colour
+        ' seeded from T64 above, so the current values are written back unchanged.
+        FontDialog1.ShowDialog()
+
+
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        T64.Font = FontDialog1.Font
+        T64.ForeColor = FontDialog1.Color
+
+        '强制更新字体颜色
+        Dim AAA As String = Replace(Replace(FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        ' Font.ToString gives "[Font: Name=Arial, Size=9, Units=3, GdiCharSet=134,
+        ' GdiVerticalFont=False]". Mid drops the two brackets, and the comma split yields one
+        ' "key=value" piece per property.
+        Dim Ffss() As Object = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+        Dim Sszz() As Object
+        Dim I As Object
+        For I = LBound(Ffss) To UBound(Ffss)
+            Sszz = Split(Ffss(I), "=")
+            ' Only the part after "=" is kept, with True/False turned into 1/0, so the example
+            ' above appends ",Arial,9,3,134,0". A font name containing "," or "=" would shift
+            ' every later field.
+            AAA = AAA & "," & Replace(Replace(Sszz(1), "True", "1"), "False", "0")
+        Next
+
+        '强制更新字体颜色
+        If FontDialog1.Font.Bold = True Then
+            AAA = AAA & ",1"
+        Else
+            AAA = AAA & ",0"
+        End If
+        If FontDialog1.Font.Italic = True Then
+            AAA = AAA & ",1"
+        Else
+            AAA = AAA & ",0"
+        End If
+        If FontDialog1.Font.Underline = True Then
+            AAA = AAA & ",1"
+        Else
+            AAA = AAA & ",0"
+        End If
+        If FontDialog1.Font.Strikeout = True Then
+            AAA = AAA & ",1"
+        Else
+            AAA = AAA & ",0"
+        End If
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q64]=? where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        ' OleDb binds "?" placeholders by position and ignores the name "@q64", so parameters must
+        ' be added in placeholder order.
+        cmd.Parameters.AddWithValue("@q64", AAA)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    Private Sub T65_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        Dim Strr As String = T65.Text
+
+        '参数非空
+        If IsDBNull(Strr) Then
+            Strr = ""
+        Else
+            '非数值型测试
+            If Not IsNumeric(Strr) Then
+                Strr = ""
+            Else
+                Strr = CInt(Strr)
+            End If
+        End If
+        T65.Text = Strr
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q65]='" & T65.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    Private Sub T66_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        Dim Strr As String = T66.Text
+
+        '参数非空
+        If IsDBNull(Strr) Then
+            Strr = ""
+        Else
+            '非数值型测试
+            If Not IsNumeric(Strr) Then
+                Strr = ""
+            Else
+                Strr = CInt(Strr)
+            End If
+        End If
+        T66.Text = Strr
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q66]='" & T66.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    Private Sub T67_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q67]=? where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        ' The text is stored as typed, with no numeric check, through a positional parameter.
+        cmd.Parameters.AddWithValue("@q67", T67.Text)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Lets the user pick the picture whose path goes into T67. Pictures already under the program
+    ''' folder are referenced in place; others are shrunk and copied into images.
+    ''' </summary>
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            ' Clearing FileName first means a cancelled dialog leaves it empty. The test below
+            ' then skips the update, and the old path stays.
+            OpenFileDialog1.FileName = ""
+            OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
+            Dim SITE As String
+            OpenFileDialog1.ShowDialog()
+            SITE = Application.StartupPath
+
+            Dim Pathcc As String = OpenFileDialog1.FileName
+
+            If Not Pathcc = "" Then
+                ' The prefix test compares text exactly. A path under the program folder written
+                ' with different letter case is treated as outside and gets copied into images.
+                If Strings.Left(Pathcc, Len(SITE)) = SITE Then
+                    '相对路径
+                    Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
+                Else
+                    '绝对路径
+                    Pathcc = Application.StartupPath & "/images/"
+                    '缩小图片
+                    Pzz = GetMinPic1(System.Drawing.Image.FromFile(OpenFileDialog1.FileName))
+                    ' The shrunk copy keeps the source file name. Pictures with the same name from
+                    ' different folders therefore target the same file in images.
+                    Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    Pzz = Nothing
+                    ' Stored paths are always relative to the program folder, so the settings row
+                    ' stays valid if the folder moves.
+                    Pathcc = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                End If
+                T67.Text = Pathcc
+            End If
+        Catch ex As Exception
+            ' Any failure while loading, shrinking or saving the picture ends here, and T67 is
+            ' left unchanged.
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
+        End Try
+    End Sub
+
+    Private Sub T68_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        Dim Strr As String = T68.Text
+
+        '参数非空
+        If IsDBNull(Strr) Then
+            Strr = ""
+        Else
+            '非数值型测试
+            If Not IsNumeric(Strr) Then
+                Strr = ""
+            Else
+                Strr = CInt(Strr)
+            End If
+        End If
+        T68.Text = Strr
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q68]='" & T68.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    Private Sub T69_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        Dim Strr As String = T69.Text
+
+        '参数非空
+        If IsDBNull(Strr) Then
+            Strr = ""
+        Else
+            '非数值型测试
+            If Not IsNumeric(Strr) Then
+                Strr = ""
+            Else
+                Strr = CInt(Strr)
+            End If
+        End If
+        T69.Text = Strr
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q69]='" & T69.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    Private Sub T70_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        Dim Strr As String = T70.Text
+
+        '参数非空
+        If IsDBNull(Strr) Then
+            Strr = ""
+        Else
+            '非数值型测试
+            If Not IsNumeric(Strr) Then
+                Strr = ""
+            Else
+                Strr = CInt(Strr)
+            End If
+        End If
+        T70.Text = Strr
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q70]='" & T70.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    Private Sub T71_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        Dim Strr As String = T71.Text
+
+        '参数非空
+        If IsDBNull(Strr) Then
+            Strr = ""
+        Else
+            '非数值型测试
+            If Not IsNumeric(Strr) Then
+                Strr = ""
+            Else
+                Strr = CInt(Strr)
+            End If
+        End If
+        T71.Text = Strr
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q71]='" & T71.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    Private Sub T72_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim AAA As String
+        ' Same inverted mapping as q63: checked gives "0".
+        If T72.Checked Then
+            AAA = "0"
+        Else
+            AAA = "1"
+        End If
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q72]='" & AAA & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    Private Sub T73_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim AAA As String
+        If T73.Checked Then
+            AAA = "0"
+        Else
+            AAA = "1"
+        End If
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q73]='" & AAA & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Saves T74 to q74 and keeps T38 and T39 usable only while T74 is unchecked.
+    ''' </summary>
+    Private Sub T74_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim AAA As String
+        If T74.Checked Then
+            AAA = "0"
+            ' While T74 is checked, T38 and T39 cannot be edited. Unchecking enables them again.
+            T38.Enabled = False
+            T39.Enabled = False
+        Else
+            AAA = "1"
+            T38.Enabled = True
+            T39.Enabled = True
+        End If
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q74]='" & AAA & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    Private Sub T75_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q75]=? where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.Parameters.AddWithValue("@q75", T75.Text)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Same flow as Button5 but for T75. This one shrinks with GetMinPic, while the other picture
+    ''' buttons use GetMinPic1.
+    ''' </summary>
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            OpenFileDialog1.FileName = ""
+            OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
+            Dim SITE As String
+            OpenFileDialog1.ShowDialog()
+            SITE = Application.StartupPath
+
+            Dim Pathcc As String = OpenFileDialog1.FileName
+
+            If Not Pathcc = "" Then
+                If Strings.Left(Pathcc, Len(SITE)) = SITE Then
+                    '相对路径
+                    Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
+                Else
+                    '绝对路径
+                    Pathcc = Application.StartupPath & "/images/"
+                    '缩小图片
+                    Pzz = GetMinPic(System.Drawing.Image.FromFile(OpenFileDialog1.FileName))
+                    Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    Pzz = Nothing
+                    Pathcc = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                End If
+                T75.Text = Pathcc
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
+        End Try
+    End Sub
+
+    Private Sub T76_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim AAA As String
+        If T76.Checked Then
+            AAA = "0"
+        Else
+            AAA = "1"
+        End If
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q76]='" & AAA & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    Private Sub T77_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T77.TextChanged
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q77]=? where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.Parameters.AddWithValue("@q77", T77.Text)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Handles T78.TextChanged directly, with the same whole-number rule as T62.
+    ''' </summary>
+    Private Sub T78_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T78.TextChanged
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        Dim Strr As String = T78.Text
+
+        '参数非空
+        If IsDBNull(Strr) Then
+            Strr = ""
+        Else
+            '非数值型测试
+            If Not IsNumeric(Strr) Then
+                Strr = ""
+            Else
+                Strr = CInt(Strr)
+            End If
+        End If
+        T78.Text = Strr
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q78]='" & T78.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    Private Sub T79_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T79.TextChanged
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        Dim Strr As String = T79.Text
+
+        '参数非空
+        If IsDBNull(Strr) Then
+            Strr = ""
+        Else
+            '非数值型测试
+            If Not IsNumeric(Strr) Then
+                Strr = ""
+            Else
+                Strr = CInt(Strr)
+            End If
+        End If
+        T79.Text = Strr
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q79]='" & T79.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    Private Sub T80_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T80.TextChanged
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        Dim Strr As String = T80.Text
+
+        '参数非空
+        If IsDBNull(Strr) Then
+            Strr = ""
+        Else
+            '非数值型测试
+            If Not IsNumeric(Strr) Then
+                Strr = ""
+            Else
+                Strr = CInt(Strr)
+            End If
+        End If
+        T80.Text = Strr
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q80]='" & T80.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    Private Sub T81_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T81.TextChanged
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        Dim Strr As String = T81.Text
+
+        '参数非空
+        If IsDBNull(Strr) Then
+            Strr = ""
+        Else
+            '非数值型测试
+            If Not IsNumeric(Strr) Then
+                Strr = ""
+            Else
+                Strr = CInt(Strr)
+            End If
+        End If
+        T81.Text = Strr
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q81]='" & T81.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    Private Sub T82_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim AAA As String
+        If T82.Checked Then
+            AAA = "0"
+        Else
+            AAA = "1"
+        End If
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q82]='" & AAA & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    Private Sub T83_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q83]=? where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.Parameters.AddWithValue("@q83", T83.Text)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Same flow as Button5 but for T77.
+    ''' </summary>
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
+        Try
+            OpenFileDialog1.FileName = ""
+            OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
+            Dim SITE As String
+            OpenFileDialog1.ShowDialog()
+            SITE = Application.StartupPath
+
+            Dim Pathcc As String = OpenFileDialog1.FileName
+
+            If Not Pathcc = "" Then
+                If Strings.Left(Pathcc, Len(SITE)) = SITE Then
+                    '相对路径
+                    Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
+                Else
+                    '绝对路径
+                    Pathcc = Application.StartupPath & "/images/"
+                    '缩小图片
+                    Pzz = GetMinPic1(System.Drawing.Image.FromFile(OpenFileDialog1.FileName))
+                    Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    Pzz = Nothing
+                    Pathcc = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                End If
+                ' T77_TextChanged handles T77.TextChanged, so assigning the path here also writes
+                ' it to q77.
+                T77.Text = Pathcc
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Same flow as Button5 but for T83.
+    ''' </summary>
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            OpenFileDialog1.FileName = ""
+            OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
+            Dim SITE As String
+            OpenFileDialog1.ShowDialog()
+            SITE = Application.StartupPath
+
+            Dim Pathcc As String = OpenFileDialog1.FileName
+
+            If Not Pathcc = "" Then
+                If Strings.Left(Pathcc, Len(SITE)) = SITE Then
+                    '相对路径
+                    Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
+                Else
+                    '绝对路径
+                    Pathcc = Application.StartupPath & "/images/"
+                    '缩小图片
+                    Pzz = GetMinPic1(System.Drawing.Image.FromFile(OpenFileDialog1.FileName))
+                    Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    Pzz = Nothing
+                    Pathcc = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                End If
+                T83.Text = Pathcc
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
+        End Try
+    End Sub
+
+    Private Sub T84_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        Dim Strr As String = T84.Text
+
+        '参数非空
+        If IsDBNull(Strr) Then
+            Strr = ""
+        Else
+            '非数值型测试
+            If Not IsNumeric(Strr) Then
+                Strr = ""
+            Else
+                Strr = CInt(Strr)
+            End If
+        End If
+        T84.Text = Strr
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q84]='" & T84.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    Private Sub T85_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        Dim Strr As String = T85.Text
+
+        '参数非空
+        If IsDBNull(Strr) Then
+            Strr = ""
+        Else
+            '非数值型测试
+            If Not IsNumeric(Strr) Then
+                Strr = ""
+            Else
+                Strr = CInt(Strr)
+            End If
+        End If
+        T85.Text = Strr
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q85]='" & T85.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+    Private Sub T86_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim cn As New OleDb.OleDbConnection
+        cn.ConnectionString = DB_CnStr()
+        cn.Open()
+
+        Dim cmd As OleDbCommand
+        Dim strmgc1 As String
+        Dim Strr As String = T86.Text
+
+        '参数非空
+        If IsDBNull(Strr) Then
+            Strr = ""
+        Else
+            '非数值型测试
+            If Not IsNumeric(Strr) Then
+                Strr = ""
+            Else
+                Strr = CInt(Strr)
+            End If
+        End If
+        T86.Text = Strr
+        cmd = New OleDbCommand
+        strmgc1 = "update qnbase set [q86]='" & T86.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(strmgc1, cn)
+        cmd.ExecuteNonQuery()
+
+        cn.Close()
+        cn = Nothing
+    End Sub
+
+End Class
