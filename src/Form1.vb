@@ -296,7 +296,7 @@ Public Class Form1
     Public Function DB_CnStr() As String
         DB_CnStr = _
           "Provider=Microsoft.Jet.OLEDB.4.0;" & _
-          "Data Source=" & Application.StartupPath & "./images/sys/db.mdb" & _
+          "Data Source=" & Application.StartupPath & "/images/sys/db.mdb" & _
           ";Jet OLEDB:Database Password=" & "YOUR_DB_PASSWORD"
     End Function
 
@@ -404,6 +404,10 @@ Public Class Form1
     Dim oOriginalRegion As Region = Nothing
     Dim oPointClicked As Point
     Dim Pb_Boole As Boolean = False
+    Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        bFormDragging = True
+        oPointClicked = New Point(e.X, e.Y)
+    End Sub
     Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         If (bFormDragging) Then
             ' Moves the form so the cursor stays at offset oPointClicked from its top-left corner.

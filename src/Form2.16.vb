@@ -1,0 +1,6 @@
+Partial Public Class Form2
+    Inherits System.Windows.Forms.Form
+
+    Sub shuru()
+    End Sub
+End Class
