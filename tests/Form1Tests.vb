@@ -1,0 +1,22 @@
+Public Class Form1Tests
+    <Fact>
+    Public Sub StartsInTrialOnAFreshDatabase()
+        Dim f As Form1 = Global.全能转盘抽奖.My.MyProject.Forms.Form1
+        f.Show()
+        Assert.EndsWith("-试用版", f.Label8.Text)
+        Assert.Equal(17, f.TKey.Text.Length)
+    End Sub
+
+    <Fact>
+    Public Sub RefusesAWrongSerial()
+        Dim f As Form1 = Global.全能转盘抽奖.My.MyProject.Forms.Form1
+        f.Show()
+        f.Button3.PerformClick()
+        f.TCDKey.Text = "00-00-00-00-00-00"
+        Dim said = Answer(Sub() f.BKey.PerformClick())
+        Assert.Single(said)
+        Assert.StartsWith("您输入的序列号有误", said(0))
+        Assert.EndsWith("-试用版", f.Label8.Text)
+        Assert.True(IsDBNull(Sql("select Q19 from qnbase where Q0=1")))
+    End Sub
+End Class
