@@ -13,7 +13,7 @@ Public Class Form1
     Dim KCDKeyStr As String
     Dim KeyStr As String
     Dim LianXi As String
-    Dim ZhuCeBool As Boolean
+    Friend ZhuCeBool As Boolean
     Dim JSQInt As Integer
 
     Public Sub New()

@@ -1,3 +1,266 @@
+Imports System.Data.OleDb
+
+' The draw screen that 启动抽奖 opens. It reads the settings that Form2 saves in qnbase row 1 and
+' the prizes in jiangxiang; Enter or Space starts and stops the cursor, Esc closes the screen.
 Public Class Form3
     Inherits System.Windows.Forms.Form
+
+    Dim qn As DataRow '设置
+    Dim JX As New DataTable '奖项，按 Q8,Q0 排序
+    Dim GeZi As New List(Of DataRow) '奖盘四周的格子
+    Dim HangShu, LieShu, KuanDu, GaoDu, ShangJianJu, ZuoJianJu, GuangBiao, XiaYiHang As Integer
+    Dim TiShi As String = ""
+    Dim KaiShi As Date
+    Dim WithEvents JiShi As New Timer
+    Dim ShengYin As New System.Media.SoundPlayer
+    Dim SuiJi As New Random
+    Dim ZhongJian As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
+    Dim ZiTi As New Font("宋体", 16)
+    Dim KuangBi As New Pen(Color.Red, 6)
+
+    Function DB_CnStr() As String
+        Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "/images/sys/db.mdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
+    End Function
+
+    ' A qnbase setting, or def where Form2_Load would show its default (null or empty).
+    Function Q(ByVal name As String, ByVal def As String) As String
+        If IsDBNull(qn(name)) OrElse qn(name) = "" Then Return def
+        Return qn(name)
+    End Function
+
+    ' Stored paths are relative to the program folder and may hold backslashes.
+    Function LuJing(ByVal p As String) As String
+        Return IO.Path.Combine(Application.StartupPath, Replace(p, "\", "/"))
+    End Function
+
+    Function TuPian(ByVal p As String) As Image
+        Dim t As Image = Image.FromFile(LuJing(p))
+        TuPian = New Bitmap(t)
+        t.Dispose()
+    End Function
+
+    Function DuBiao(ByVal sql As String) As DataTable
+        Dim cn As New OleDbConnection(DB_CnStr())
+        cn.Open()
+        Dim ds As New DataSet
+        Call New OleDbDataAdapter(New OleDbCommand(sql, cn)).Fill(ds, "t")
+        cn.Close()
+        Return ds.Tables(0)
+    End Function
+
+    Private Sub Form3_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        qn = DuBiao("select * from qnbase where Q0=1").Rows(0)
+        Text = "抽奖"
+        DoubleBuffered = True
+        KeyPreview = True
+        ' 抽奖启动屏幕: index 0 is the current screen, index i is Screen.AllScreens(i - 1).
+        Dim i As Integer = Form1.ComboBox1.SelectedIndex
+        Dim pm As Screen = If(i > 0, Screen.AllScreens(i - 1), Screen.FromControl(Form1))
+        StartPosition = FormStartPosition.Manual
+        If Q("Q13", "0") = "0" Then
+            FormBorderStyle = FormBorderStyle.None
+            Bounds = pm.Bounds
+        Else
+            Size = New Size(Val(Q("Q42", "800")), Val(Q("Q43", "600")))
+            Location = New Point(pm.Bounds.X + (pm.Bounds.Width - Width) \ 2, pm.Bounds.Y + (pm.Bounds.Height - Height) \ 2)
+        End If
+        Try
+            BackgroundImage = TuPian(Q("Q1", ""))
+        Catch ex As Exception
+        End Try
+        Dim bj As Integer = Array.IndexOf(New String() {"自适应", "正常", "平铺", "居中", "拉伸"}, Q("Q2", ""))
+        If bj >= 0 Then BackgroundImageLayout = New ImageLayout() {ImageLayout.Zoom, ImageLayout.None, ImageLayout.Tile, ImageLayout.Center, ImageLayout.Stretch}(bj)
+        If Q("Q127", "1") = "0" Then BiaoTi(Q("Q20", ""), Q("Q21", ""), Q("Q23", ""), Q("Q24", ""))
+        If Q("Q128", "1") = "0" Then BiaoTi(Q("Q25", ""), Q("Q26", ""), Q("Q28", ""), Q("Q29", ""))
+        HangShu = Val(Q("Q129", "4")) : LieShu = Val(Q("Q130", "4"))
+        ShangJianJu = Val(Q("Q131", "0")) : ZuoJianJu = Val(Q("Q132", "0"))
+        ' Without a cell size the board takes most of the window.
+        KuanDu = Val(Q("Q4", "0")) : GaoDu = Val(Q("Q5", "0"))
+        If KuanDu <= 0 Then KuanDu = ClientSize.Width * 0.8 / LieShu - ZuoJianJu
+        If GaoDu <= 0 Then GaoDu = ClientSize.Height * 0.7 / HangShu - ShangJianJu
+        DuJiangXiang()
+    End Sub
+
+    Private Sub Form3_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        Activate()
+    End Sub
+
+    ' A title with the font string that Form2.B21_Click writes: colour, name, size, unit, charset,
+    ' vertical, bold, italic, underline, strikeout; Form2_Load's default where it is empty or bad.
+    Sub BiaoTi(ByVal wz As String, ByVal zt As String, ByVal sj As String, ByVal zj As String)
+        Dim l As New Label With {.Text = wz, .AutoSize = True, .BackColor = Color.Transparent, .ForeColor = Color.Black}
+        l.Font = New Font("宋体", 42.0!, FontStyle.Bold, GraphicsUnit.Point, CType(134, Byte))
+        Try
+            Dim a() As String = Split(zt, ",")
+            l.ForeColor = ColorTranslator.FromHtml(a(0))
+            Dim fs As FontStyle = FontStyle.Regular
+            If a(6) = 1 Then fs = fs Or FontStyle.Bold
+            If a(7) = 1 Then fs = fs Or FontStyle.Italic
+            If a(8) = 1 Then fs = fs Or FontStyle.Underline
+            If a(9) = 1 Then fs = fs Or FontStyle.Strikeout
+            l.Font = New Font(New FontFamily(a(1)), CSng(a(2)), fs, CType(CInt(a(3)), GraphicsUnit), CByte(a(4)), CBool(a(5)))
+        Catch ex As Exception
+        End Try
+        Controls.Add(l)
+        ' Without a position the title is centred, below the one before it.
+        l.Location = New Point(If(zj = "", (ClientSize.Width - l.PreferredWidth) \ 2, Val(zj)), If(sj = "", XiaYiHang, Val(sj)))
+        XiaYiHang = l.Top + l.PreferredHeight
+    End Sub
+
+    ' Reads the prizes and fills the 2 x columns + 2 x (rows - 2) cells round the board with them in
+    ' turn; with 滚动名单 剩余 only prizes with some left.
+    Sub DuJiangXiang()
+        JX = DuBiao("select * from jiangxiang order by Q8 asc,Q0 asc")
+        JX.Columns.Add("Tu", GetType(Image))
+        Dim you As New List(Of DataRow)
+        For Each r As DataRow In JX.Rows
+            Try
+                r("Tu") = TuPian(r("Q11").ToString)
+            Catch ex As Exception
+            End Try
+            If Q("Q144", "全部") <> "剩余" OrElse Val(r("Q5").ToString) > 0 Then you.Add(r)
+        Next
+        GeZi.Clear()
+        If you.Count > 0 Then
+            For i As Integer = 0 To 2 * LieShu + 2 * (HangShu - 2) - 1
+                GeZi.Add(you(i Mod you.Count))
+            Next
+        End If
+        GuangBiao = GuangBiao Mod Math.Max(GeZi.Count, 1)
+        TiShi = If(KeChouDe.Count = 0, "没有可以抽取的奖项", "")
+        Invalidate()
+    End Sub
+
+    Function QuanZhong(ByVal r As DataRow) As Integer
+        Return Val(r(If(Q("Q16", "") = "按概率出奖", "Q4", "Q5")).ToString)
+    End Function
+
+    ' A prize can be drawn when it is on the board and has weight (按概率出奖) or some left; in the
+    ' trial only the first 3 prizes.
+    Function KeChou(ByVal r As DataRow) As Boolean
+        If Not Form1.ZhuCeBool AndAlso JX.Rows.IndexOf(r) >= 3 Then Return False
+        Return GeZi.Contains(r) AndAlso QuanZhong(r) > 0
+    End Function
+
+    Function KeChouDe() As List(Of DataRow)
+        KeChouDe = New List(Of DataRow)
+        For Each r As DataRow In JX.Rows
+            If KeChou(r) Then KeChouDe.Add(r)
+        Next
+    End Function
+
+    Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
+        MyBase.OnKeyDown(e)
+        If e.KeyCode = Keys.Escape Then
+            Close()
+        ElseIf e.KeyCode = Keys.Enter OrElse e.KeyCode = Keys.Space Then
+            If JiShi.Enabled Then TingZhi(Nothing) Else QiDong()
+        ElseIf JiShi.Enabled Then
+            ' 快捷键 (jiangxiang.Q7, 0-9 or a-z) stops on its prize when that prize can be drawn.
+            For Each r As DataRow In JX.Rows
+                If r("Q7").ToString <> "" AndAlso r("Q7").ToString = LCase(ChrW(e.KeyCode)) AndAlso KeChou(r) Then
+                    TingZhi(r)
+                    Exit For
+                End If
+            Next
+        End If
+    End Sub
+
+    Sub QiDong()
+        DuJiangXiang()
+        If TiShi <> "" Then Exit Sub
+        KaiShi = Now
+        JiShi.Interval = Val(Q("Q15", "70"))
+        BoFang(Q("Q17", ""), True)
+        JiShi.Start()
+    End Sub
+
+    Private Sub JiShi_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles JiShi.Tick
+        GuangBiao = (GuangBiao + 1) Mod GeZi.Count
+        Invalidate()
+        If Q("Q106", "1") = "0" AndAlso (Now - KaiShi).TotalSeconds >= Val(Q("Q14", "4")) Then TingZhi(Nothing)
+    End Sub
+
+    ' Stops on r, or on a prize drawn by weight, records the win and, 按实际奖品数出奖, lowers Q5.
+    Sub TingZhi(ByVal r As DataRow)
+        JiShi.Stop()
+        ShengYin.Stop()
+        If r Is Nothing Then
+            Dim ke As List(Of DataRow) = KeChouDe()
+            Dim x As Integer = 0
+            For Each k As DataRow In ke
+                x += QuanZhong(k)
+            Next
+            x = SuiJi.Next(x)
+            For Each k As DataRow In ke
+                x -= QuanZhong(k)
+                If x < 0 Then r = k : Exit For
+            Next
+        End If
+        Do Until GeZi(GuangBiao) Is r
+            GuangBiao = (GuangBiao + 1) Mod GeZi.Count
+        Loop
+        Invalidate()
+        Dim cn As New OleDbConnection(DB_CnStr())
+        cn.Open()
+        Dim cmd As New OleDbCommand("insert into zhongjiang(Q1,Q2,Q3) values(?,?,?)", cn)
+        cmd.Parameters.AddWithValue("@q1", r("Q1").ToString)
+        cmd.Parameters.AddWithValue("@q2", r("Q0"))
+        cmd.Parameters.AddWithValue("@q3", Format(Now(), "yyyy-MM-dd HH:mm:ss"))
+        cmd.ExecuteNonQuery()
+        If Q("Q16", "") <> "按概率出奖" Then
+            cmd = New OleDbCommand("update jiangxiang set [q5]=[q5]-1 where [q0]=?", cn)
+            cmd.Parameters.AddWithValue("@q0", r("Q0"))
+            cmd.ExecuteNonQuery()
+        End If
+        cn.Close()
+        BoFang(r("Q3").ToString, False)
+        If Q("Q34", "1") = "0" Then MsgBox("恭喜您抽中了：" & r("Q1").ToString)
+    End Sub
+
+    ' As Form2.PlayFile; a sound that fails to play stops nothing.
+    Sub BoFang(ByVal p As String, ByVal xunHuan As Boolean)
+        If p = "" Then Exit Sub
+        Try
+            ShengYin.SoundLocation = LuJing(p)
+            ShengYin.Load()
+            If xunHuan Then ShengYin.PlayLooping() Else ShengYin.Play()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+        MyBase.OnPaint(e)
+        Dim x0 As Integer = (ClientSize.Width - LieShu * (KuanDu + ZuoJianJu) + ZuoJianJu) \ 2
+        Dim y0 As Integer = (ClientSize.Height - HangShu * (GaoDu + ShangJianJu) + ShangJianJu) \ 2
+        For i As Integer = 0 To 2 * LieShu + 2 * (HangShu - 2) - 1
+            Dim c As Point = WeiZhi(i)
+            Dim rc As New Rectangle(x0 + c.X * (KuanDu + ZuoJianJu), y0 + c.Y * (GaoDu + ShangJianJu), KuanDu, GaoDu)
+            e.Graphics.FillRectangle(If(i = GuangBiao, Brushes.Gold, Brushes.White), rc)
+            If i < GeZi.Count Then
+                If IsDBNull(GeZi(i)("Tu")) Then
+                    e.Graphics.DrawString(GeZi(i)("Q1").ToString, ZiTi, Brushes.Black, rc, ZhongJian)
+                Else
+                    e.Graphics.DrawImage(GeZi(i)("Tu"), rc)
+                End If
+            End If
+            e.Graphics.DrawRectangle(If(i = GuangBiao, KuangBi, Pens.Gray), rc)
+        Next
+        e.Graphics.DrawString(TiShi, ZiTi, Brushes.Red, ClientRectangle, ZhongJian)
+    End Sub
+
+    ' Cell i clockwise from the top left corner, as (column, row).
+    Function WeiZhi(ByVal i As Integer) As Point
+        If i < LieShu Then Return New Point(i, 0)
+        i -= LieShu
+        If i < HangShu - 2 Then Return New Point(LieShu - 1, i + 1)
+        i -= HangShu - 2
+        If i < LieShu Then Return New Point(LieShu - 1 - i, HangShu - 1)
+        Return New Point(0, HangShu - 2 - (i - LieShu))
+    End Function
+
+    Private Sub Form3_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        JiShi.Stop()
+        ShengYin.Stop()
+    End Sub
 End Class
