@@ -231,8 +231,9 @@ Public Class Form3
 
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         MyBase.OnPaint(e)
-        Dim x0 As Integer = (ClientSize.Width - LieShu * (KuanDu + ZuoJianJu) + ZuoJianJu) \ 2
-        Dim y0 As Integer = (ClientSize.Height - HangShu * (GaoDu + ShangJianJu) + ShangJianJu) \ 2
+        ' The board at 奖盘设置's 左距 and 上距 (高级设置), else centred.
+        Dim x0 As Integer = If(Q("Q7", "") = "", (ClientSize.Width - LieShu * (KuanDu + ZuoJianJu) + ZuoJianJu) \ 2, Val(Q("Q7", "")))
+        Dim y0 As Integer = If(Q("Q6", "") = "", (ClientSize.Height - HangShu * (GaoDu + ShangJianJu) + ShangJianJu) \ 2, Val(Q("Q6", "")))
         For i As Integer = 0 To 2 * LieShu + 2 * (HangShu - 2) - 1
             Dim c As Point = WeiZhi(i)
             Dim rc As New Rectangle(x0 + c.X * (KuanDu + ZuoJianJu), y0 + c.Y * (GaoDu + ShangJianJu), KuanDu, GaoDu)
