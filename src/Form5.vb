@@ -11,6 +11,7 @@ Public Class Form5
         DGV.ReadOnly = True
         DGV.AllowUserToAddRows = False
         DGV.AllowUserToDeleteRows = False
+        DGV.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
         Controls.Add(DGV)
     End Sub
 
