@@ -8,7 +8,7 @@ Partial Public Class Forma2
     ''' This fills every option control from the single settings row. Null, and for some fields
     ''' empty, falls back to a fixed default or a blank value.
     ''' </summary>
-    Private Sub Form2_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Chr(13) & Chr(10) is a line break, so the text shows on two lines in a multiline
         ' control.
         LianXi = "技术支持QQ：10000001 手机：13800000000 固话：010-00000000" & Chr(13) & Chr(10) & "网站：www.lottery-app.example 网店：shop.lottery-app.example "

@@ -510,7 +510,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' Same rule as SR1f, writing q6 of row 1.
     ''' </summary>
-    Private Sub SR1h_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SR1h_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SR1h.TextChanged
         Dim DBConn As New OleDbConnection
         Dim DBComm As OleDbCommand
         DBConn.ConnectionString = DB_CnStr()
@@ -536,7 +536,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' Same rule as SR1f, writing q6 of row 2.
     ''' </summary>
-    Private Sub SR2h_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SR2h_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SR2h.TextChanged
         Dim DBConn As New OleDbConnection
         Dim DBComm As OleDbCommand
         DBConn.ConnectionString = DB_CnStr()

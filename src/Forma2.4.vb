@@ -291,7 +291,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' The flag is stored inverted: checked writes "0" and unchecked writes "1".
     ''' </summary>
-    Private Sub T45_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T45_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T45.CheckedChanged
         Dim xt As String
         If T45.Checked Then
             xt = "0"
@@ -314,7 +314,7 @@ Partial Public Class Forma2
     ''' Checked writes "0" to q46 and turns off editing of T47 and T48. Unchecked writes "1" and
     ''' turns editing back on. Either way, the two boxes keep their stored values.
     ''' </summary>
-    Private Sub T46_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T46_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T46.CheckedChanged
         Dim xt As String
         If T46.Checked Then
             xt = "0"
@@ -339,7 +339,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' T47 is normalized to a whole number like the SR boxes and stored in qnbase column q47.
     ''' </summary>
-    Private Sub T47_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T47_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T47.TextChanged
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
@@ -366,7 +366,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' T48 is normalized to a whole number and stored in qnbase column q48.
     ''' </summary>
-    Private Sub T48_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T48_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T48.TextChanged
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
@@ -394,7 +394,7 @@ Partial Public Class Forma2
     ''' T49 holds an image path, so it is stored in q49 exactly as typed, without numeric
     ''' normalization.
     ''' </summary>
-    Private Sub T49_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T49_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T49.TextChanged
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
@@ -411,7 +411,7 @@ Partial Public Class Forma2
     ''' Lets the user pick a picture and puts its path in T49. Nothing is written to the database
     ''' here; T49_TextChanged stores the text.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Try
             ' Clearing FileName first means a cancelled dialog leaves it empty, and the check
             ' below treats that as no choice.
@@ -452,7 +452,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' T50 is normalized to a whole number and stored in qnbase column q50.
     ''' </summary>
-    Private Sub T50_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T50_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T50.TextChanged
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
@@ -479,7 +479,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' T51 is normalized to a whole number and stored in qnbase column q51.
     ''' </summary>
-    Private Sub T51_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T51_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T51.TextChanged
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
@@ -506,7 +506,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' T52 holds an image path and is stored in q52 exactly as typed.
     ''' </summary>
-    Private Sub T52_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T52_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T52.TextChanged
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
@@ -522,7 +522,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' T53 is normalized to a whole number and stored in qnbase column q53.
     ''' </summary>
-    Private Sub T53_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T53_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T53.TextChanged
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
@@ -549,7 +549,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' T54 is normalized to a whole number and stored in qnbase column q54.
     ''' </summary>
-    Private Sub T54_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T54_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T54.TextChanged
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
@@ -576,7 +576,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' T55 is normalized to a whole number and stored in qnbase column q55.
     ''' </summary>
-    Private Sub T55_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T55_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T55.TextChanged
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
@@ -603,7 +603,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' T56 is normalized to a whole number and stored in qnbase column q56.
     ''' </summary>
-    Private Sub T56_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T56_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T56.TextChanged
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
@@ -631,7 +631,7 @@ Partial Public Class Forma2
     ''' Same steps as Button2_Click, but it fills T52 and resizes with GetMinPic1 instead of
     ''' GetMinPic.
     ''' </summary>
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim AppPath As String = Nothing
         Dim xt_path As String = Nothing
         Try
@@ -661,7 +661,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' Stored inverted like T45: checked writes "0" to q57 and unchecked writes "1".
     ''' </summary>
-    Private Sub T57_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T57_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T57.CheckedChanged
         Dim xt As String
         If T57.Checked Then
             xt = "0"
@@ -682,7 +682,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' T58 holds an image path and is stored in q58 exactly as typed.
     ''' </summary>
-    Private Sub T58_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T58_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T58.TextChanged
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
@@ -698,7 +698,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' Same steps as Button3_Click, including GetMinPic1, but it fills T58.
     ''' </summary>
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim AppPath As String = Nothing
         Dim xt_path As String = Nothing
         Try
@@ -728,7 +728,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' T59 is normalized to a whole number and stored in qnbase column q59.
     ''' </summary>
-    Private Sub T59_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T59_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T59.TextChanged
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
@@ -755,7 +755,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' T60 is normalized to a whole number and stored in qnbase column q60.
     ''' </summary>
-    Private Sub T60_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T60_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T60.TextChanged
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
@@ -782,7 +782,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' T61 is normalized to a whole number and stored in qnbase column q61.
     ''' </summary>
-    Private Sub T61_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T61_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T61.TextChanged
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()

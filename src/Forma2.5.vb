@@ -7,7 +7,7 @@ Partial Public Class Forma2
     ''' Saves T62 to q62 as a whole number on every edit. Each call opens its own connection and
     ''' closes it before returning.
     ''' </summary>
-    Private Sub T62_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T62_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T62.TextChanged
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
@@ -50,7 +50,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' Saves the state of T63 to q63 each time it toggles.
     ''' </summary>
-    Private Sub T63_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T63_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T63.CheckedChanged
         Dim AAA As String
         ' Checked is stored as "0" and unchecked as "1". Code reading q63 must use this inverted
         ' mapping.
@@ -76,7 +76,7 @@ Partial Public Class Forma2
     ''' Lets the user pick a font and colour for T64 and stores both in q64 as one comma-separated
     ''' string.
     ''' </summary>
-    Private Sub T64_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T64_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T64.Click
         FontDialog1.Font = T64.Font
         FontDialog1.Color = T64.ForeColor
         ' The dialog result is not checked. On Cancel the dialog still holds the font and colour
@@ -143,7 +143,7 @@ Partial Public Class Forma2
         cn = Nothing
     End Sub
 
-    Private Sub T65_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T65_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T65.TextChanged
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
@@ -173,7 +173,7 @@ Partial Public Class Forma2
         cn = Nothing
     End Sub
 
-    Private Sub T66_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T66_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T66.TextChanged
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
@@ -203,7 +203,7 @@ Partial Public Class Forma2
         cn = Nothing
     End Sub
 
-    Private Sub T67_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T67_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T67.TextChanged
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
@@ -225,7 +225,7 @@ Partial Public Class Forma2
     ''' Lets the user pick the picture whose path goes into T67. Pictures already under the program
     ''' folder are referenced in place; others are shrunk and copied into images.
     ''' </summary>
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Try
             ' Clearing FileName first means a cancelled dialog leaves it empty. The test below
             ' then skips the update, and the old path stays.
@@ -265,7 +265,7 @@ Partial Public Class Forma2
         End Try
     End Sub
 
-    Private Sub T68_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T68_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T68.TextChanged
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
@@ -295,7 +295,7 @@ Partial Public Class Forma2
         cn = Nothing
     End Sub
 
-    Private Sub T69_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T69_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T69.TextChanged
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
@@ -325,7 +325,7 @@ Partial Public Class Forma2
         cn = Nothing
     End Sub
 
-    Private Sub T70_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T70_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T70.TextChanged
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
@@ -355,7 +355,7 @@ Partial Public Class Forma2
         cn = Nothing
     End Sub
 
-    Private Sub T71_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T71_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T71.TextChanged
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
@@ -385,7 +385,7 @@ Partial Public Class Forma2
         cn = Nothing
     End Sub
 
-    Private Sub T72_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T72_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T72.CheckedChanged
         Dim AAA As String
         ' Same inverted mapping as q63: checked gives "0".
         If T72.Checked Then
@@ -406,7 +406,7 @@ Partial Public Class Forma2
         cn = Nothing
     End Sub
 
-    Private Sub T73_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T73_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T73.CheckedChanged
         Dim AAA As String
         If T73.Checked Then
             AAA = "0"
@@ -429,7 +429,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' Saves T74 to q74 and keeps T38 and T39 usable only while T74 is unchecked.
     ''' </summary>
-    Private Sub T74_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T74_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T74.CheckedChanged
         Dim AAA As String
         If T74.Checked Then
             AAA = "0"
@@ -454,7 +454,7 @@ Partial Public Class Forma2
         cn = Nothing
     End Sub
 
-    Private Sub T75_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T75_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T75.TextChanged
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
@@ -475,7 +475,7 @@ Partial Public Class Forma2
     ''' Same flow as Button5 but for T75. This one shrinks with GetMinPic, while the other picture
     ''' buttons use GetMinPic1.
     ''' </summary>
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         Try
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
@@ -505,7 +505,7 @@ Partial Public Class Forma2
         End Try
     End Sub
 
-    Private Sub T76_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T76_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T76.CheckedChanged
         Dim AAA As String
         If T76.Checked Then
             AAA = "0"
@@ -665,7 +665,7 @@ Partial Public Class Forma2
         cn = Nothing
     End Sub
 
-    Private Sub T82_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T82_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T82.CheckedChanged
         Dim AAA As String
         If T82.Checked Then
             AAA = "0"
@@ -685,7 +685,7 @@ Partial Public Class Forma2
         cn = Nothing
     End Sub
 
-    Private Sub T83_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T83_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T83.TextChanged
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
@@ -740,7 +740,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' Same flow as Button5 but for T83.
     ''' </summary>
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Try
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
@@ -770,7 +770,7 @@ Partial Public Class Forma2
         End Try
     End Sub
 
-    Private Sub T84_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T84_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T84.TextChanged
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
@@ -800,7 +800,7 @@ Partial Public Class Forma2
         cn = Nothing
     End Sub
 
-    Private Sub T85_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T85_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T85.TextChanged
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
@@ -830,7 +830,7 @@ Partial Public Class Forma2
         cn = Nothing
     End Sub
 
-    Private Sub T86_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub T86_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T86.TextChanged
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()

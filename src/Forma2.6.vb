@@ -11,7 +11,7 @@ Partial Public Class Forma2
     ''' Every handler below saves one setting to row q0=1 of qnbase as soon as its control changes.
     ''' Each opens and closes its own connection, so a text box writes once per keystroke.
     ''' </summary>
-    Private Sub T87_TextChanged(sender As Object, e As System.EventArgs)
+    Private Sub T87_TextChanged(sender As Object, e As System.EventArgs) Handles T87.TextChanged
         '点击背景
         Dim cn As New System.Data.OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()

@@ -170,7 +170,7 @@ Partial Public Class Forma2
         objConnection.Close()
         objConnection = Nothing
     End Sub
-    Private Sub T129_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub T129_ValueChanged(sender As Object, e As EventArgs) Handles T129.ValueChanged
         ' Values of zero or below are raised to 1. Setting Value raises ValueChanged again, so the
         ' nested call writes 1 and then this call writes 1 as well.
         If T129.Value <= 0 Then
@@ -190,7 +190,7 @@ Partial Public Class Forma2
         objConnection = Nothing
     End Sub
 
-    Private Sub T130_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub T130_ValueChanged(sender As Object, e As EventArgs) Handles T130.ValueChanged
         If T130.Value <= 0 Then
             T130.Value = 1
         End If
@@ -271,7 +271,7 @@ Partial Public Class Forma2
         End Try
     End Sub
 
-    Private Sub Button20_Click(sender As Object, e As EventArgs)
+    Private Sub Button20_Click(sender As Object, e As EventArgs) Handles Button20.Click
         Try
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
@@ -299,7 +299,7 @@ Partial Public Class Forma2
         End Try
     End Sub
 
-    Private Sub T133_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub T133_ValueChanged(sender As Object, e As EventArgs) Handles T133.ValueChanged
         If T133.Value <= 0 Then
             T133.Value = 1
         End If
@@ -315,7 +315,7 @@ Partial Public Class Forma2
         objConnection = Nothing
     End Sub
 
-    Private Sub T134_TextChanged(sender As Object, e As EventArgs)
+    Private Sub T134_TextChanged(sender As Object, e As EventArgs) Handles T134.TextChanged
         Dim objConnection As New OleDbConnection
         objConnection.ConnectionString = DB_CnStr()
         objConnection.Open()
@@ -332,7 +332,7 @@ Partial Public Class Forma2
         objConnection.Close()
         objConnection = Nothing
     End Sub
-    Private Sub T135_TextChanged(sender As Object, e As EventArgs)
+    Private Sub T135_TextChanged(sender As Object, e As EventArgs) Handles T135.TextChanged
         Dim objConnection As New OleDbConnection
         objConnection.ConnectionString = DB_CnStr()
         objConnection.Open()
@@ -345,7 +345,7 @@ Partial Public Class Forma2
         objConnection.Close()
         objConnection = Nothing
     End Sub
-    Private Sub T136_TextChanged(sender As Object, e As EventArgs)
+    Private Sub T136_TextChanged(sender As Object, e As EventArgs) Handles T136.TextChanged
         Dim objConnection As New OleDbConnection
         objConnection.ConnectionString = DB_CnStr()
         objConnection.Open()
@@ -358,7 +358,7 @@ Partial Public Class Forma2
         objConnection.Close()
         objConnection = Nothing
     End Sub
-    Private Sub Button17_Click(sender As Object, e As EventArgs)
+    Private Sub Button17_Click(sender As Object, e As EventArgs) Handles Button17.Click
         Try
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
@@ -385,7 +385,7 @@ Partial Public Class Forma2
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
-    Private Sub Button18_Click(sender As Object, e As EventArgs)
+    Private Sub Button18_Click(sender As Object, e As EventArgs) Handles Button18.Click
         Try
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
@@ -415,7 +415,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' Same flow as Button13, but the chosen .wav path goes to T136 instead.
     ''' </summary>
-    Private Sub Button19_Click(sender As Object, e As EventArgs)
+    Private Sub Button19_Click(sender As Object, e As EventArgs) Handles Button19.Click
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.Filter = "Wav　文件(*.wav)|*.wav"
         OpenFileDialog1.ShowDialog()
@@ -438,7 +438,7 @@ Partial Public Class Forma2
             PlayFile(T136.Text)
         End If
     End Sub
-    Private Sub T137_TextChanged(sender As Object, e As EventArgs)
+    Private Sub T137_TextChanged(sender As Object, e As EventArgs) Handles T137.TextChanged
         Dim objConnection As New OleDbConnection
         objConnection.ConnectionString = DB_CnStr()
         objConnection.Open()
@@ -451,7 +451,7 @@ Partial Public Class Forma2
         objConnection.Close()
         objConnection = Nothing
     End Sub
-    Private Sub Button21_Click(sender As Object, e As EventArgs)
+    Private Sub Button21_Click(sender As Object, e As EventArgs) Handles Button21.Click
         Try
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
@@ -481,7 +481,7 @@ Partial Public Class Forma2
     ''' <summary>
     ''' Same floor of 1 and double write as T129. The value is written to q138 as text.
     ''' </summary>
-    Private Sub T138_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub T138_ValueChanged(sender As Object, e As EventArgs) Handles T138.ValueChanged
         If T138.Value <= 0 Then
             T138.Value = 1
         End If

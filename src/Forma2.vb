@@ -174,9 +174,9 @@ Partial Public Class Forma2
     Const Int_SmallSize1 = 500
     ''' <summary>
     ''' The field has the same name as its type, so inside this class a bare SoundPlayer means this
-    ''' field, and the type must stay written as System.Media.SoundPlayer. It is Nothing until a
-    ''' player is assigned, so it must be created before Play or Stop is called on it.
+    ''' field, and the type must stay written as System.Media.SoundPlayer. One player is made with
+    ''' the form, and PlayFile stops it or plays a file on it.
     ''' </summary>
-    Private SoundPlayer As System.Media.SoundPlayer
+    Private SoundPlayer As New System.Media.SoundPlayer
 
 End Class
