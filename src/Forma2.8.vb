@@ -152,7 +152,7 @@ Partial Public Class Forma2
     End Sub
 
     ' One row of controls in Panel1 per prize, named "<kind>_<Q0>", under Panel2's headings: name,
-    ' place, sound, count, rate, stock, picture, delete, draws.
+    ' place, sound, count, rate, stock, picture, draws; then a delete button.
     Public Sub ShowJX()
         isFirstPostBack = False
         ShowJXGLbool = False
@@ -198,7 +198,7 @@ Partial Public Class Forma2
             txt6.Text = If(RS > 0, Math.Round(CInt(txt4.Text) / RS * 100, 2) & "%", "0%")
             AddHandler txt6.TextChanged, AddressOf JX6_TextChanged
 
-            Dim pic As New Panel With {.Name = "JX11_" & id, .BackColor = Color.Transparent, .BackgroundImageLayout = ImageLayout.Stretch, .Width = 25, .Height = 25, .BorderStyle = BorderStyle.Fixed3D, .Location = New Point(410, 30 * xeli)}
+            Dim pic As New Panel With {.Name = "JX11_" & id, .BackColor = Color.Transparent, .BackgroundImageLayout = ImageLayout.Stretch, .Width = 25, .Height = 25, .BorderStyle = BorderStyle.Fixed3D, .Location = New Point(455, 30 * xeli)}
             ' A copy, so the file is not held open; no picture or a missing file leaves it blank.
             Try
                 Dim bmpj As Image = Image.FromFile(Application.StartupPath & "/" & reader("Q11"))
@@ -211,7 +211,7 @@ Partial Public Class Forma2
             Dim txt10 As New TextBox With {.Name = "JX10_" & id, .Text = If(IsDBNull(reader("Q10")), "0", reader("Q10")), .Width = 40, .Location = New Point(505, 30 * xeli)}
             AddHandler txt10.TextChanged, AddressOf JX10_TextChanged
 
-            Dim btndel As New Button With {.Name = "JXDel_" & id, .Text = "删", .Width = 25, .Height = 25, .Location = New Point(450, 30 * xeli)}
+            Dim btndel As New Button With {.Name = "JXDel_" & id, .Text = "删", .Width = 25, .Height = 25, .Location = New Point(560, 30 * xeli)}
             AddHandler btndel.Click, AddressOf JXDel_click
 
             Panel1.Controls.AddRange(New Control() {txt1, txt2, btn1, txt4, txt5, txt6, txt10, pic, btndel})
