@@ -1284,6 +1284,8 @@ Partial Public Class Form2
         qnbase.Close()
         myconn.Close()
         myconn = Nothing
+        ' ShowJX built the prize rows before T16 was read, so their mode follows T16 only now.
+        ShowJXGL()
 
         ' Set last, so it turns True only after every control holds its loaded value.
         isFirstPostBack = True

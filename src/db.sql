@@ -169,17 +169,18 @@ CREATE TABLE shuru (
 INSERT INTO shuru (Q0) VALUES (1), (2), (3), (4), (5);
 
 -- jiangxiang: the prizes. Q1 name, Q2 and Q8 order, Q3 sound, Q4 weight, Q5 quantity left,
--- Q7 shortcut key, Q9 time added, Q11 picture.
+-- Q7 shortcut key, Q9 time added, Q11 picture. The number columns default to 0, as Access gives
+-- a new Number field; 增加新奖项 inserts a prize without Q4 and Q5.
 CREATE TABLE jiangxiang (
   Q0 INTEGER PRIMARY KEY AUTOINCREMENT,
   Q1 TEXT,
-  Q2 INTEGER,
+  Q2 INTEGER DEFAULT 0,
   Q3 TEXT,
-  Q4 INTEGER,
-  Q5 INTEGER,
+  Q4 INTEGER DEFAULT 0,
+  Q5 INTEGER DEFAULT 0,
   Q6 TEXT,
   Q7 TEXT,
-  Q8 INTEGER,
+  Q8 INTEGER DEFAULT 0,
   Q9 TEXT,
   Q10 TEXT,
   Q11 TEXT
