@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Partial Public Class Form2
     Inherits System.Windows.Forms.Form
 
@@ -36,9 +35,9 @@ Partial Public Class Form2
     ''' <summary>
     ''' Applies a style saved by the SRnd/SRne buttons: colour, name, size, unit, charset, vertical
     ''' flag, then bold, italic, underline and strikeout, read as Form2_Load reads q21. An empty or
-    ''' unreadable value keeps the button's style.
+    ''' unreadable value keeps the control's style. Form3 reads its titles' fonts with it too.
     ''' </summary>
-    Private Sub ShuruZiTi(ByVal ctl As Control, ByVal s As String)
+    Friend Shared Sub ShuruZiTi(ByVal ctl As Control, ByVal s As String)
         If s = "" Then Exit Sub
         Try
             Dim a() As String = Split(s, ",")

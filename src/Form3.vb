@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-
 ' The draw screen that 启动抽奖 opens. It reads the settings that Form2 saves in qnbase row 1 and
 ' the prizes in jiangxiang; Enter or Space starts and stops the cursor, Esc closes the screen.
 Public Class Form3
@@ -17,10 +15,6 @@ Public Class Form3
     Dim ZhongJian As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
     Dim ZiTi As New Font("宋体", 16)
     Dim KuangBi As New Pen(Color.Red, 6)
-
-    Function DB_CnStr() As String
-        Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "/images/sys/db.mdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
-    End Function
 
     ' A qnbase setting, or def where Form2_Load would show its default (null or empty).
     Function Q(ByVal name As String, ByVal def As String) As String
@@ -40,7 +34,7 @@ Public Class Form3
     End Function
 
     Function DuBiao(ByVal sql As String) As DataTable
-        Dim cn As New OleDbConnection(DB_CnStr())
+        Dim cn As New OleDbConnection(Form1.DB_CnStr())
         cn.Open()
         Dim ds As New DataSet
         Call New OleDbDataAdapter(New OleDbCommand(sql, cn)).Fill(ds, "t")
@@ -90,17 +84,7 @@ Public Class Form3
     Sub BiaoTi(ByVal wz As String, ByVal zt As String, ByVal sj As String, ByVal zj As String)
         Dim l As New Label With {.Text = wz, .AutoSize = True, .BackColor = Color.Transparent, .ForeColor = Color.Black}
         l.Font = New Font("宋体", 42.0!, FontStyle.Bold, GraphicsUnit.Point, CType(134, Byte))
-        Try
-            Dim a() As String = Split(zt, ",")
-            l.ForeColor = ColorTranslator.FromHtml(a(0))
-            Dim fs As FontStyle = FontStyle.Regular
-            If a(6) = 1 Then fs = fs Or FontStyle.Bold
-            If a(7) = 1 Then fs = fs Or FontStyle.Italic
-            If a(8) = 1 Then fs = fs Or FontStyle.Underline
-            If a(9) = 1 Then fs = fs Or FontStyle.Strikeout
-            l.Font = New Font(New FontFamily(a(1)), CSng(a(2)), fs, CType(CInt(a(3)), GraphicsUnit), CByte(a(4)), CBool(a(5)))
-        Catch ex As Exception
-        End Try
+        Form2.ShuruZiTi(l, zt)
         Controls.Add(l)
         ' Without a position the title is centred, below the one before it.
         l.Location = New Point(If(zj = "", (ClientSize.Width - l.PreferredWidth) \ 2, Val(zj)), If(sj = "", XiaYiHang, Val(sj)))
@@ -201,7 +185,7 @@ Public Class Form3
             GuangBiao = (GuangBiao + 1) Mod GeZi.Count
         Loop
         Invalidate()
-        Dim cn As New OleDbConnection(DB_CnStr())
+        Dim cn As New OleDbConnection(Form1.DB_CnStr())
         cn.Open()
         Dim cmd As New OleDbCommand("insert into zhongjiang(Q1,Q2,Q3) values(?,?,?)", cn)
         cmd.Parameters.AddWithValue("@q1", r("Q1").ToString)
