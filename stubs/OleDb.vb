@@ -2,8 +2,6 @@
 ' framework's OLE DB: it keeps only the members that the forms call, opens the file named by the
 ' connection string's Data Source with SQLite (Mono.Data.Sqlite), and bridges the parts of Jet's
 ' dialect and behaviour that the given SQL relies on.
-Imports Mono.Data.Sqlite
-
 Namespace Global.System.Data.OleDb
 
     Public Class OleDbConnection

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class Form2Tests
     Private Function Open() As Form2
         Dim f As Form2 = Global.全能转盘抽奖.My.MyProject.Forms.Form2
@@ -17,27 +15,6 @@ Public Class Form2Tests
     Private Function Jx(ByVal f As Form2, ByVal kind As String, ByVal id As Integer) As Control
         Return f.Panel1.Controls("JX" & kind & "_" & id)
     End Function
-
-    ' Raises a protected On... event method on a control, as the user's mouse or key does.
-    Private Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {e})
-    End Sub
-
-    ' Runs an action and answers each message box it shows with Yes.
-    Private Sub AnswerYes(ByVal action As Action)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each m As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If m.GetType().Name = "MessageBoxForm" Then m.DialogResult = DialogResult.Yes
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop()
-        End Try
-    End Sub
 
     <Fact>
     Public Sub SettingsOfEachKindReachTheirColumnAndComeBack()
@@ -95,7 +72,7 @@ Public Class Form2Tests
         Click(f.Button14)
         Assert.Equal(3L, Sql("select Q5 from jiangxiang where Q0=1"))
 
-        AnswerYes(Sub() Click(Jx(f, "Del", 2)))
+        Answer(Sub() Click(Jx(f, "Del", 2)), DialogResult.Yes)
         Assert.Equal(1L, Sql("select count(*) from jiangxiang"))
         Assert.Null(Jx(f, "1", 2))
     End Sub

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class Form3Tests
     ' Shows Form1, sets its registration state and opens the draw screen with 启动抽奖.
     Private Function DrawScreen(ByVal registered As Boolean) As Form3
@@ -11,7 +9,7 @@ Public Class Form3Tests
     End Function
 
     Private Sub Key(ByVal f As Form, ByVal k As Keys)
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {New KeyEventArgs(k)})
+        Raise(f, "OnKeyDown", New KeyEventArgs(k))
     End Sub
 
     ' The text the screen shows over the board.

@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports Mono.Data.Sqlite
-
 ' Helpers that drive the forms as a user would: a fresh database, clicks, keys and answers to
 ' message boxes.
 Public Module Kit
@@ -44,20 +41,25 @@ Public Module Kit
         Loop While Now < until
     End Sub
 
-    ' Raises Click on a control, as a mouse click on it does.
-    Public Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
+    ' Raises a protected On... event method on a control, as the user's mouse or key does.
+    Public Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {e})
     End Sub
 
-    ' Runs an action and answers each message box it shows with OK; gives back their texts.
-    Public Function Answer(ByVal action As Action) As List(Of String)
+    ' Raises Click on a control, as a mouse click on it does.
+    Public Sub Click(ByVal c As Control)
+        Raise(c, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ' Runs an action and answers each message box it shows with reply; gives back their texts.
+    Public Function Answer(ByVal action As Action, Optional ByVal reply As DialogResult = DialogResult.OK) As List(Of String)
         Dim texts As New List(Of String)
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                    If f.GetType().Name = "MessageBoxForm" Then
                                        texts.Add(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
-                                       f.Close()
+                                       f.DialogResult = reply
                                    End If
                                Next
                            End Sub

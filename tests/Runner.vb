@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' Runs every <Fact> of this assembly on the UI thread, each on a fresh database, and prints
 ' one line a test and "N passed, N failed" at the end. The tests are their own exe so that
 ' Application.StartupPath is this folder, where the program looks for images/sys/db.mdb.
