@@ -22,9 +22,9 @@ Public Class Form3
         Return qn(name)
     End Function
 
-    ' Stored paths are relative to the program folder and may hold backslashes.
+    ' Stored paths are relative to the program folder, as Form2 reads them, and may hold backslashes.
     Function LuJing(ByVal p As String) As String
-        Return IO.Path.Combine(Application.StartupPath, Replace(p, "\", "/"))
+        Return Application.StartupPath & "/" & Replace(p, "\", "/")
     End Function
 
     Function TuPian(ByVal p As String) As Image
