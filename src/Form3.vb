@@ -12,9 +12,13 @@ Public Class Form3
     Dim WithEvents JiShi As New Timer
     Dim ShengYin As New System.Media.SoundPlayer
     Dim SuiJi As New Random
-    Dim ZhongJian As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
+    Dim ZhongJian As New StringFormat
     Dim ZiTi As New Font("宋体", 16)
     Dim KuangBi As New Pen(Color.Red, 6)
+    Dim GuangBiaoTu(3) As Image '滚动光标, 光标影1, 光标影2, 中奖光标 (Q8-Q11)
+    Dim ZhongLe As Boolean '光标停在中奖的格子上
+    Friend WithEvents AnNiu As New Label '抽奖按钮
+    Friend WithEvents Logo As New Label
 
     ' A qnbase setting, or def where Form2_Load would show its default (null or empty).
     Function Q(ByVal name As String, ByVal def As String) As String
@@ -37,7 +41,8 @@ Public Class Form3
         Dim cn As New OleDbConnection(Form1.DB_CnStr())
         cn.Open()
         Dim ds As New DataSet
-        Call New OleDbDataAdapter(New OleDbCommand(sql, cn)).Fill(ds, "t")
+        Dim da As New OleDbDataAdapter(New OleDbCommand(sql, cn))
+        da.Fill(ds, "t")
         cn.Close()
         Return ds.Tables(0)
     End Function
@@ -47,6 +52,8 @@ Public Class Form3
         Text = "抽奖"
         DoubleBuffered = True
         KeyPreview = True
+        ZhongJian.Alignment = StringAlignment.Center
+        ZhongJian.LineAlignment = StringAlignment.Center
         ' 抽奖启动屏幕: index 0 is the current screen, index i is Screen.AllScreens(i - 1).
         Dim i As Integer = Form1.ComboBox1.SelectedIndex
         Dim pm As Screen = If(i > 0, Screen.AllScreens(i - 1), Screen.FromControl(Form1))
@@ -72,17 +79,61 @@ Public Class Form3
         KuanDu = Val(Q("Q4", "0")) : GaoDu = Val(Q("Q5", "0"))
         If KuanDu <= 0 Then KuanDu = ClientSize.Width * 0.8 / LieShu - ZuoJianJu
         If GaoDu <= 0 Then GaoDu = ClientSize.Height * 0.7 / HangShu - ShangJianJu
+        For j As Integer = 0 To 3
+            Try
+                GuangBiaoTu(j) = TuPian(Q("Q" & (j + 8), ""))
+            Catch ex As Exception
+            End Try
+        Next
+        ' 抽奖按钮 and Logo图片 (基础设置) when ticked; a Logo 左距 of "c" or none centres it.
+        If Q("Q57", "1") = "0" Then TuBiao(AnNiu, Q("Q58", ""), Q("Q59", ""), Q("Q60", ""), Q("Q61", ""), Q("Q62", ""))
+        If Q("Q121", "1") = "0" Then TuBiao(Logo, Q("Q122", ""), Q("Q123", ""), Q("Q124", ""), Q("Q125", ""), Q("Q126", "c"))
         DuJiangXiang()
+        BoFang(Q("Q108", ""), False)
     End Sub
 
     Private Sub Form3_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         Activate()
     End Sub
 
+    ' A picture at width, height, top and left; without a size the picture's own, without a left
+    ' (or "c") centred. The draw button without a picture says 抽奖.
+    Sub TuBiao(ByVal l As Label, ByVal tu As String, ByVal kd As String, ByVal gd As String, ByVal sj As String, ByVal zj As String)
+        Try
+            l.BackgroundImage = TuPian(tu)
+            l.Size = l.BackgroundImage.Size
+        Catch ex As Exception
+            If l Is Logo Then Exit Sub
+            l.Text = "抽奖"
+            l.Font = ZiTi
+            l.TextAlign = ContentAlignment.MiddleCenter
+            l.BackColor = Color.Gold
+            l.Size = New Size(120, 50)
+        End Try
+        l.BackgroundImageLayout = ImageLayout.Stretch
+        If Val(kd) > 0 Then l.Width = Val(kd)
+        If Val(gd) > 0 Then l.Height = Val(gd)
+        l.Location = New Point(If(zj = "" OrElse zj = "c", (ClientSize.Width - l.Width) \ 2, Val(zj)), Val(sj))
+        Controls.Add(l)
+    End Sub
+
+    Private Sub AnNiu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AnNiu.Click
+        AnJian()
+    End Sub
+
+    ' Enter, Space and the draw button start a draw, or stop the one that rolls.
+    Sub AnJian()
+        If JiShi.Enabled Then TingZhi(Nothing) Else QiDong()
+    End Sub
+
     ' A title with the font string that Form2.B21_Click writes: colour, name, size, unit, charset,
     ' vertical, bold, italic, underline, strikeout; Form2_Load's default where it is empty or bad.
     Sub BiaoTi(ByVal wz As String, ByVal zt As String, ByVal sj As String, ByVal zj As String)
-        Dim l As New Label With {.Text = wz, .AutoSize = True, .BackColor = Color.Transparent, .ForeColor = Color.Black}
+        Dim l As New Label
+        l.Text = wz
+        l.AutoSize = True
+        l.BackColor = Color.Transparent
+        l.ForeColor = Color.Black
         l.Font = New Font("宋体", 42.0!, FontStyle.Bold, GraphicsUnit.Point, CType(134, Byte))
         Form2.ShuruZiTi(l, zt)
         Controls.Add(l)
@@ -138,11 +189,15 @@ Public Class Form3
         If e.KeyCode = Keys.Escape Then
             Close()
         ElseIf e.KeyCode = Keys.Enter OrElse e.KeyCode = Keys.Space Then
-            If JiShi.Enabled Then TingZhi(Nothing) Else QiDong()
+            AnJian()
         ElseIf JiShi.Enabled Then
-            ' 快捷键 (jiangxiang.Q7, 0-9 or a-z) stops on its prize when that prize can be drawn.
+            ' 快捷键 (jiangxiang.Q7, 0-9 on either keypad or a-z) stops on its prize when that prize can be drawn.
+            Dim jian As String = ""
+            If e.KeyCode >= Keys.A AndAlso e.KeyCode <= Keys.Z Then jian = LCase(ChrW(e.KeyCode))
+            If e.KeyCode >= Keys.D0 AndAlso e.KeyCode <= Keys.D9 Then jian = ChrW(e.KeyCode)
+            If e.KeyCode >= Keys.NumPad0 AndAlso e.KeyCode <= Keys.NumPad9 Then jian = ChrW(e.KeyCode - Keys.NumPad0 + Keys.D0)
             For Each r As DataRow In JX.Rows
-                If r("Q7").ToString <> "" AndAlso r("Q7").ToString = LCase(ChrW(e.KeyCode)) AndAlso KeChou(r) Then
+                If r("Q7").ToString <> "" AndAlso r("Q7").ToString = jian AndAlso KeChou(r) Then
                     TingZhi(r)
                     Exit For
                 End If
@@ -154,6 +209,7 @@ Public Class Form3
         DuJiangXiang()
         If TiShi <> "" Then Exit Sub
         KaiShi = Now
+        ZhongLe = False
         JiShi.Interval = Val(Q("Q15", "70"))
         BoFang(Q("Q17", ""), True)
         JiShi.Start()
@@ -184,6 +240,7 @@ Public Class Form3
         Do Until GeZi(GuangBiao) Is r
             GuangBiao = (GuangBiao + 1) Mod GeZi.Count
         Loop
+        ZhongLe = True
         Invalidate()
         Dim cn As New OleDbConnection(Form1.DB_CnStr())
         cn.Open()
@@ -221,7 +278,15 @@ Public Class Form3
         For i As Integer = 0 To 2 * LieShu + 2 * (HangShu - 2) - 1
             Dim c As Point = WeiZhi(i)
             Dim rc As New Rectangle(x0 + c.X * (KuanDu + ZuoJianJu), y0 + c.Y * (GaoDu + ShangJianJu), KuanDu, GaoDu)
-            e.Graphics.FillRectangle(If(i = GuangBiao, Brushes.Gold, Brushes.White), rc)
+            ' The cursor's picture for this cell: 滚动光标 and its two 光标影 behind it while it rolls,
+            ' 中奖光标 where it stopped; without the picture the cursor cell is gold with a red frame.
+            Dim n As Integer = Math.Max(GeZi.Count, 1)
+            Dim tu As Image = Nothing
+            If i = GuangBiao Then tu = GuangBiaoTu(If(ZhongLe, 3, 0))
+            If JiShi.Enabled AndAlso i = (GuangBiao + n - 1) Mod n Then tu = GuangBiaoTu(1)
+            If JiShi.Enabled AndAlso i = (GuangBiao + n - 2) Mod n Then tu = GuangBiaoTu(2)
+            Dim huang As Boolean = i = GuangBiao AndAlso tu Is Nothing
+            e.Graphics.FillRectangle(If(huang, Brushes.Gold, Brushes.White), rc)
             If i < GeZi.Count Then
                 If IsDBNull(GeZi(i)("Tu")) Then
                     e.Graphics.DrawString(GeZi(i)("Q1").ToString, ZiTi, Brushes.Black, rc, ZhongJian)
@@ -229,7 +294,8 @@ Public Class Form3
                     e.Graphics.DrawImage(GeZi(i)("Tu"), rc)
                 End If
             End If
-            e.Graphics.DrawRectangle(If(i = GuangBiao, KuangBi, Pens.Gray), rc)
+            If tu IsNot Nothing Then e.Graphics.DrawImage(tu, rc)
+            e.Graphics.DrawRectangle(If(huang, KuangBi, Pens.Gray), rc)
         Next
         e.Graphics.DrawString(TiShi, ZiTi, Brushes.Red, ClientRectangle, ZhongJian)
     End Sub

@@ -92,4 +92,60 @@ Public Class Form3Tests
         Pump(500)
         Assert.Equal("一", Sql("select Q1 from zhongjiang"))
     End Sub
+
+    ' A one-colour picture saved under the program folder; gives back the path as Form2 stores it.
+    Private Function Picture(ByVal name As String, ByVal c As Color) As String
+        IO.Directory.CreateDirectory(Application.StartupPath & "/images/tu")
+        Dim b As New Bitmap(40, 20)
+        Graphics.FromImage(b).Clear(c)
+        b.Save(Application.StartupPath & "/images/tu/" & name, Imaging.ImageFormat.Png)
+        Return "/images/tu/" & name
+    End Function
+
+    <Fact>
+    Public Sub TheButtonDrawsAndTheLogoShowsWhereSet()
+        Sql("update qnbase set Q108='sound\zhong.wav', Q57='0', Q58=?, Q59='90', Q60='30', Q61='500', Q62='20', Q121='0', Q122=?, Q125='7', Q126='c' where Q0=1", Picture("an.png", Color.Red), Picture("logo.png", Color.Blue))
+        Prize("一", 0, 1)
+        Dim f As Form3 = DrawScreen(False)
+        Assert.Equal(New Rectangle(20, 500, 90, 30), f.AnNiu.Bounds)
+        Assert.Equal(New Rectangle((f.ClientSize.Width - 40) \ 2, 7, 40, 20), f.Logo.Bounds)
+        Assert.True(f.Logo.Visible)
+        Assert.Equal(Application.StartupPath & "/sound/zhong.wav", CType(GetType(Form3).GetField("ShengYin", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Media.SoundPlayer).SoundLocation)
+        Click(f.AnNiu)
+        Click(f.AnNiu)
+        Assert.Equal("一", Sql("select Q1 from zhongjiang"))
+    End Sub
+
+    <Fact>
+    Public Sub OnlyDigitsOnEitherKeypadAndLettersStopOnAPrize()
+        Prize("p", 0, 5, "p")
+        Prize("1", 0, 5, "1")
+        Dim f As Form3 = DrawScreen(False)
+        Key(f, Keys.Space)
+        Key(f, Keys.F1)
+        Assert.Equal(0L, Sql("select count(*) from zhongjiang"))
+        Key(f, Keys.NumPad1)
+        Assert.Equal("1", Sql("select Q1 from zhongjiang"))
+    End Sub
+
+    ' The colour painted at the middle of cell i of a board of 100 x 60 cells.
+    Private Function Cell(ByVal f As Form3, ByVal i As Integer) As Integer
+        Dim b As New Bitmap(f.ClientSize.Width, f.ClientSize.Height)
+        Raise(f, "OnPaint", New PaintEventArgs(Graphics.FromImage(b), f.ClientRectangle))
+        Dim c As Point = f.WeiZhi(i)
+        Return b.GetPixel((f.ClientSize.Width - 400) \ 2 + c.X * 100 + 50, (f.ClientSize.Height - 240) \ 2 + c.Y * 60 + 30).ToArgb
+    End Function
+
+    <Fact>
+    Public Sub AnImportedPictureShowsInItsCellAndTheCursorPicturesOnTheCursor()
+        Sql("update qnbase set Q4='100', Q5='60', Q8=?, Q11=? where Q0=1", Picture("gun.png", Color.Blue), Picture("zhong.png", Color.Lime))
+        Dim a As Long = Prize("一", 0, 1)
+        Sql("update jiangxiang set Q11=? where Q0=?", Picture("x.png", Color.Red), a)
+        Dim f As Form3 = DrawScreen(False)
+        Assert.Equal(Color.Blue.ToArgb, Cell(f, 0))
+        Assert.Equal(Color.Red.ToArgb, Cell(f, 1))
+        Key(f, Keys.Space)
+        Key(f, Keys.Space)
+        Assert.Equal(Color.Lime.ToArgb, Cell(f, 0))
+    End Sub
 End Class
