@@ -15,7 +15,9 @@ Public Class Form3
     Dim ZhongJian As New StringFormat
     Dim ZiTi As New Font("宋体", 16)
     Dim KuangBi As New Pen(Color.Red, 6)
-    Dim GuangBiaoTu(3) As Image '滚动光标, 光标影1, 光标影2, 中奖光标 (Q8-Q11)
+    Dim GuangBiaoTu(5) As Image '滚动光标, 光标影1, 光标影2, 中奖光标 (Q8-Q11), 送奖滚动光标, 送奖中奖光标 (Q134, Q135)
+    Dim SongShu As Integer '送奖: extra rolls still to come
+    Dim SongZhong As Boolean 'the roll is a 送奖 roll
     Dim ZhongLe As Boolean '光标停在中奖的格子上
     Friend WithEvents AnNiu As New Label '抽奖按钮
     Friend WithEvents Logo As New Label
@@ -79,9 +81,9 @@ Public Class Form3
         KuanDu = Val(Q("Q4", "0")) : GaoDu = Val(Q("Q5", "0"))
         If KuanDu <= 0 Then KuanDu = ClientSize.Width * 0.8 / LieShu - ZuoJianJu
         If GaoDu <= 0 Then GaoDu = ClientSize.Height * 0.7 / HangShu - ShangJianJu
-        For j As Integer = 0 To 3
+        For j As Integer = 0 To 5
             Try
-                GuangBiaoTu(j) = TuPian(Q("Q" & (j + 8), ""))
+                GuangBiaoTu(j) = TuPian(Q("Q" & If(j < 4, j + 8, j + 130), ""))
             Catch ex As Exception
             End Try
         Next
@@ -123,7 +125,8 @@ Public Class Form3
 
     ' Enter, Space and the draw button start a draw, or stop the one that rolls.
     Sub AnJian()
-        If JiShi.Enabled Then TingZhi(Nothing) Else QiDong()
+        If SongShu > 0 Then Exit Sub
+        If JiShi.Enabled Then TingZhi(Nothing) Else SongZhong = False : QiDong()
     End Sub
 
     ' A title with the font string that Form2.B21_Click writes: colour, name, size, unit, charset,
@@ -190,7 +193,7 @@ Public Class Form3
             Close()
         ElseIf e.KeyCode = Keys.Enter OrElse e.KeyCode = Keys.Space Then
             AnJian()
-        ElseIf JiShi.Enabled Then
+        ElseIf JiShi.Enabled AndAlso SongShu = 0 Then
             ' 快捷键 (jiangxiang.Q7, 0-9 on either keypad or a-z) stops on its prize when that prize can be drawn.
             Dim jian As String = ""
             If e.KeyCode >= Keys.A AndAlso e.KeyCode <= Keys.Z Then jian = LCase(ChrW(e.KeyCode))
@@ -205,23 +208,25 @@ Public Class Form3
         End If
     End Sub
 
+    ' Starts a roll; a 送奖 roll at 送奖滚动速度 with 送奖滚动音乐.
     Sub QiDong()
         DuJiangXiang()
-        If TiShi <> "" Then Exit Sub
+        If TiShi <> "" Then SongShu = 0 : Exit Sub
         KaiShi = Now
         ZhongLe = False
-        JiShi.Interval = Val(Q("Q15", "70"))
-        BoFang(Q("Q17", ""), True)
+        JiShi.Interval = Val(If(SongZhong, Q("Q133", "70"), Q("Q15", "70")))
+        BoFang(If(SongZhong, Q("Q136", ""), Q("Q17", "")), True)
         JiShi.Start()
     End Sub
 
     Private Sub JiShi_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles JiShi.Tick
         GuangBiao = (GuangBiao + 1) Mod GeZi.Count
         Invalidate()
-        If Q("Q106", "1") = "0" AndAlso (Now - KaiShi).TotalSeconds >= Val(Q("Q14", "4")) Then TingZhi(Nothing)
+        If (SongZhong OrElse Q("Q106", "1") = "0") AndAlso (Now - KaiShi).TotalSeconds >= Val(Q("Q14", "4")) Then TingZhi(Nothing)
     End Sub
 
-    ' Stops on r, or on a prize drawn by weight, records the win and, 按实际奖品数出奖, lowers Q5.
+    ' Stops on r, or on a prize drawn by weight, records the win and, 按实际奖品数出奖, lowers Q5;
+    ' then a prize's 送奖数 (Q10) rolls that many more times by itself, and those wins give none.
     Sub TingZhi(ByVal r As DataRow)
         JiShi.Stop()
         ShengYin.Stop()
@@ -257,6 +262,8 @@ Public Class Form3
         cn.Close()
         BoFang(r("Q3").ToString, False)
         If Q("Q34", "1") = "0" Then MsgBox("恭喜您抽中了：" & r("Q1").ToString)
+        If SongZhong Then SongShu -= 1 Else SongShu = Val(r("Q10").ToString)
+        If SongShu > 0 Then SongZhong = True : QiDong()
     End Sub
 
     ' As Form2.PlayFile; a sound that fails to play stops nothing.
@@ -279,10 +286,11 @@ Public Class Form3
             Dim c As Point = WeiZhi(i)
             Dim rc As New Rectangle(x0 + c.X * (KuanDu + ZuoJianJu), y0 + c.Y * (GaoDu + ShangJianJu), KuanDu, GaoDu)
             ' The cursor's picture for this cell: 滚动光标 and its two 光标影 behind it while it rolls,
-            ' 中奖光标 where it stopped; without the picture the cursor cell is gold with a red frame.
+            ' 中奖光标 where it stopped, their 送奖 pictures in a 送奖 roll; without the picture the cursor cell is gold with a red frame.
             Dim n As Integer = Math.Max(GeZi.Count, 1)
             Dim tu As Image = Nothing
             If i = GuangBiao Then tu = GuangBiaoTu(If(ZhongLe, 3, 0))
+            If i = GuangBiao AndAlso SongZhong Then tu = GuangBiaoTu(If(ZhongLe, 5, 4))
             If JiShi.Enabled AndAlso i = (GuangBiao + n - 1) Mod n Then tu = GuangBiaoTu(1)
             If JiShi.Enabled AndAlso i = (GuangBiao + n - 2) Mod n Then tu = GuangBiaoTu(2)
             Dim huang As Boolean = i = GuangBiao AndAlso tu Is Nothing

@@ -148,4 +148,17 @@ Public Class Form3Tests
         Key(f, Keys.Space)
         Assert.Equal(Color.Lime.ToArgb, Cell(f, 0))
     End Sub
+
+    <Fact>
+    Public Sub SongJiangRollsByItselfAndTheExtraWinsGiveNone()
+        Sql("update qnbase set Q14='0' where Q0=1")
+        Dim a As Long = Prize("一", 0, 5)
+        Sql("update jiangxiang set Q10='2'")
+        Dim f As Form3 = DrawScreen(False)
+        Key(f, Keys.Space)
+        Key(f, Keys.Space)
+        Pump(500)
+        Assert.Equal(3L, Sql("select count(*) from zhongjiang"))
+        Assert.Equal(2L, Sql("select Q5 from jiangxiang where Q0=?", a))
+    End Sub
 End Class
