@@ -8,13 +8,13 @@ Partial Public Class Form2
 
     '显示奖项
     Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        KuaiJieJianBoolean = False
         ShowJX()
         ' The flag stays False while the controls below are filled and turns True only as the last
         ' step, so code that reads it sees False during this fill. If anything below throws
         ' outside a Try block, the method ends early and the flag stays False.
         isFirstPostBack = False
         LianXi = "技术支持QQ：10000000 手机：13800000000 固话：010-00000000" & vbNewLine & "网站：www.luckydraw.example 网店：shop.example "
-        KuaiJieJianBoolean = False
 
         ' Top and Left are Integers, so the Double from "/" is rounded half to even. For example,
         ' a window 600 high and a panel 301 high give 149.5, which becomes 150. Me.Height and

@@ -236,7 +236,6 @@ Partial Public Class Form2
         Dim conn As New OleDbConnection
         Dim cmd As OleDbCommand
         Dim reader As OleDbDataReader
-        RS = ZJS()
         conn.ConnectionString = DB_CnStr()
         conn.Open()
         cmd = New OleDbCommand("select * from jiangxiang order by Q8 asc,Q0 asc", conn)
@@ -258,6 +257,7 @@ Partial Public Class Form2
                 Panel1.Controls.Item("JX5_" & reader("Q0")).BackColor = Color.PaleTurquoise
             End If
             ' With no total from ZJS, every rate shows "0%".
+            RS = ZJS()
             If RS > 0 Then
                 Panel1.Controls.Item("JX6_" & reader("Q0")).text = Math.Round(CInt(Panel1.Controls.Item("JX4_" & reader("Q0")).Text) / RS * 100, 2) & "%"
             Else

@@ -95,20 +95,28 @@ Public Class Form2Tests
     End Sub
 
     <Fact>
-    Public Sub F10InAPrizeNameSetsAShortcutKey()
+    Public Sub F10PanelShowsEachPrizesOwnKeyAndSavesOnlyItsOwn()
+        Sql("insert into jiangxiang(Q1,Q7) values('一等奖','a'),('二等奖','b')")
         Dim f As Form2 = Open()
-        Click(f.JXAdd)
-        Click(f.JXAdd)
         Raise(Jx(f, "1", 2), "OnKeyUp", New KeyEventArgs(Keys.F10))
         Assert.True(f.Panel3.Visible)
         f.ComboBox1.SelectedIndex = 2
-        f.ComboBox2.SelectedItem = "a"
+        Assert.Equal("b", f.ComboBox2.Text)
+        f.ComboBox2.SelectedItem = "x"
         Click(f.Button10)
         Assert.False(f.Panel3.Visible)
-        Assert.Equal("a", Sql("select Q7 from jiangxiang where Q0=2"))
         f.ComboBox1.SelectedIndex = 1
-        f.ComboBox1.SelectedIndex = 2
-        Assert.Equal("a", f.ComboBox2.Text)
+        Click(f.Button10)
+        Assert.Equal("a|x", Sql("select group_concat(Q7,'|') from jiangxiang"))
+    End Sub
+
+    <Fact>
+    Public Sub RatesAddUpAfterSwitchingTheMode()
+        Sql("update qnbase set Q16='按概率出奖'")
+        Sql("insert into jiangxiang(Q1,Q4,Q5) values('一等奖',1,1),('二等奖',1,3)")
+        Dim f As Form2 = Open()
+        f.T16.SelectedItem = "按实际奖品数出奖"
+        Assert.Equal({"25%", "75%"}, {Jx(f, "6", 1).Text, Jx(f, "6", 2).Text})
     End Sub
 
     <Fact>
