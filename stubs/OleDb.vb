@@ -5,8 +5,6 @@
 Namespace Global.System.Data.OleDb
 
     Public Class OleDbConnection
-        Implements IDisposable
-
         Public Property ConnectionString As String
         Friend Sqlite As SqliteConnection
 
@@ -17,13 +15,6 @@ Namespace Global.System.Data.OleDb
             Me.ConnectionString = connectionString
         End Sub
 
-        Public ReadOnly Property State As ConnectionState
-            Get
-                If Sqlite Is Nothing Then Return ConnectionState.Closed
-                Return Sqlite.State
-            End Get
-        End Property
-
         ' Only Data Source is used; Provider and Jet's password are Jet's own.
         Public Sub Open()
             Dim file As String = ""
@@ -31,26 +22,13 @@ Namespace Global.System.Data.OleDb
                 Dim kv() As String = part.Split(New Char() {"="c}, 2)
                 If kv.Length = 2 AndAlso kv(0).Trim().ToLowerInvariant() = "data source" Then file = kv(1).Trim()
             Next
-            If Not IO.File.Exists(file) Then Throw New OleDbException("Could not find file '" & file & "'.")
+            If Not IO.File.Exists(file) Then Throw New Exception("Could not find file '" & file & "'.")
             Sqlite = New SqliteConnection("Data Source=" & file & ";Version=3;")
             Sqlite.Open()
         End Sub
 
         Public Sub Close()
             If Sqlite IsNot Nothing Then Sqlite.Close()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            If Sqlite IsNot Nothing Then Sqlite.Dispose()
-            Sqlite = Nothing
-        End Sub
-    End Class
-
-    Public Class OleDbException
-        Inherits Exception
-
-        Public Sub New(ByVal message As String, Optional ByVal inner As Exception = Nothing)
-            MyBase.New(message, inner)
         End Sub
     End Class
 
@@ -63,24 +41,20 @@ Namespace Global.System.Data.OleDb
         Inherits ObjectModel.Collection(Of OleDbParameter)
 
         Public Function AddWithValue(ByVal parameterName As String, ByVal value As Object) As OleDbParameter
-            Dim p As New OleDbParameter With {.ParameterName = parameterName, .Value = value}
+            Dim p As New OleDbParameter
+            p.ParameterName = parameterName
+            p.Value = value
             Add(p)
             Return p
         End Function
     End Class
 
     Public Class OleDbCommand
-        Implements IDisposable
-
         Public Property CommandText As String
         Public Property Connection As OleDbConnection
         Public ReadOnly Property Parameters As New OleDbParameterCollection
 
         Public Sub New()
-        End Sub
-
-        Public Sub New(ByVal cmdText As String)
-            CommandText = cmdText
         End Sub
 
         Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection)
@@ -94,19 +68,15 @@ Namespace Global.System.Data.OleDb
             Dim sql As String = Text.RegularExpressions.Regex.Replace(CommandText, "^\s*delete\s+\*\s+from\b", "delete from", Text.RegularExpressions.RegexOptions.IgnoreCase)
             Dim cmd As New SqliteCommand(sql, Connection.Sqlite)
             For Each p As OleDbParameter In Parameters
-                cmd.Parameters.Add(New SqliteParameter With {.Value = If(p.Value, DBNull.Value)})
+                cmd.Parameters.AddWithValue(Nothing, If(p.Value, DBNull.Value))
             Next
             Return cmd
         End Function
 
         Public Function ExecuteNonQuery() As Integer
-            Try
-                Using cmd As SqliteCommand = Prepare()
-                    Return cmd.ExecuteNonQuery()
-                End Using
-            Catch ex As SqliteException
-                Throw New OleDbException(ex.Message, ex)
-            End Try
+            Using cmd As SqliteCommand = Prepare()
+                Return cmd.ExecuteNonQuery()
+            End Using
         End Function
 
         Public Function ExecuteScalar() As Object
@@ -119,23 +89,15 @@ Namespace Global.System.Data.OleDb
         ' reader stays open, as Jet allows.
         Public Function ExecuteReader() As OleDbDataReader
             Dim table As New DataTable
-            Try
-                Using cmd As SqliteCommand = Prepare()
-                    Call New SqliteDataAdapter(cmd).Fill(table)
-                End Using
-            Catch ex As SqliteException
-                Throw New OleDbException(ex.Message, ex)
-            End Try
+            Using cmd As SqliteCommand = Prepare()
+                Dim da As New SqliteDataAdapter(cmd)
+                da.Fill(table)
+            End Using
             Return New OleDbDataReader(table)
         End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-        End Sub
     End Class
 
     Public Class OleDbDataReader
-        Implements IDisposable
-
         Private ReadOnly rows As DataTableReader
 
         Friend Sub New(ByVal table As DataTable)
@@ -159,10 +121,6 @@ Namespace Global.System.Data.OleDb
         End Property
 
         Public Sub Close()
-            rows.Close()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
             rows.Close()
         End Sub
     End Class
