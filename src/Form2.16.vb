@@ -12,20 +12,18 @@ Partial Public Class Form2
         cn.Open()
         Dim rd As OleDbDataReader = New OleDbCommand("select * from shuru where [q0] between 1 and 5", cn).ExecuteReader()
         While rd.Read()
-            Dim n As String = rd("Q0").ToString
-            Dim c As Func(Of String, Control) = Function(k) Me.Controls.Find("SR" & n & k, True)(0)
-            Dim v As Func(Of String, String) = Function(q) If(IsDBNull(rd(q)), "", rd(q).ToString)
-            CType(c(""), CheckBox).Checked = (v("Q11") = "0")
-            c("a").Text = v("Q1")
-            c("b").Text = If(v("Q9") = "", n, v("Q9"))
-            c("c").Text = v("Q8")
-            ShuruZiTi(c("d"), v("Q2"))
-            ShuruZiTi(c("e"), v("Q3"))
-            c("f").Text = v("Q4")
-            c("g").Text = v("Q5")
-            c("h").Text = v("Q6")
-            c("i").Text = v("Q7")
-            c("j").Text = v("Q12")
+            Dim n As String = "SR" & rd("Q0")
+            CType(TabPage2.Controls(n), CheckBox).Checked = (rd("Q11").ToString = "0")
+            TabPage2.Controls(n & "a").Text = rd("Q1").ToString
+            TabPage2.Controls(n & "b").Text = If(rd("Q9").ToString = "", rd("Q0"), rd("Q9"))
+            TabPage2.Controls(n & "c").Text = rd("Q8").ToString
+            ShuruZiTi(TabPage2.Controls(n & "d"), rd("Q2").ToString)
+            ShuruZiTi(TabPage2.Controls(n & "e"), rd("Q3").ToString)
+            TabPage2.Controls(n & "f").Text = rd("Q4").ToString
+            TabPage2.Controls(n & "g").Text = rd("Q5").ToString
+            TabPage2.Controls(n & "h").Text = rd("Q6").ToString
+            TabPage2.Controls(n & "i").Text = rd("Q7").ToString
+            TabPage2.Controls(n & "j").Text = rd("Q12").ToString
         End While
         rd.Close()
         cn.Close()
@@ -35,7 +33,7 @@ Partial Public Class Form2
     ''' <summary>
     ''' Applies a style saved by the SRnd/SRne buttons: colour, name, size, unit, charset, vertical
     ''' flag, then bold, italic, underline and strikeout, read as Form2_Load reads q21. An empty or
-    ''' unreadable value keeps the control's style. Form3 reads its titles' fonts with it too.
+    ''' unreadable value keeps the control's style. Form3 and Forma2 read their fonts with it too.
     ''' </summary>
     Friend Shared Sub ShuruZiTi(ByVal ctl As Control, ByVal s As String)
         If s = "" Then Exit Sub

@@ -4,15 +4,14 @@
 Partial Public Class Forma2
     Inherits System.Windows.Forms.Form
 
-    ' False while ShowJX builds the prize rows, so their handlers and the settings handlers save
-    ' nothing until the form is filled.
+    ' False while ShowJX builds the prize rows, so their handlers save nothing then. ShowJX sets it
+    ' True at its end, so while the load goes on (shuru, the settings read) the handlers save.
     Private isFirstPostBack As Boolean = False
     Dim JX2Str As String = ""
     Dim ShowJXGLbool As Boolean = False
 
     Function DB_CnStr() As String
-        Dim CnStr As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "/images/sys/db.mdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
-        Return CnStr
+        Return Form1.DB_CnStr()
     End Function
 
     ' Shrinks so the longer side is at most Int_SmallSize (GetMinPic1: Int_SmallSize1).
@@ -80,21 +79,6 @@ Partial Public Class Forma2
         Return TmpStr
     End Function
 
-    ' Puts a font saved by ZiTiStr back on b; an empty or unreadable value leaves b as it is.
-    Sub ZiTiShow(ByVal b As Control, ByVal s As String)
-        Try
-            Dim arr() As String = Split(s, ",")
-            Dim FS As FontStyle = FontStyle.Regular
-            If arr(6) = 1 Then FS = FS Or FontStyle.Bold
-            If arr(7) = 1 Then FS = FS Or FontStyle.Italic
-            If arr(8) = 1 Then FS = FS Or FontStyle.Underline
-            If arr(9) = 1 Then FS = FS Or FontStyle.Strikeout
-            b.ForeColor = ColorTranslator.FromHtml(arr(0))
-            b.Font = New Font(New FontFamily(arr(1)), CSng(arr(2)), FS, CInt(arr(3)), CByte(arr(4)), CBool(arr(5)))
-        Catch ex As Exception
-        End Try
-    End Sub
-
     ' Fills SR1 to SR5 from shuru rows 1 to 5, from the columns their handlers save to. A null
     ' shows what the handler keeps for an empty box: the row number in SRnb, blank or unticked
     ' elsewhere; a null font leaves the button's own.
@@ -104,19 +88,18 @@ Partial Public Class Forma2
         cn.Open()
         Dim rd As OleDb.OleDbDataReader = New OleDb.OleDbCommand("select * from shuru where Q0>=1 and Q0<=5", cn).ExecuteReader
         While rd.Read
-            Dim i As Integer = rd("Q0")
-            Dim SR = Function(s As String) Controls.Find("SR" & i & s, True)(0)
-            CType(SR(""), CheckBox).Checked = (rd("Q11").ToString = "0")
-            SR("a").Text = rd("Q1").ToString
-            SR("b").Text = If(IsDBNull(rd("Q9")), i, rd("Q9"))
-            SR("c").Text = rd("Q8").ToString
-            ZiTiShow(SR("d"), rd("Q2").ToString)
-            ZiTiShow(SR("e"), rd("Q3").ToString)
-            SR("f").Text = rd("Q4").ToString
-            SR("g").Text = rd("Q5").ToString
-            SR("h").Text = rd("Q6").ToString
-            SR("i").Text = rd("Q7").ToString
-            SR("j").Text = rd("Q12").ToString
+            Dim i As String = "SR" & rd("Q0")
+            CType(TabPage2.Controls(i), CheckBox).Checked = (rd("Q11").ToString = "0")
+            TabPage2.Controls(i & "a").Text = rd("Q1").ToString
+            TabPage2.Controls(i & "b").Text = If(IsDBNull(rd("Q9")), rd("Q0"), rd("Q9"))
+            TabPage2.Controls(i & "c").Text = rd("Q8").ToString
+            Form2.ShuruZiTi(TabPage2.Controls(i & "d"), rd("Q2").ToString)
+            Form2.ShuruZiTi(TabPage2.Controls(i & "e"), rd("Q3").ToString)
+            TabPage2.Controls(i & "f").Text = rd("Q4").ToString
+            TabPage2.Controls(i & "g").Text = rd("Q5").ToString
+            TabPage2.Controls(i & "h").Text = rd("Q6").ToString
+            TabPage2.Controls(i & "i").Text = rd("Q7").ToString
+            TabPage2.Controls(i & "j").Text = rd("Q12").ToString
         End While
         rd.Close()
         cn.Close()
@@ -336,21 +319,9 @@ Partial Public Class Forma2
     ' shrunk into images/.
     Private Sub JX11_click(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            OpenFileDialog1.FileName = ""
-            OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
-            OpenFileDialog1.ShowDialog()
-            Dim lpath As String = Application.StartupPath
-            Dim LPMC As String = OpenFileDialog1.FileName
+            Dim LPMC As String = XuanTu()
             If LPMC = "" Then Exit Sub
-            If Strings.Left(LPMC, Len(lpath)) = lpath Then
-                LPMC = Mid(LPMC, Len(lpath) + 2)
-            Else
-                Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
-                Pzz.Save(lpath & "/images/" & IO.Path.GetFileName(OpenFileDialog1.FileName))
-                Pzz = Nothing
-                LPMC = "images/" & IO.Path.GetFileName(OpenFileDialog1.FileName)
-            End If
-            Dim bmp As Image = Image.FromFile(lpath & "/" & LPMC)
+            Dim bmp As Image = Image.FromFile(Application.StartupPath & "/" & LPMC)
             sender.BackgroundImage = New Bitmap(bmp)
             bmp.Dispose()
             JXSave(sender, "q11", LPMC)
@@ -380,7 +351,8 @@ Partial Public Class Forma2
         OleCn.ConnectionString = DB_CnStr()
         OleCn.Open()
         Dim OleDS As New DataSet
-        Call New OleDb.OleDbDataAdapter(New OleDb.OleDbCommand("select Q0,Q1 from jiangxiang order by Q0 asc", OleCn)).Fill(OleDS, "shuju")
+        Dim OleDA As New OleDb.OleDbDataAdapter(New OleDb.OleDbCommand("select Q0,Q1 from jiangxiang order by Q0 asc", OleCn))
+        OleDA.Fill(OleDS, "shuju")
         Dim OleDT As DataTable = OleDS.Tables(0)
         Dim OleDR As DataRow = OleDT.NewRow
         OleDR("Q0") = "0"
