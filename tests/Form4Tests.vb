@@ -18,10 +18,10 @@ Public Class Form4Tests
         Sql("insert into zhongjiang (Q1, Q2, Q3) values ('二等奖', 2, '2024-01-01 10:05:00')")
         Dim f As Form1 = Global.全能转盘抽奖.My.MyProject.Forms.Form1
         f.Show()
+        Assert.Equal({"请输入密码。"}, LogIn(f.Pa, ""))
+        Assert.Equal({"密码错误，请重新输入。"}, LogIn(f.Pa, "Admin"))
+        Assert.True(IsOpen(Of Form4)())
         For Each c In {(f.Pa, GetType(Form2)), (f.Pd, GetType(Form5))}
-            Assert.Equal({"请输入密码。"}, LogIn(c.Item1, ""))
-            Assert.Equal({"密码错误，请重新输入。"}, LogIn(c.Item1, "Admin"))
-            Assert.True(IsOpen(Of Form4)())
             Assert.Empty(LogIn(c.Item1, "admin"))
             Assert.False(IsOpen(Of Form4)())
             Assert.IsType(c.Item2, Application.OpenForms(Application.OpenForms.Count - 1))

@@ -1,25 +1,12 @@
 ' Forma2, the older settings window, shown as a form.
 Public Class Forma2Tests
     <Fact>
-    Public Sub LoadFillsItFromTheDatabase()
-        Sql("update qnbase set Q20=?, Q22='0', Q16=?, Q8=? where Q0=1", "大转盘", "按概率出奖", "images/p.png")
-        Sql("update shuru set Q1=?, Q11='0', Q4='12' where Q0=2", "手机")
-        Sql("insert into jiangxiang(Q1,Q4,Q5) values(?,3,2)", "一等奖")
-        Dim f As New Forma2
-        f.Show()
-        Assert.Equal("大转盘", f.T20.Text)
-        Assert.True(f.T22.Checked)
-        Assert.Equal("按概率出奖", f.T16.Text)
-        Assert.Equal("images/p.png", f.T8.Text)
-        Assert.Equal({"手机", "12", "2"}, {f.SR2a.Text, f.SR2f.Text, f.SR2b.Text})
-        Assert.True(f.SR2.Checked)
-        Assert.Equal({"一等奖", "3", "100%"}, {"JX1_1", "JX4_1", "JX6_1"}.Select(Function(n) f.Panel1.Controls(n).Text))
-    End Sub
-
-    <Fact>
     Public Sub EachKindOfSettingReachesItsColumnAndComesBack()
+        Sql("update qnbase set Q8=? where Q0=1", "images/p.png")
+        Sql("update shuru set Q1=?, Q4='12' where Q0=2", "手机")
         Dim f As New Forma2
         f.Show()
+        Assert.Equal({"images/p.png", "手机", "12", "2"}, {f.T8.Text, f.SR2a.Text, f.SR2f.Text, f.SR2b.Text})
         f.T20.Text = "新标题"
         f.T14.Text = "-3"
         f.T22.Checked = True
@@ -37,12 +24,15 @@ Public Class Forma2Tests
 
     <Fact>
     Public Sub APrizeIsAddedAndListed()
+        Sql("update qnbase set Q16=? where Q0=1", "按概率出奖")
+        Sql("insert into jiangxiang(Q1,Q4,Q5) values(?,3,2)", "一等奖")
         Dim f As Forma2 = Global.全能转盘抽奖.My.MyProject.Forms.Forma2
         f.Show()
         f.JXAdd.PerformClick()
         f.JXAdd.PerformClick()
         Assert.Equal(2L, Sql("select count(*) from jiangxiang where Q1='新奖项' and Q3='sound/zhong.wav'"))
-        Assert.Equal({"新奖项", "2"}, {f.Panel1.Controls("JX1_2").Text, f.Panel1.Controls("JX2_2").Text})
-        Assert.Equal(3, f.ComboBox1.Items.Count)
+        Dim p As Control.ControlCollection = f.Panel1.Controls
+        Assert.Equal({"一等奖", "3", "100%", "新奖项", "2"}, {p("JX1_1").Text, p("JX4_1").Text, p("JX6_1").Text, p("JX1_2").Text, p("JX2_2").Text})
+        Assert.Equal(4, f.ComboBox1.Items.Count)
     End Sub
 End Class

@@ -19,7 +19,7 @@ Public Module Kit
             cn.Open()
             Using cmd As New SqliteCommand(text, cn)
                 For Each v In values
-                    cmd.Parameters.Add(New SqliteParameter With {.Value = v})
+                    cmd.Parameters.AddWithValue(Nothing, v)
                 Next
                 Return cmd.ExecuteScalar()
             End Using
@@ -54,7 +54,8 @@ Public Module Kit
     ' Runs an action and answers each message box it shows with reply; gives back their texts.
     Public Function Answer(ByVal action As Action, Optional ByVal reply As DialogResult = DialogResult.OK) As List(Of String)
         Dim texts As New List(Of String)
-        Dim t As New Timer With {.Interval = 50}
+        Dim t As New Timer
+        t.Interval = 50
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                    If f.GetType().Name = "MessageBoxForm" Then
