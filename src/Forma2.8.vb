@@ -149,24 +149,39 @@ Partial Public Class Forma2
             xeli += 1
             Dim id As String = reader("Q0")
 
-            Dim txt1 As New TextBox With {.Name = "JX1_" & id, .Text = reader("Q1").ToString, .Width = 120, .Location = New Point(15, 30 * xeli)}
+            Dim txt1 As New TextBox
+            txt1.Name = "JX1_" & id
+            txt1.Text = reader("Q1").ToString
+            txt1.SetBounds(15, 30 * xeli, 120, 20)
             AddHandler txt1.TextChanged, AddressOf JX1_TextChanged
             AddHandler txt1.KeyUp, AddressOf JX1_KeyUp
 
             ' The place is renumbered 1..n in the Q8, Q0 order and saved back.
-            Dim txt2 As New TextBox With {.Name = "JX2_" & id, .Text = xeli, .Width = 40, .Location = New Point(150, 30 * xeli)}
+            Dim txt2 As New TextBox
+            txt2.Name = "JX2_" & id
+            txt2.Text = xeli
+            txt2.SetBounds(150, 30 * xeli, 40, 20)
             JiangXiangSX(id, xeli)
             AddHandler txt2.LostFocus, AddressOf JX2_LostFocus
             AddHandler txt2.GotFocus, AddressOf JX2_GotFocus
 
-            Dim btn1 As New Button With {.Name = "JX3_" & id, .Text = "声", .Width = 25, .Height = 25, .Location = New Point(205, 30 * xeli)}
+            Dim btn1 As New Button
+            btn1.Name = "JX3_" & id
+            btn1.Text = "声"
+            btn1.SetBounds(205, 30 * xeli, 25, 25)
             ToolTip1.SetToolTip(btn1, reader("Q3").ToString)
             AddHandler btn1.Click, AddressOf JX3_click
 
-            Dim txt4 As New TextBox With {.Name = "JX4_" & id, .Text = If(IsDBNull(reader("Q4")), 0, reader("Q4")), .Width = 40, .Location = New Point(245, 30 * xeli)}
+            Dim txt4 As New TextBox
+            txt4.Name = "JX4_" & id
+            txt4.Text = If(IsDBNull(reader("Q4")), 0, reader("Q4"))
+            txt4.SetBounds(245, 30 * xeli, 40, 20)
             AddHandler txt4.TextChanged, AddressOf JX4_TextChanged
 
-            Dim txt5 As New TextBox With {.Name = "JX5_" & id, .Text = If(IsDBNull(reader("Q5")), 0, reader("Q5")), .Width = 40, .Location = New Point(355, 30 * xeli)}
+            Dim txt5 As New TextBox
+            txt5.Name = "JX5_" & id
+            txt5.Text = If(IsDBNull(reader("Q5")), 0, reader("Q5"))
+            txt5.SetBounds(355, 30 * xeli, 40, 20)
             ' By probability the count is edited; otherwise the stock is, and the count follows it.
             If T16.Text = "按概率出奖" Then
                 txt4.BackColor = Color.PaleTurquoise
@@ -177,11 +192,19 @@ Partial Public Class Forma2
             End If
             AddHandler txt5.TextChanged, AddressOf JX5_TextChanged
 
-            Dim txt6 As New TextBox With {.Name = "JX6_" & id, .Enabled = False, .Width = 42, .Location = New Point(298, 30 * xeli)}
+            Dim txt6 As New TextBox
+            txt6.Name = "JX6_" & id
+            txt6.Enabled = False
+            txt6.SetBounds(298, 30 * xeli, 42, 20)
             txt6.Text = If(RS > 0, Math.Round(CInt(txt4.Text) / RS * 100, 2) & "%", "0%")
             AddHandler txt6.TextChanged, AddressOf JX6_TextChanged
 
-            Dim pic As New Panel With {.Name = "JX11_" & id, .BackColor = Color.Transparent, .BackgroundImageLayout = ImageLayout.Stretch, .Width = 25, .Height = 25, .BorderStyle = BorderStyle.Fixed3D, .Location = New Point(455, 30 * xeli)}
+            Dim pic As New Panel
+            pic.Name = "JX11_" & id
+            pic.BackColor = Color.Transparent
+            pic.BackgroundImageLayout = ImageLayout.Stretch
+            pic.BorderStyle = BorderStyle.Fixed3D
+            pic.SetBounds(455, 30 * xeli, 25, 25)
             ' A copy, so the file is not held open; no picture or a missing file leaves it blank.
             Try
                 Dim bmpj As Image = Image.FromFile(Application.StartupPath & "/" & reader("Q11"))
@@ -191,10 +214,16 @@ Partial Public Class Forma2
             End Try
             AddHandler pic.Click, AddressOf JX11_click
 
-            Dim txt10 As New TextBox With {.Name = "JX10_" & id, .Text = If(IsDBNull(reader("Q10")), "0", reader("Q10")), .Width = 40, .Location = New Point(505, 30 * xeli)}
+            Dim txt10 As New TextBox
+            txt10.Name = "JX10_" & id
+            txt10.Text = If(IsDBNull(reader("Q10")), "0", reader("Q10"))
+            txt10.SetBounds(505, 30 * xeli, 40, 20)
             AddHandler txt10.TextChanged, AddressOf JX10_TextChanged
 
-            Dim btndel As New Button With {.Name = "JXDel_" & id, .Text = "删", .Width = 25, .Height = 25, .Location = New Point(560, 30 * xeli)}
+            Dim btndel As New Button
+            btndel.Name = "JXDel_" & id
+            btndel.Text = "删"
+            btndel.SetBounds(560, 30 * xeli, 25, 25)
             AddHandler btndel.Click, AddressOf JXDel_click
 
             Panel1.Controls.AddRange(New Control() {txt1, txt2, btn1, txt4, txt5, txt6, txt10, pic, btndel})
