@@ -4,15 +4,14 @@
 Partial Public Class Forma2
     Inherits System.Windows.Forms.Form
 
-    ' False while ShowJX builds the prize rows, so their handlers and the settings handlers save
-    ' nothing until the form is filled.
+    ' False while ShowJX builds the prize rows, so their handlers save nothing then. ShowJX sets it
+    ' True at its end, so while the load goes on (shuru, the settings read) the handlers save.
     Private isFirstPostBack As Boolean = False
     Dim JX2Str As String = ""
     Dim ShowJXGLbool As Boolean = False
 
     Function DB_CnStr() As String
-        Dim CnStr As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "/images/sys/db.mdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
-        Return CnStr
+        Return Form1.DB_CnStr()
     End Function
 
     ' Shrinks so the longer side is at most Int_SmallSize (GetMinPic1: Int_SmallSize1).
@@ -80,21 +79,6 @@ Partial Public Class Forma2
         Return TmpStr
     End Function
 
-    ' Puts a font saved by ZiTiStr back on b; an empty or unreadable value leaves b as it is.
-    Sub ZiTiShow(ByVal b As Control, ByVal s As String)
-        Try
-            Dim arr() As String = Split(s, ",")
-            Dim FS As FontStyle = FontStyle.Regular
-            If arr(6) = 1 Then FS = FS Or FontStyle.Bold
-            If arr(7) = 1 Then FS = FS Or FontStyle.Italic
-            If arr(8) = 1 Then FS = FS Or FontStyle.Underline
-            If arr(9) = 1 Then FS = FS Or FontStyle.Strikeout
-            b.ForeColor = ColorTranslator.FromHtml(arr(0))
-            b.Font = New Font(New FontFamily(arr(1)), CSng(arr(2)), FS, CInt(arr(3)), CByte(arr(4)), CBool(arr(5)))
-        Catch ex As Exception
-        End Try
-    End Sub
-
     ' Fills SR1 to SR5 from shuru rows 1 to 5, from the columns their handlers save to. A null
     ' shows what the handler keeps for an empty box: the row number in SRnb, blank or unticked
     ' elsewhere; a null font leaves the button's own.
@@ -104,19 +88,18 @@ Partial Public Class Forma2
         cn.Open()
         Dim rd As OleDb.OleDbDataReader = New OleDb.OleDbCommand("select * from shuru where Q0>=1 and Q0<=5", cn).ExecuteReader
         While rd.Read
-            Dim i As Integer = rd("Q0")
-            Dim SR = Function(s As String) Controls.Find("SR" & i & s, True)(0)
-            CType(SR(""), CheckBox).Checked = (rd("Q11").ToString = "0")
-            SR("a").Text = rd("Q1").ToString
-            SR("b").Text = If(IsDBNull(rd("Q9")), i, rd("Q9"))
-            SR("c").Text = rd("Q8").ToString
-            ZiTiShow(SR("d"), rd("Q2").ToString)
-            ZiTiShow(SR("e"), rd("Q3").ToString)
-            SR("f").Text = rd("Q4").ToString
-            SR("g").Text = rd("Q5").ToString
-            SR("h").Text = rd("Q6").ToString
-            SR("i").Text = rd("Q7").ToString
-            SR("j").Text = rd("Q12").ToString
+            Dim i As String = "SR" & rd("Q0")
+            CType(TabPage2.Controls(i), CheckBox).Checked = (rd("Q11").ToString = "0")
+            TabPage2.Controls(i & "a").Text = rd("Q1").ToString
+            TabPage2.Controls(i & "b").Text = If(IsDBNull(rd("Q9")), rd("Q0"), rd("Q9"))
+            TabPage2.Controls(i & "c").Text = rd("Q8").ToString
+            Form2.ShuruZiTi(TabPage2.Controls(i & "d"), rd("Q2").ToString)
+            Form2.ShuruZiTi(TabPage2.Controls(i & "e"), rd("Q3").ToString)
+            TabPage2.Controls(i & "f").Text = rd("Q4").ToString
+            TabPage2.Controls(i & "g").Text = rd("Q5").ToString
+            TabPage2.Controls(i & "h").Text = rd("Q6").ToString
+            TabPage2.Controls(i & "i").Text = rd("Q7").ToString
+            TabPage2.Controls(i & "j").Text = rd("Q12").ToString
         End While
         rd.Close()
         cn.Close()
@@ -166,24 +149,39 @@ Partial Public Class Forma2
             xeli += 1
             Dim id As String = reader("Q0")
 
-            Dim txt1 As New TextBox With {.Name = "JX1_" & id, .Text = reader("Q1").ToString, .Width = 120, .Location = New Point(15, 30 * xeli)}
+            Dim txt1 As New TextBox
+            txt1.Name = "JX1_" & id
+            txt1.Text = reader("Q1").ToString
+            txt1.SetBounds(15, 30 * xeli, 120, 20)
             AddHandler txt1.TextChanged, AddressOf JX1_TextChanged
             AddHandler txt1.KeyUp, AddressOf JX1_KeyUp
 
             ' The place is renumbered 1..n in the Q8, Q0 order and saved back.
-            Dim txt2 As New TextBox With {.Name = "JX2_" & id, .Text = xeli, .Width = 40, .Location = New Point(150, 30 * xeli)}
+            Dim txt2 As New TextBox
+            txt2.Name = "JX2_" & id
+            txt2.Text = xeli
+            txt2.SetBounds(150, 30 * xeli, 40, 20)
             JiangXiangSX(id, xeli)
             AddHandler txt2.LostFocus, AddressOf JX2_LostFocus
             AddHandler txt2.GotFocus, AddressOf JX2_GotFocus
 
-            Dim btn1 As New Button With {.Name = "JX3_" & id, .Text = "声", .Width = 25, .Height = 25, .Location = New Point(205, 30 * xeli)}
+            Dim btn1 As New Button
+            btn1.Name = "JX3_" & id
+            btn1.Text = "声"
+            btn1.SetBounds(205, 30 * xeli, 25, 25)
             ToolTip1.SetToolTip(btn1, reader("Q3").ToString)
             AddHandler btn1.Click, AddressOf JX3_click
 
-            Dim txt4 As New TextBox With {.Name = "JX4_" & id, .Text = If(IsDBNull(reader("Q4")), 0, reader("Q4")), .Width = 40, .Location = New Point(245, 30 * xeli)}
+            Dim txt4 As New TextBox
+            txt4.Name = "JX4_" & id
+            txt4.Text = If(IsDBNull(reader("Q4")), 0, reader("Q4"))
+            txt4.SetBounds(245, 30 * xeli, 40, 20)
             AddHandler txt4.TextChanged, AddressOf JX4_TextChanged
 
-            Dim txt5 As New TextBox With {.Name = "JX5_" & id, .Text = If(IsDBNull(reader("Q5")), 0, reader("Q5")), .Width = 40, .Location = New Point(355, 30 * xeli)}
+            Dim txt5 As New TextBox
+            txt5.Name = "JX5_" & id
+            txt5.Text = If(IsDBNull(reader("Q5")), 0, reader("Q5"))
+            txt5.SetBounds(355, 30 * xeli, 40, 20)
             ' By probability the count is edited; otherwise the stock is, and the count follows it.
             If T16.Text = "按概率出奖" Then
                 txt4.BackColor = Color.PaleTurquoise
@@ -194,11 +192,19 @@ Partial Public Class Forma2
             End If
             AddHandler txt5.TextChanged, AddressOf JX5_TextChanged
 
-            Dim txt6 As New TextBox With {.Name = "JX6_" & id, .Enabled = False, .Width = 42, .Location = New Point(298, 30 * xeli)}
+            Dim txt6 As New TextBox
+            txt6.Name = "JX6_" & id
+            txt6.Enabled = False
+            txt6.SetBounds(298, 30 * xeli, 42, 20)
             txt6.Text = If(RS > 0, Math.Round(CInt(txt4.Text) / RS * 100, 2) & "%", "0%")
             AddHandler txt6.TextChanged, AddressOf JX6_TextChanged
 
-            Dim pic As New Panel With {.Name = "JX11_" & id, .BackColor = Color.Transparent, .BackgroundImageLayout = ImageLayout.Stretch, .Width = 25, .Height = 25, .BorderStyle = BorderStyle.Fixed3D, .Location = New Point(455, 30 * xeli)}
+            Dim pic As New Panel
+            pic.Name = "JX11_" & id
+            pic.BackColor = Color.Transparent
+            pic.BackgroundImageLayout = ImageLayout.Stretch
+            pic.BorderStyle = BorderStyle.Fixed3D
+            pic.SetBounds(455, 30 * xeli, 25, 25)
             ' A copy, so the file is not held open; no picture or a missing file leaves it blank.
             Try
                 Dim bmpj As Image = Image.FromFile(Application.StartupPath & "/" & reader("Q11"))
@@ -208,10 +214,16 @@ Partial Public Class Forma2
             End Try
             AddHandler pic.Click, AddressOf JX11_click
 
-            Dim txt10 As New TextBox With {.Name = "JX10_" & id, .Text = If(IsDBNull(reader("Q10")), "0", reader("Q10")), .Width = 40, .Location = New Point(505, 30 * xeli)}
+            Dim txt10 As New TextBox
+            txt10.Name = "JX10_" & id
+            txt10.Text = If(IsDBNull(reader("Q10")), "0", reader("Q10"))
+            txt10.SetBounds(505, 30 * xeli, 40, 20)
             AddHandler txt10.TextChanged, AddressOf JX10_TextChanged
 
-            Dim btndel As New Button With {.Name = "JXDel_" & id, .Text = "删", .Width = 25, .Height = 25, .Location = New Point(560, 30 * xeli)}
+            Dim btndel As New Button
+            btndel.Name = "JXDel_" & id
+            btndel.Text = "删"
+            btndel.SetBounds(560, 30 * xeli, 25, 25)
             AddHandler btndel.Click, AddressOf JXDel_click
 
             Panel1.Controls.AddRange(New Control() {txt1, txt2, btn1, txt4, txt5, txt6, txt10, pic, btndel})
@@ -336,21 +348,9 @@ Partial Public Class Forma2
     ' shrunk into images/.
     Private Sub JX11_click(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            OpenFileDialog1.FileName = ""
-            OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
-            OpenFileDialog1.ShowDialog()
-            Dim lpath As String = Application.StartupPath
-            Dim LPMC As String = OpenFileDialog1.FileName
+            Dim LPMC As String = XuanTu()
             If LPMC = "" Then Exit Sub
-            If Strings.Left(LPMC, Len(lpath)) = lpath Then
-                LPMC = Mid(LPMC, Len(lpath) + 2)
-            Else
-                Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
-                Pzz.Save(lpath & "/images/" & IO.Path.GetFileName(OpenFileDialog1.FileName))
-                Pzz = Nothing
-                LPMC = "images/" & IO.Path.GetFileName(OpenFileDialog1.FileName)
-            End If
-            Dim bmp As Image = Image.FromFile(lpath & "/" & LPMC)
+            Dim bmp As Image = Image.FromFile(Application.StartupPath & "/" & LPMC)
             sender.BackgroundImage = New Bitmap(bmp)
             bmp.Dispose()
             JXSave(sender, "q11", LPMC)
@@ -380,7 +380,8 @@ Partial Public Class Forma2
         OleCn.ConnectionString = DB_CnStr()
         OleCn.Open()
         Dim OleDS As New DataSet
-        Call New OleDb.OleDbDataAdapter(New OleDb.OleDbCommand("select Q0,Q1 from jiangxiang order by Q0 asc", OleCn)).Fill(OleDS, "shuju")
+        Dim OleDA As New OleDb.OleDbDataAdapter(New OleDb.OleDbCommand("select Q0,Q1 from jiangxiang order by Q0 asc", OleCn))
+        OleDA.Fill(OleDS, "shuju")
         Dim OleDT As DataTable = OleDS.Tables(0)
         Dim OleDR As DataRow = OleDT.NewRow
         OleDR("Q0") = "0"
