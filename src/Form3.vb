@@ -199,7 +199,12 @@ Public Class Form3
         End If
         cn.Close()
         BoFang(r("Q3").ToString, False)
-        If Q("Q34", "1") = "0" Then MsgBox("恭喜您抽中了：" & r("Q1").ToString)
+        If Q("Q34", "1") = "0" Then
+            Using w As New Form6(Me, r)
+                w.ShowDialog(Me)
+            End Using
+            Activate()
+        End If
     End Sub
 
     ' As Form2.PlayFile; a sound that fails to play stops nothing.

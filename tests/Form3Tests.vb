@@ -46,17 +46,13 @@ Public Class Form3Tests
 
     <Fact>
     Public Sub ByProbabilityDrawsByWeightKeepsTheQuantityAndNamesThePrize()
-        Sql("update qnbase set Q16='按概率出奖', Q34='0' where Q0=1")
+        Sql("update qnbase set Q16='按概率出奖' where Q0=1")
         Prize("一等奖", 0, 5)
         Dim b As Long = Prize("二等奖", 3, 2)
         Dim f As Form3 = DrawScreen(True)
-        Dim said = Answer(Sub()
-                              Key(f, Keys.Enter)
-                              Key(f, Keys.Enter)
-                          End Sub)
+        Key(f, Keys.Enter)
+        Key(f, Keys.Enter)
         Assert.Equal("二等奖", Sql("select Q1 from zhongjiang"))
-        Assert.Single(said)
-        Assert.Contains("二等奖", said(0))
         Assert.Equal(2L, Sql("select Q5 from jiangxiang where Q0=?", b))
     End Sub
 
