@@ -203,7 +203,7 @@ Public Class Form3
             Using w As New Form6(Me, r)
                 w.ShowDialog(Me)
             End Using
-            Activate()
+            Focus()
         End If
     End Sub
 

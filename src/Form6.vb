@@ -94,6 +94,9 @@ Public Class Form6
     Sub AnNiu(ByVal b As Button, ByVal n As Integer, ByVal wz As String, ByVal p As Point)
         If Q("Q" & n, "1") <> "0" Then Exit Sub
         b.Text = wz
+        ' Not focused on opening: under Mono a focused button clicks on the release of the Space
+        ' that drew the prize.
+        b.TabStop = False
         b.Size = New Size(80, 30)
         Try
             b.BackgroundImage = f3.TuPian(Q("Q" & n + 1, ""))
@@ -105,10 +108,6 @@ Public Class Form6
         b.Size = New Size(Val(Q("Q" & n + 2, b.Width)), Val(Q("Q" & n + 3, b.Height)))
         b.Location = New Point(Val(Q("Q" & n + 5, p.X)), Val(Q("Q" & n + 4, p.Y)))
         Controls.Add(b)
-    End Sub
-
-    Private Sub Form6_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
-        Activate()
     End Sub
 
     Private Sub Form6_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown

@@ -32,5 +32,6 @@ Public Class Form6Tests
         Assert.Contains("一等奖", JianDao)
         Assert.InRange((Now - KaiShi).TotalSeconds, 1, 5)
         Assert.Empty(Application.OpenForms.OfType(Of Form6)())
+        Assert.True(f.ContainsFocus)
     End Sub
 End Class
