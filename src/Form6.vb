@@ -64,8 +64,8 @@ Public Class Form6
             PTu.Size = New Size(Val(Q("Q99", PTu.Image.Width)), Val(Q("Q100", PTu.Image.Height)))
             FangZhi(PTu, Q("Q101", ""), Q("Q102", ""))
         End If
-        AnNiu(BQueDing, 76, "确定", New Point((ClientSize.Width - 80) \ 2, ClientSize.Height - 50))
-        AnNiu(BGuanBi, 82, "关闭", New Point(ClientSize.Width - 90, 10))
+        AnNiu(BQueDing, 76, "确定")
+        AnNiu(BGuanBi, 82, "关闭")
         If Q("Q36", "1") = "0" Then
             ZiDong.Interval = Math.Max(Val(Q("Q37", "5")) * 1000, 1)
             ZiDong.Start()
@@ -90,8 +90,9 @@ Public Class Form6
     End Sub
 
     ' 确定 (Q76 on) or 关闭 (Q82 on): the next columns hold its picture, 宽, 高, 上距 and 左距; without
-    ' a picture it shows its text, without a size the picture's (or 80 x 30), without a place p.
-    Sub AnNiu(ByVal b As Button, ByVal n As Integer, ByVal wz As String, ByVal p As Point)
+    ' a picture it shows its text, without a size the picture's (or 80 x 30), without a place 确定
+    ' sits at the bottom centre and 关闭 at the top right.
+    Sub AnNiu(ByVal b As Button, ByVal n As Integer, ByVal wz As String)
         If Q("Q" & n, "1") <> "0" Then Exit Sub
         b.Text = wz
         ' Not focused on opening: under Mono a focused button clicks on the release of the Space
@@ -106,6 +107,7 @@ Public Class Form6
         Catch ex As Exception
         End Try
         b.Size = New Size(Val(Q("Q" & n + 2, b.Width)), Val(Q("Q" & n + 3, b.Height)))
+        Dim p As Point = If(n = 76, New Point((ClientSize.Width - b.Width) \ 2, ClientSize.Height - b.Height - 20), New Point(ClientSize.Width - b.Width - 10, 10))
         b.Location = New Point(Val(Q("Q" & n + 5, p.X)), Val(Q("Q" & n + 4, p.Y)))
         Controls.Add(b)
     End Sub
