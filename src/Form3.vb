@@ -261,7 +261,12 @@ Public Class Form3
         End If
         cn.Close()
         BoFang(r("Q3").ToString, False)
-        If Q("Q34", "1") = "0" Then MsgBox("恭喜您抽中了：" & r("Q1").ToString)
+        If Q("Q34", "1") = "0" Then
+            Using w As New Form6(Me, r)
+                w.ShowDialog(Me)
+            End Using
+            Focus()
+        End If
         If SongZhong Then SongShu -= 1 Else SongShu = Val(r("Q10").ToString)
         If SongShu > 0 Then SongZhong = True : QiDong()
     End Sub
