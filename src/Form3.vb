@@ -15,6 +15,9 @@ Public Class Form3
     Dim ZhongJian As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
     Dim ZiTi As New Font("宋体", 16)
     Dim KuangBi As New Pen(Color.Red, 6)
+    Dim ShengYu As Integer '剩余抽奖次数
+    Dim TiJiao() As String = {"", "", "", "", ""} '提交的数据, shuru 1-5
+    Dim CiShu As New Label
 
     ' A qnbase setting, or def where Form2_Load would show its default (null or empty).
     Function Q(ByVal name As String, ByVal def As String) As String
@@ -73,6 +76,16 @@ Public Class Form3
         If KuanDu <= 0 Then KuanDu = ClientSize.Width * 0.8 / LieShu - ZuoJianJu
         If GaoDu <= 0 Then GaoDu = ClientSize.Height * 0.7 / HangShu - ShangJianJu
         DuJiangXiang()
+        ' 显示剩余抽奖次数 in its font at its 上距/左距; the default font is Form2_Load's.
+        If Q("Q27", "1") = "0" AndAlso Q("Q63", "1") = "0" Then
+            CiShu.AutoSize = True
+            CiShu.BackColor = Color.Transparent
+            CiShu.Font = New Font("宋体", 42.0!, FontStyle.Bold, GraphicsUnit.Point, CType(134, Byte))
+            Form2.ShuruZiTi(CiShu, Q("Q64", ""))
+            CiShu.Location = New Point(Val(Q("Q66", "")), Val(Q("Q65", "")))
+            CiShu.Text = "剩余抽奖次数：0"
+            Controls.Add(CiShu)
+        End If
     End Sub
 
     Private Sub Form3_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
@@ -151,8 +164,18 @@ Public Class Form3
     End Sub
 
     Sub QiDong()
+        ' 是否需要提交数据才能参与抽奖: with no draws left the player's data first; it gives 每人参加抽奖次数.
+        If Q("Q27", "1") = "0" AndAlso ShengYu <= 0 Then
+            Dim f As New Form9(Me)
+            If f.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            TiJiao = f.ZhiS
+            ShengYu = Val(Q("Q33", "1"))
+            Activate()
+        End If
         DuJiangXiang()
         If TiShi <> "" Then Exit Sub
+        ShengYu -= 1
+        CiShu.Text = "剩余抽奖次数：" & ShengYu
         KaiShi = Now
         JiShi.Interval = Val(Q("Q15", "70"))
         BoFang(Q("Q17", ""), True)
@@ -187,10 +210,13 @@ Public Class Form3
         Invalidate()
         Dim cn As New OleDbConnection(Form1.DB_CnStr())
         cn.Open()
-        Dim cmd As New OleDbCommand("insert into zhongjiang(Q1,Q2,Q3) values(?,?,?)", cn)
+        Dim cmd As New OleDbCommand("insert into zhongjiang(Q1,Q2,Q3,Q4,Q5,Q6,Q7,Q8) values(?,?,?,?,?,?,?,?)", cn)
         cmd.Parameters.AddWithValue("@q1", r("Q1").ToString)
         cmd.Parameters.AddWithValue("@q2", r("Q0"))
         cmd.Parameters.AddWithValue("@q3", Format(Now(), "yyyy-MM-dd HH:mm:ss"))
+        For i As Integer = 0 To 4
+            cmd.Parameters.AddWithValue("@q" & (i + 4), TiJiao(i))
+        Next
         cmd.ExecuteNonQuery()
         If Q("Q16", "") <> "按概率出奖" Then
             cmd = New OleDbCommand("update jiangxiang set [q5]=[q5]-1 where [q0]=?", cn)

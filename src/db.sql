@@ -186,10 +186,16 @@ CREATE TABLE jiangxiang (
   Q11 TEXT
 );
 
--- zhongjiang: the wins drawn on Form3. Q1 prize name, Q2 the prize's jiangxiang.Q0, Q3 time.
+-- zhongjiang: the wins drawn on Form3. Q1 prize name, Q2 the prize's jiangxiang.Q0, Q3 time,
+-- Q4 to Q8 what the player submitted (Form9) in shuru rows 1 to 5.
 CREATE TABLE zhongjiang (
   Q0 INTEGER PRIMARY KEY AUTOINCREMENT,
   Q1 TEXT,
   Q2 INTEGER,
-  Q3 TEXT
+  Q3 TEXT,
+  Q4 TEXT,
+  Q5 TEXT,
+  Q6 TEXT,
+  Q7 TEXT,
+  Q8 TEXT
 );
