@@ -167,10 +167,11 @@ Public Class Form3
         ' 是否需要提交数据才能参与抽奖: with no draws left the player's data first; it gives 每人参加抽奖次数.
         If Q("Q27", "1") = "0" AndAlso ShengYu <= 0 Then
             Dim f As New Form9(Me)
-            If f.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            Dim jg As DialogResult = f.ShowDialog(Me)
+            Focus() ' the keyboard back from the closed window
+            If jg <> DialogResult.OK Then Exit Sub
             TiJiao = f.ZhiS
             ShengYu = Val(Q("Q33", "1"))
-            Activate()
         End If
         DuJiangXiang()
         If TiShi <> "" Then Exit Sub
