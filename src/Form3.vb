@@ -21,6 +21,9 @@ Public Class Form3
     Dim ZhongLe As Boolean '光标停在中奖的格子上
     Friend WithEvents AnNiu As New Label '抽奖按钮
     Friend WithEvents Logo As New Label
+    Dim ShengYu As Integer '剩余抽奖次数
+    Dim TiJiao() As String = {"", "", "", "", ""} '提交的数据, shuru 1-5
+    Dim CiShu As New Label
 
     ' A qnbase setting, or def where Form2_Load would show its default (null or empty).
     Function Q(ByVal name As String, ByVal def As String) As String
@@ -91,6 +94,16 @@ Public Class Form3
         If Q("Q57", "1") = "0" Then TuBiao(AnNiu, Q("Q58", ""), Q("Q59", ""), Q("Q60", ""), Q("Q61", ""), Q("Q62", ""))
         If Q("Q121", "1") = "0" Then TuBiao(Logo, Q("Q122", ""), Q("Q123", ""), Q("Q124", ""), Q("Q125", ""), Q("Q126", "c"))
         DuJiangXiang()
+        ' 显示剩余抽奖次数 in its font at its 上距/左距; the default font is Form2_Load's.
+        If Q("Q27", "1") = "0" AndAlso Q("Q63", "1") = "0" Then
+            CiShu.AutoSize = True
+            CiShu.BackColor = Color.Transparent
+            CiShu.Font = New Font("宋体", 42.0!, FontStyle.Bold, GraphicsUnit.Point, CType(134, Byte))
+            Form2.ShuruZiTi(CiShu, Q("Q64", ""))
+            CiShu.Location = New Point(Val(Q("Q66", "")), Val(Q("Q65", "")))
+            CiShu.Text = "剩余抽奖次数：0"
+            Controls.Add(CiShu)
+        End If
         BoFang(Q("Q108", ""), False)
     End Sub
 
@@ -210,8 +223,20 @@ Public Class Form3
 
     ' Starts a roll; a 送奖 roll at 送奖滚动速度 with 送奖滚动音乐.
     Sub QiDong()
+        ' 是否需要提交数据才能参与抽奖: with no draws left the player's data first; it gives 每人参加抽奖次数.
+        ' A 送奖 roll needs none and takes none.
+        If Q("Q27", "1") = "0" AndAlso ShengYu <= 0 AndAlso Not SongZhong Then
+            Dim f As New Form9(Me)
+            Dim jg As DialogResult = f.ShowDialog(Me)
+            Focus() ' the keyboard back from the closed window
+            If jg <> DialogResult.OK Then Exit Sub
+            TiJiao = f.ZhiS
+            ShengYu = Val(Q("Q33", "1"))
+        End If
         DuJiangXiang()
         If TiShi <> "" Then SongShu = 0 : Exit Sub
+        If Not SongZhong Then ShengYu -= 1
+        CiShu.Text = "剩余抽奖次数：" & ShengYu
         KaiShi = Now
         ZhongLe = False
         JiShi.Interval = Val(If(SongZhong, Q("Q133", "70"), Q("Q15", "70")))
@@ -249,10 +274,13 @@ Public Class Form3
         Invalidate()
         Dim cn As New OleDbConnection(Form1.DB_CnStr())
         cn.Open()
-        Dim cmd As New OleDbCommand("insert into zhongjiang(Q1,Q2,Q3) values(?,?,?)", cn)
+        Dim cmd As New OleDbCommand("insert into zhongjiang(Q1,Q2,Q3,Q4,Q5,Q6,Q7,Q8) values(?,?,?,?,?,?,?,?)", cn)
         cmd.Parameters.AddWithValue("@q1", r("Q1").ToString)
         cmd.Parameters.AddWithValue("@q2", r("Q0"))
         cmd.Parameters.AddWithValue("@q3", Format(Now(), "yyyy-MM-dd HH:mm:ss"))
+        For i As Integer = 0 To 4
+            cmd.Parameters.AddWithValue("@q" & (i + 4), TiJiao(i))
+        Next
         cmd.ExecuteNonQuery()
         If Q("Q16", "") <> "按概率出奖" Then
             cmd = New OleDbCommand("update jiangxiang set [q5]=[q5]-1 where [q0]=?", cn)
