@@ -5,6 +5,7 @@ Public Class Form1Tests
         f.Show()
         Assert.EndsWith("-试用版", f.Label8.Text)
         Assert.Equal(17, f.TKey.Text.Length)
+        Assert.NotNull(f.Pa.BackgroundImage)
     End Sub
 
     <Fact>
