@@ -300,20 +300,25 @@ Public Class Form1
           ";Jet OLEDB:Database Password=" & "YOUR_DB_PASSWORD"
     End Function
 
+    '打开网址: where Process.Start takes no address (Mono), xdg-open opens it.
+    Private Sub DaKai(ByVal url As String)
+        Try : Process.Start(url) : Catch : Process.Start("xdg-open", url) : End Try
+    End Sub
+
     Private Sub LinkLabel2_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
-        Process.Start("https://www.lottery-soft.example/about.htm")
+        DaKai("https://www.lottery-soft.example/about.htm")
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        Process.Start("https://www.lottery-soft.example/show.aspx?id=650")
+        DaKai("https://www.lottery-soft.example/show.aspx?id=650")
     End Sub
 
     Private Sub LinkLabel3_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
-        Process.Start("http://lottery-shop.example/")
+        DaKai("http://lottery-shop.example/")
     End Sub
 
     Private Sub LinkLabel4_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
-        Process.Start("https://www.lottery-soft.example/")
+        DaKai("https://www.lottery-soft.example/")
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
