@@ -65,6 +65,14 @@ Public Class Form1
         End Try
     End Sub
 
+    ' Form1 takes the keyboard as it is shown; the draw screen that ChuShiHua opened takes it
+    ' back after that.
+    Private Sub Form1_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+        For Each f As Form In Application.OpenForms
+            If TypeOf f Is Form3 Then BeginInvoke(New MethodInvoker(AddressOf f.Focus))
+        Next
+    End Sub
+
     '初始化
     Public Sub ChuShiHua()
         Dim MyCnn As OleDbConnection

@@ -20,4 +20,12 @@ Public Class Form1Tests
         Assert.EndsWith("-试用版", f.Label8.Text)
         Assert.True(IsDBNull(Sql("select Q19 from qnbase where Q0=1")))
     End Sub
+
+    <Fact>
+    Public Sub AutoStartOpensTheDrawScreenWithTheKeyboard()
+        Sql("update qnbase set Q22='0' where Q0=1")
+        Global.全能转盘抽奖.My.MyProject.Forms.Form1.Show()
+        Pump()
+        Assert.True(Application.OpenForms.OfType(Of Form3)().Single().ContainsFocus)
+    End Sub
 End Class
