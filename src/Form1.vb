@@ -269,15 +269,13 @@ Public Class Form1
             ' full-version status.
             edit()
             LKey.Visible = False : LCDKey.Visible = False : TKey.Visible = False : TCDKey.Visible = False : BKey.Visible = False : P1.Visible = False : Panel2.Visible = False
-            ' This relative path resolves against the working directory, while the hover images
-            ' use Application.StartupPath.
-            P1.Image = System.Drawing.Image.FromFile("images/sys/good.png")
+            P1.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/images/sys/good.png")
             Label8.Text = Replace(Label8.Text, "-试用版", "") & "-正式版"
             Label10.Text = "您正在使用的是全能水果机抽奖正式版。祝您使用愉快。"
             ZhuCeBool = True
             MsgBox("恭喜您注册成功，请尽情使用吧。")
         Else
-            P1.Image = System.Drawing.Image.FromFile("images/sys/delete.png")
+            P1.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/images/sys/delete.png")
             MsgBox("您输入的序列号有误，请联系我们解决。" & vbCrLf & vbCrLf & LianXi)
         End If
     End Sub

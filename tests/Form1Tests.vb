@@ -14,7 +14,10 @@ Public Class Form1Tests
         f.Show()
         f.Button3.PerformClick()
         f.TCDKey.Text = "00-00-00-00-00-00"
+        ' As when started from another folder.
+        IO.Directory.SetCurrentDirectory(IO.Path.GetTempPath())
         Dim said = Answer(Sub() f.BKey.PerformClick())
+        IO.Directory.SetCurrentDirectory(Application.StartupPath)
         Assert.Single(said)
         Assert.StartsWith("您输入的序列号有误", said(0))
         Assert.EndsWith("-试用版", f.Label8.Text)
