@@ -31,4 +31,26 @@ Public Class Form1Tests
         Pump()
         Assert.True(Application.OpenForms.OfType(Of Form3)().Single().ContainsFocus)
     End Sub
+
+    <Fact>
+    Public Sub TheFifthClickInTheTrialOpensTheRegistration()
+        Dim f As Form1 = Global.全能转盘抽奖.My.MyProject.Forms.Form1
+        f.Show()
+        For Each p As Control In {f.Pa, f.Pb, f.Pc, f.Pd}
+            Click(p)
+        Next
+        Assert.False(f.Panel2.Visible)
+        Click(f.Pc)
+        Assert.True(f.Panel2.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub DragMovesTheWindow()
+        Dim f As Form1 = Global.全能转盘抽奖.My.MyProject.Forms.Form1
+        f.Show()
+        Dim was As Point = f.Location
+        Raise(f, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+        Raise(f, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 30, 25, 0))
+        Assert.Equal(New Point(was.X + 20, was.Y + 15), f.Location)
+    End Sub
 End Class
