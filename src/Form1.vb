@@ -65,6 +65,14 @@ Public Class Form1
         End Try
     End Sub
 
+    ' Form1 takes the keyboard as it is shown; the draw screen that ChuShiHua opened takes it
+    ' back after that.
+    Private Sub Form1_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+        For Each f As Form In Application.OpenForms
+            If TypeOf f Is Form3 Then BeginInvoke(New MethodInvoker(AddressOf f.Focus))
+        Next
+    End Sub
+
     '初始化
     Public Sub ChuShiHua()
         Dim MyCnn As OleDbConnection
@@ -261,15 +269,13 @@ Public Class Form1
             ' full-version status.
             edit()
             LKey.Visible = False : LCDKey.Visible = False : TKey.Visible = False : TCDKey.Visible = False : BKey.Visible = False : P1.Visible = False : Panel2.Visible = False
-            ' This relative path resolves against the working directory, while the hover images
-            ' use Application.StartupPath.
-            P1.Image = System.Drawing.Image.FromFile("images/sys/good.png")
+            P1.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/images/sys/good.png")
             Label8.Text = Replace(Label8.Text, "-试用版", "") & "-正式版"
             Label10.Text = "您正在使用的是全能水果机抽奖正式版。祝您使用愉快。"
             ZhuCeBool = True
             MsgBox("恭喜您注册成功，请尽情使用吧。")
         Else
-            P1.Image = System.Drawing.Image.FromFile("images/sys/delete.png")
+            P1.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/images/sys/delete.png")
             MsgBox("您输入的序列号有误，请联系我们解决。" & vbCrLf & vbCrLf & LianXi)
         End If
     End Sub
@@ -300,20 +306,25 @@ Public Class Form1
           ";Jet OLEDB:Database Password=" & "YOUR_DB_PASSWORD"
     End Function
 
+    '打开网址: where Process.Start takes no address (Mono), xdg-open opens it.
+    Private Sub DaKai(ByVal url As String)
+        Try : Process.Start(url) : Catch : Process.Start("xdg-open", url) : End Try
+    End Sub
+
     Private Sub LinkLabel2_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
-        Process.Start("https://www.lottery-soft.example/about.htm")
+        DaKai("https://www.lottery-soft.example/about.htm")
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        Process.Start("https://www.lottery-soft.example/show.aspx?id=650")
+        DaKai("https://www.lottery-soft.example/show.aspx?id=650")
     End Sub
 
     Private Sub LinkLabel3_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
-        Process.Start("http://lottery-shop.example/")
+        DaKai("http://lottery-shop.example/")
     End Sub
 
     Private Sub LinkLabel4_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
-        Process.Start("https://www.lottery-soft.example/")
+        DaKai("https://www.lottery-soft.example/")
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
