@@ -308,7 +308,11 @@ Public Class Form1
 
     '打开网址: where Process.Start takes no address (Mono), xdg-open opens it.
     Private Sub DaKai(ByVal url As String)
-        Try : Process.Start(url) : Catch : Process.Start("xdg-open", url) : End Try
+        Try
+            Process.Start(url)
+        Catch ex As Exception
+            Process.Start("xdg-open", url)
+        End Try
     End Sub
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked

@@ -21,7 +21,8 @@ Public Class Form5
         Dim ds As New DataSet
         Dim da As New OleDbDataAdapter(New OleDbCommand("select [Q1] as [奖项], [Q3] as [中奖时间], [Q4], [Q5], [Q6], [Q7], [Q8] from zhongjiang order by [Q0] desc", MyCnn))
         da.Fill(ds, "zhongjiang")
-        Call New OleDbDataAdapter(New OleDbCommand("select * from shuru where [q0] between 1 and 5", MyCnn)).Fill(ds, "shuru")
+        da = New OleDbDataAdapter(New OleDbCommand("select * from shuru where [q0] between 1 and 5", MyCnn))
+        da.Fill(ds, "shuru")
         MyCnn.Close()
         ' The data players submitted (Q4 to Q8 for shuru rows 1 to 5): the rows shown, under their labels.
         For Each r As DataRow In ds.Tables("shuru").Rows

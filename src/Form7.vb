@@ -5,6 +5,9 @@ Public Class Form7
     Friend WithEvents TXin As New TextBox
     Friend WithEvents TXin2 As New TextBox
     Friend WithEvents BOk As New Button
+    Dim LJiu As New Label
+    Dim LXin As New Label
+    Dim LXin2 As New Label
 
     Public Sub New()
         Text = "修改密码"
@@ -12,9 +15,12 @@ Public Class Form7
         FormBorderStyle = FormBorderStyle.FixedDialog
         MaximizeBox = False
         StartPosition = FormStartPosition.CenterScreen
-        Controls.Add(New Label With {.Text = "原密码：", .Left = 20, .Top = 18, .Width = 90})
-        Controls.Add(New Label With {.Text = "新密码：", .Left = 20, .Top = 48, .Width = 90})
-        Controls.Add(New Label With {.Text = "确认新密码：", .Left = 20, .Top = 78, .Width = 90})
+        LJiu.SetBounds(20, 18, 90, 20)
+        LXin.SetBounds(20, 48, 90, 20)
+        LXin2.SetBounds(20, 78, 90, 20)
+        LJiu.Text = "原密码："
+        LXin.Text = "新密码："
+        LXin2.Text = "确认新密码："
         TJiu.SetBounds(110, 15, 170, 20)
         TXin.SetBounds(110, 45, 170, 20)
         TXin2.SetBounds(110, 75, 170, 20)
@@ -23,7 +29,7 @@ Public Class Form7
         TXin2.PasswordChar = "*"c
         BOk.SetBounds(110, 110, 80, 26)
         BOk.Text = "确定"
-        Controls.AddRange(New Control() {TJiu, TXin, TXin2, BOk})
+        Controls.AddRange(New Control() {LJiu, LXin, LXin2, TJiu, TXin, TXin2, BOk})
         AcceptButton = BOk
     End Sub
 
