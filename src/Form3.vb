@@ -74,8 +74,7 @@ Public Class Form3
             BackgroundImage = TuPian(Q("Q1", ""))
         Catch ex As Exception
         End Try
-        Dim bj As Integer = Array.IndexOf(New String() {"自适应", "正常", "平铺", "居中", "拉伸"}, Q("Q2", ""))
-        If bj >= 0 Then BackgroundImageLayout = New ImageLayout() {ImageLayout.Zoom, ImageLayout.None, ImageLayout.Tile, ImageLayout.Center, ImageLayout.Stretch}(bj)
+        PaiBu(Me, Q("Q2", ""))
         If Q("Q127", "1") = "0" Then BiaoTi(Q("Q20", ""), Q("Q21", ""), Q("Q23", ""), Q("Q24", ""))
         If Q("Q128", "1") = "0" Then BiaoTi(Q("Q25", ""), Q("Q26", ""), Q("Q28", ""), Q("Q29", ""))
         HangShu = Val(Q("Q129", "4")) : LieShu = Val(Q("Q130", "4"))
@@ -98,13 +97,38 @@ Public Class Form3
         If Q("Q27", "1") = "0" AndAlso Q("Q63", "1") = "0" Then
             CiShu.AutoSize = True
             CiShu.BackColor = Color.Transparent
-            CiShu.Font = New Font("宋体", 42.0!, FontStyle.Bold, GraphicsUnit.Point, CType(134, Byte))
-            Form2.ShuruZiTi(CiShu, Q("Q64", ""))
+            DaZiTi(CiShu, Q("Q64", ""))
             CiShu.Location = New Point(Val(Q("Q66", "")), Val(Q("Q65", "")))
             CiShu.Text = "剩余抽奖次数：0"
             Controls.Add(CiShu)
         End If
         BoFang(Q("Q108", ""), False)
+    End Sub
+
+    ' A window's background laid out as Form2's 背景布局 choice bj says; other values leave it.
+    Sub PaiBu(ByVal w As Form, ByVal bj As String)
+        Dim i As Integer = Array.IndexOf(New String() {"自适应", "正常", "平铺", "居中", "拉伸"}, bj)
+        If i >= 0 Then w.BackgroundImageLayout = New ImageLayout() {ImageLayout.Zoom, ImageLayout.None, ImageLayout.Tile, ImageLayout.Center, ImageLayout.Stretch}(i)
+    End Sub
+
+    ' A window this screen opens (Form6, Form9): with 全屏运行 (column qp) ticked its whole screen,
+    ' else kd x gd at the columns sj (上距) and zj (左距) on it, centred where they are empty.
+    Sub ChuangKou(ByVal w As Form, ByVal qp As String, ByVal kd As String, ByVal gd As String, ByVal sj As String, ByVal zj As String)
+        Dim pm As Rectangle = Screen.FromControl(Me).Bounds
+        If Q(qp, "1") = "0" Then
+            w.FormBorderStyle = FormBorderStyle.None
+            w.Bounds = pm
+        Else
+            w.Size = New Size(Val(kd), Val(gd))
+            w.Location = New Point(pm.X + Val(Q(zj, (pm.Width - w.Width) \ 2)), pm.Y + Val(Q(sj, (pm.Height - w.Height) \ 2)))
+        End If
+    End Sub
+
+    ' A text in the font string that Form2's font buttons write, Form2_Load's default where it is
+    ' empty or bad.
+    Sub DaZiTi(ByVal c As Control, ByVal zt As String)
+        c.Font = New Font("宋体", 42.0!, FontStyle.Bold, GraphicsUnit.Point, CType(134, Byte))
+        Form2.ShuruZiTi(c, zt)
     End Sub
 
     Private Sub Form3_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
@@ -150,8 +174,7 @@ Public Class Form3
         l.AutoSize = True
         l.BackColor = Color.Transparent
         l.ForeColor = Color.Black
-        l.Font = New Font("宋体", 42.0!, FontStyle.Bold, GraphicsUnit.Point, CType(134, Byte))
-        Form2.ShuruZiTi(l, zt)
+        DaZiTi(l, zt)
         Controls.Add(l)
         ' Without a position the title is centred, below the one before it.
         l.Location = New Point(If(zj = "", (ClientSize.Width - l.PreferredWidth) \ 2, Val(zj)), If(sj = "", XiaYiHang, Val(sj)))

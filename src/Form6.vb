@@ -30,15 +30,7 @@ Public Class Form6
         Else
             FormBorderStyle = FormBorderStyle.None
         End If
-        ' 全屏运行 covers the draw screen's screen; else 宽度/高度 at 上距/左距, centred where empty.
-        Dim pm As Rectangle = Screen.FromControl(f).Bounds
-        If Q("Q74", "1") = "0" Then
-            FormBorderStyle = FormBorderStyle.None
-            Bounds = pm
-        Else
-            Size = New Size(Val(Q("Q38", "600")), Val(Q("Q39", "400")))
-            Location = New Point(pm.X + Val(Q("Q41", (pm.Width - Width) \ 2)), pm.Y + Val(Q("Q40", (pm.Height - Height) \ 2)))
-        End If
+        f.ChuangKou(Me, "Q74", Q("Q38", "600"), Q("Q39", "400"), "Q40", "Q41")
         ' 背景图片1 and 背景图片2, taking turns every 背景切换速度 ms when both are set.
         Try
             BeiJing1 = f.TuPian(Q("Q137", ""))
@@ -49,8 +41,7 @@ Public Class Form6
         Catch ex As Exception
         End Try
         BackgroundImage = If(BeiJing1, BeiJing2)
-        Dim bj As Integer = Array.IndexOf(New String() {"自适应", "正常", "平铺", "居中", "拉伸"}, Q("Q103", ""))
-        If bj >= 0 Then BackgroundImageLayout = New ImageLayout() {ImageLayout.Zoom, ImageLayout.None, ImageLayout.Tile, ImageLayout.Center, ImageLayout.Stretch}(bj)
+        f.PaiBu(Me, Q("Q103", ""))
         If BeiJing1 IsNot Nothing AndAlso BeiJing2 IsNot Nothing Then
             QieHuan.Interval = Val(Q("Q138", "400"))
             QieHuan.Start()
@@ -76,8 +67,7 @@ Public Class Form6
     Sub WenZi(ByVal l As Label, ByVal wz As String, ByVal zt As String, ByVal sj As String, ByVal zj As String)
         l.Text = wz
         l.BackColor = Color.Transparent
-        l.Font = New Font("宋体", 42.0!, FontStyle.Bold, GraphicsUnit.Point, CType(134, Byte))
-        Form2.ShuruZiTi(l, zt)
+        f3.DaZiTi(l, zt)
         l.Size = l.PreferredSize
         FangZhi(l, sj, zj)
     End Sub

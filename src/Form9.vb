@@ -18,19 +18,12 @@ Public Class Form9
         FormBorderStyle = FormBorderStyle.None
         StartPosition = FormStartPosition.Manual
         ShowInTaskbar = False
-        Dim pm As Screen = Screen.FromControl(f)
-        If f.Q("Q46", "1") = "0" Then
-            Bounds = pm.Bounds
-        Else
-            Size = New Size(Val(f.Q("Q47", "400")), Val(f.Q("Q48", "300")))
-            Location = New Point(pm.Bounds.X + If(f.Q("Q51", "") = "", (pm.Bounds.Width - Width) \ 2, Val(f.Q("Q51", ""))), pm.Bounds.Y + If(f.Q("Q50", "") = "", (pm.Bounds.Height - Height) \ 2, Val(f.Q("Q50", ""))))
-        End If
+        f.ChuangKou(Me, "Q46", f.Q("Q47", "400"), f.Q("Q48", "300"), "Q50", "Q51")
         Try
             BackgroundImage = f.TuPian(f.Q("Q49", ""))
         Catch ex As Exception
         End Try
-        Dim bj As Integer = Array.IndexOf(New String() {"自适应", "正常", "平铺", "居中", "拉伸"}, f.Q("Q98", ""))
-        If bj >= 0 Then BackgroundImageLayout = New ImageLayout() {ImageLayout.Zoom, ImageLayout.None, ImageLayout.Tile, ImageLayout.Center, ImageLayout.Stretch}(bj)
+        f.PaiBu(Me, f.Q("Q98", ""))
         Dim y As Integer = 20
         If f.Q("Q45", "1") = "0" Then
             BiaoTi.Text = f.Q("Q32", "")
