@@ -29,13 +29,12 @@ Partial Public Class Form2
                 ' IsNumeric follows the current culture, so input with group separators such as
                 ' "1,000" can pass and reach CInt. Empty text fails this test and is saved as
                 ' blank.
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     ' CInt rounds half to even: "2.5" becomes 2, "3.5" becomes 4 and "1.7" becomes
-                    ' 2. A numeric value outside the Integer range, such as "3000000000", passes
-                    ' IsNumeric but makes CInt throw OverflowException before any update runs. The
-                    ' Integer result is put back into a String only because Option Strict is Off.
+                    ' 2. A value outside the Integer range, such as "3000000000", is saved as blank
+                    ' like other non-numeric text. The Integer result is put back into a String only because Option Strict is Off.
                     skv = CInt(skv)
                 End If
             End If
@@ -76,7 +75,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -108,7 +107,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -140,7 +139,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -172,7 +171,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -204,7 +203,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -236,7 +235,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -268,7 +267,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -300,7 +299,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -332,7 +331,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -364,7 +363,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -396,7 +395,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -428,7 +427,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -460,7 +459,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -492,7 +491,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -524,7 +523,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -556,7 +555,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -588,7 +587,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -620,7 +619,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -652,7 +651,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -684,7 +683,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -716,7 +715,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -748,7 +747,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -780,7 +779,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -812,7 +811,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -915,7 +914,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)
@@ -951,7 +950,7 @@ Partial Public Class Form2
             If IsDBNull(skv) = True Then
                 skv = ""
             Else
-                If IsNumeric(skv) = False Then
+                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
                     skv = ""
                 Else
                     skv = CInt(skv)

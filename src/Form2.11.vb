@@ -316,12 +316,12 @@ Partial Public Class Form2
             Dim T As String = T50.Text
             If IsDBNull(T) Then
                 T = ""
-            ElseIf Not IsNumeric(T) Then
+            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
                 T = ""
             Else
                 ' CInt rounds half to even, so "3.6" becomes "4" and "2.5" becomes "2". Text
-                ' beyond the Integer range, such as "3000000000", passes IsNumeric but throws
-                ' OverflowException here, and nothing in this handler catches it.
+                ' beyond the Integer range, such as "3000000000", is saved empty like non-numeric
+                ' text.
                 T = CInt(T)
             End If
             ' Writing the normalised text back raises TextChanged again whenever it differs, so
@@ -354,7 +354,7 @@ Partial Public Class Form2
             Dim T As String = T51.Text
             If IsDBNull(T) Then
                 T = ""
-            ElseIf Not IsNumeric(T) Then
+            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
                 T = ""
             Else
                 T = CInt(T)
@@ -384,7 +384,7 @@ Partial Public Class Form2
             Dim T As String = T53.Text
             If IsDBNull(T) Then
                 T = ""
-            ElseIf Not IsNumeric(T) Then
+            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
                 T = ""
             Else
                 T = CInt(T)
@@ -414,7 +414,7 @@ Partial Public Class Form2
             Dim T As String = T54.Text
             If IsDBNull(T) Then
                 T = ""
-            ElseIf Not IsNumeric(T) Then
+            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
                 T = ""
             Else
                 T = CInt(T)
@@ -444,7 +444,7 @@ Partial Public Class Form2
             Dim T As String = T55.Text
             If IsDBNull(T) Then
                 T = ""
-            ElseIf Not IsNumeric(T) Then
+            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
                 T = ""
             Else
                 T = CInt(T)
@@ -474,7 +474,7 @@ Partial Public Class Form2
             Dim T As String = T56.Text
             If IsDBNull(T) Then
                 T = ""
-            ElseIf Not IsNumeric(T) Then
+            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
                 T = ""
             Else
                 T = CInt(T)
@@ -504,7 +504,7 @@ Partial Public Class Form2
             Dim T As String = T59.Text
             If IsDBNull(T) Then
                 T = ""
-            ElseIf Not IsNumeric(T) Then
+            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
                 T = ""
             Else
                 T = CInt(T)
@@ -534,7 +534,7 @@ Partial Public Class Form2
             Dim T As String = T60.Text
             If IsDBNull(T) Then
                 T = ""
-            ElseIf Not IsNumeric(T) Then
+            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
                 T = ""
             Else
                 T = CInt(T)
@@ -564,7 +564,7 @@ Partial Public Class Form2
             Dim T As String = T61.Text
             If IsDBNull(T) Then
                 T = ""
-            ElseIf Not IsNumeric(T) Then
+            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
                 T = ""
             Else
                 T = CInt(T)
@@ -594,7 +594,7 @@ Partial Public Class Form2
             Dim T As String = T62.Text
             If IsDBNull(T) Then
                 T = ""
-            ElseIf Not IsNumeric(T) Then
+            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
                 T = ""
             Else
                 T = CInt(T)
@@ -624,7 +624,7 @@ Partial Public Class Form2
             Dim T As String = T65.Text
             If IsDBNull(T) Then
                 T = ""
-            ElseIf Not IsNumeric(T) Then
+            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
                 T = ""
             Else
                 T = CInt(T)
@@ -654,7 +654,7 @@ Partial Public Class Form2
             Dim T As String = T66.Text
             If IsDBNull(T) Then
                 T = ""
-            ElseIf Not IsNumeric(T) Then
+            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
                 T = ""
             Else
                 T = CInt(T)
@@ -684,7 +684,7 @@ Partial Public Class Form2
             Dim T As String = T68.Text
             If IsDBNull(T) Then
                 T = ""
-            ElseIf Not IsNumeric(T) Then
+            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
                 T = ""
             Else
                 T = CInt(T)
@@ -714,7 +714,7 @@ Partial Public Class Form2
             Dim T As String = T69.Text
             If IsDBNull(T) Then
                 T = ""
-            ElseIf Not IsNumeric(T) Then
+            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
                 T = ""
             Else
                 T = CInt(T)
@@ -744,7 +744,7 @@ Partial Public Class Form2
             Dim T As String = T70.Text
             If IsDBNull(T) Then
                 T = ""
-            ElseIf Not IsNumeric(T) Then
+            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
                 T = ""
             Else
                 T = CInt(T)

@@ -22,13 +22,13 @@ Partial Public Class Form2
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
             Dim ts As String
-            ' Text that is not numeric is stored as an empty string. Numeric text is rounded to a
-            ' whole number by CInt, so "3.6" becomes "4" and "2.5" becomes "2". A value outside
-            ' the Integer range makes CInt throw, and nothing is stored.
+            ' Text that is not numeric, or is outside the Integer range, is stored as an empty
+            ' string. Numeric text is rounded to a whole number by CInt, so "3.6" becomes "4" and
+            ' "2.5" becomes "2".
             ts = T71.Text
             If IsDBNull(ts) Then
                 ts = ""
-            ElseIf Not IsNumeric(ts) Then
+            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
                 ts = ""
             Else
                 ts = CInt(ts)
@@ -255,7 +255,7 @@ Partial Public Class Form2
             ts = T78.Text
             If IsDBNull(ts) Then
                 ts = ""
-            ElseIf Not IsNumeric(ts) Then
+            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
                 ts = ""
             Else
                 ts = CInt(ts)
@@ -284,7 +284,7 @@ Partial Public Class Form2
             ts = T79.Text
             If IsDBNull(ts) Then
                 ts = ""
-            ElseIf Not IsNumeric(ts) Then
+            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
                 ts = ""
             Else
                 ts = CInt(ts)
@@ -313,7 +313,7 @@ Partial Public Class Form2
             ts = T80.Text
             If IsDBNull(ts) Then
                 ts = ""
-            ElseIf Not IsNumeric(ts) Then
+            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
                 ts = ""
             Else
                 ts = CInt(ts)
@@ -342,7 +342,7 @@ Partial Public Class Form2
             ts = T81.Text
             If IsDBNull(ts) Then
                 ts = ""
-            ElseIf Not IsNumeric(ts) Then
+            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
                 ts = ""
             Else
                 ts = CInt(ts)
@@ -475,7 +475,7 @@ Partial Public Class Form2
             ts = T84.Text
             If IsDBNull(ts) Then
                 ts = ""
-            ElseIf Not IsNumeric(ts) Then
+            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
                 ts = ""
             Else
                 ts = CInt(ts)
@@ -504,7 +504,7 @@ Partial Public Class Form2
             ts = T85.Text
             If IsDBNull(ts) Then
                 ts = ""
-            ElseIf Not IsNumeric(ts) Then
+            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
                 ts = ""
             Else
                 ts = CInt(ts)
@@ -533,7 +533,7 @@ Partial Public Class Form2
             ts = T86.Text
             If IsDBNull(ts) Then
                 ts = ""
-            ElseIf Not IsNumeric(ts) Then
+            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
                 ts = ""
             Else
                 ts = CInt(ts)
@@ -562,7 +562,7 @@ Partial Public Class Form2
             ts = T87.Text
             If IsDBNull(ts) Then
                 ts = ""
-            ElseIf Not IsNumeric(ts) Then
+            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
                 ts = ""
             Else
                 ts = CInt(ts)
@@ -783,7 +783,7 @@ Partial Public Class Form2
             ts = T91.Text
             If IsDBNull(ts) Then
                 ts = ""
-            ElseIf Not IsNumeric(ts) Then
+            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
                 ts = ""
             Else
                 ts = CInt(ts)
@@ -812,7 +812,7 @@ Partial Public Class Form2
             ts = T92.Text
             If IsDBNull(ts) Then
                 ts = ""
-            ElseIf Not IsNumeric(ts) Then
+            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
                 ts = ""
             Else
                 ts = CInt(ts)

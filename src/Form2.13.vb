@@ -36,13 +36,13 @@ Partial Public Class Form2
             If IsDBNull(t95a) Then
                 t95a = ""
             Else
-                If IsNumeric(t95a) = False Then
+                If IsNumeric(t95a) = False OrElse Math.Abs(CDbl(t95a)) >= Integer.MaxValue Then
                     t95a = ""
                 Else
                     ' CInt rounds to the nearest integer, with halves going to the even number:
                     ' "3.7" becomes 4, "2.5" becomes 2 and "3.5" becomes 4. Text that is not
-                    ' numeric ends up stored as an empty string. A number outside the Int32 range
-                    ' makes CInt throw OverflowException.
+                    ' numeric, or a number outside the Int32 range, ends up stored as an empty
+                    ' string.
                     t95a = CInt(t95a)
                 End If
             End If
@@ -72,7 +72,7 @@ Partial Public Class Form2
             If IsDBNull(t96a) Then
                 t96a = ""
             Else
-                If IsNumeric(t96a) = False Then
+                If IsNumeric(t96a) = False OrElse Math.Abs(CDbl(t96a)) >= Integer.MaxValue Then
                     t96a = ""
                 Else
                     ' This has the same rounding, empty-on-non-numeric and re-entry behaviour as
@@ -117,7 +117,7 @@ Partial Public Class Form2
             If IsDBNull(t99a) Then
                 t99a = ""
             Else
-                If IsNumeric(t99a) = False Then
+                If IsNumeric(t99a) = False OrElse Math.Abs(CDbl(t99a)) >= Integer.MaxValue Then
                     t99a = ""
                 Else
                     t99a = CInt(t99a)
@@ -144,7 +144,7 @@ Partial Public Class Form2
             If IsDBNull(t100a) Then
                 t100a = ""
             Else
-                If IsNumeric(t100a) = False Then
+                If IsNumeric(t100a) = False OrElse Math.Abs(CDbl(t100a)) >= Integer.MaxValue Then
                     t100a = ""
                 Else
                     t100a = CInt(t100a)
@@ -171,7 +171,7 @@ Partial Public Class Form2
             If IsDBNull(t101a) Then
                 t101a = ""
             Else
-                If IsNumeric(t101a) = False Then
+                If IsNumeric(t101a) = False OrElse Math.Abs(CDbl(t101a)) >= Integer.MaxValue Then
                     t101a = ""
                 Else
                     t101a = CInt(t101a)
@@ -198,7 +198,7 @@ Partial Public Class Form2
             If IsDBNull(t102a) Then
                 t102a = ""
             Else
-                If IsNumeric(t102a) = False Then
+                If IsNumeric(t102a) = False OrElse Math.Abs(CDbl(t102a)) >= Integer.MaxValue Then
                     t102a = ""
                 Else
                     t102a = CInt(t102a)
@@ -426,7 +426,7 @@ Partial Public Class Form2
             If IsDBNull(t123a) Then
                 t123a = ""
             Else
-                If IsNumeric(t123a) = False Then
+                If IsNumeric(t123a) = False OrElse Math.Abs(CDbl(t123a)) >= Integer.MaxValue Then
                     t123a = ""
                 Else
                     t123a = CInt(t123a)
@@ -453,7 +453,7 @@ Partial Public Class Form2
             If IsDBNull(t124a) Then
                 t124a = ""
             Else
-                If IsNumeric(t124a) = False Then
+                If IsNumeric(t124a) = False OrElse Math.Abs(CDbl(t124a)) >= Integer.MaxValue Then
                     t124a = ""
                 Else
                     t124a = CInt(t124a)
@@ -480,7 +480,7 @@ Partial Public Class Form2
             If IsDBNull(t125a) Then
                 t125a = ""
             Else
-                If IsNumeric(t125a) = False Then
+                If IsNumeric(t125a) = False OrElse Math.Abs(CDbl(t125a)) >= Integer.MaxValue Then
                     t125a = ""
                 Else
                     t125a = CInt(t125a)
@@ -512,7 +512,7 @@ Partial Public Class Form2
                 If t126a = "c" Then
                     t126a = "c"
                 Else
-                    If IsNumeric(t126a) = False Then
+                    If IsNumeric(t126a) = False OrElse Math.Abs(CDbl(t126a)) >= Integer.MaxValue Then
                         t126a = ""
                     Else
                         t126a = CInt(t126a)
@@ -622,7 +622,7 @@ Partial Public Class Form2
             If IsDBNull(t131a) Then
                 t131a = ""
             Else
-                If IsNumeric(t131a) = False Then
+                If IsNumeric(t131a) = False OrElse Math.Abs(CDbl(t131a)) >= Integer.MaxValue Then
                     t131a = ""
                 Else
                     t131a = CInt(t131a)
@@ -649,7 +649,7 @@ Partial Public Class Form2
             If IsDBNull(t132a) Then
                 t132a = ""
             Else
-                If IsNumeric(t132a) = False Then
+                If IsNumeric(t132a) = False OrElse Math.Abs(CDbl(t132a)) >= Integer.MaxValue Then
                     t132a = ""
                 Else
                     t132a = CInt(t132a)

@@ -208,7 +208,7 @@ Partial Public Class Form2
             If IsDBNull(sender.text) Then
                 JX7 = 1
                 sender.text = 1
-            ElseIf IsNumeric(sender.text) = False Then
+            ElseIf IsNumeric(sender.text) = False OrElse Math.Abs(CDbl(sender.text)) >= Integer.MaxValue Then
                 JX7 = 1
                 sender.text = 1
             ElseIf sender.text < 0 Then
@@ -277,7 +277,7 @@ Partial Public Class Form2
         If IsDBNull(sender.text) Then
             JX7 = 0
             sender.text = 0
-        ElseIf IsNumeric(sender.text) = False Then
+        ElseIf IsNumeric(sender.text) = False OrElse Math.Abs(CDbl(sender.text)) >= Integer.MaxValue Then
             JX7 = 0
             sender.text = 0
         ElseIf sender.text < 0 Then
@@ -313,7 +313,7 @@ Partial Public Class Form2
         If IsDBNull(sender.text) Then
             JX7 = 0
             sender.text = 0
-        ElseIf IsNumeric(sender.text) = False Then
+        ElseIf IsNumeric(sender.text) = False OrElse Math.Abs(CDbl(sender.text)) >= Integer.MaxValue Then
             JX7 = 0
             sender.text = 0
         Else

@@ -50,13 +50,13 @@ Partial Public Class Form2
             Dim sl As Integer
 
 
-            ' Empty or non-numeric text is saved as 0 and the box is reset to "0". Numeric text is
-            ' rounded to an Integer. For example, "12.7" saves 13 and shows "13". A number beyond
-            ' the Integer range throws.
+            ' Empty or non-numeric text, or a number beyond the Integer range, is saved as 0 and
+            ' the box is reset to "0". Numeric text is rounded to an Integer. For example, "12.7"
+            ' saves 13 and shows "13".
             If IsDBNull(sender.text) Then
                 sl = 0
                 sender.text = 0
-            ElseIf Not IsNumeric(sender.text) Then
+            ElseIf Not IsNumeric(sender.text) OrElse Math.Abs(CDbl(sender.text)) >= Integer.MaxValue Then
                 sl = 0
                 sender.text = 0
             Else

@@ -204,7 +204,7 @@ Partial Public Class Form2
             ' Changing the text can raise this handler once more. The second pass sees a valid
             ' number and writes again.
             sender.text = 0
-        ElseIf Not IsNumeric(sender.text) Then
+        ElseIf Not IsNumeric(sender.text) OrElse Math.Abs(CDbl(sender.text)) >= Integer.MaxValue Then
             ShXuanze = 0
             sender.text = 0
         ElseIf sender.text < 0 Then

@@ -70,9 +70,9 @@ Partial Public Class Form2
                 TmpStr = ""
             Else
                 ' CInt rounds halves to even, so "2.5" becomes 2 and "3.5" becomes 4. Non-numeric
-                ' or empty text becomes empty. Text outside the Integer range, such as
-                ' "3000000000", makes CInt throw, and nothing is saved.
-                If Not IsNumeric(TmpStr) Then TmpStr = "" Else TmpStr = CInt(TmpStr)
+                ' or empty text becomes empty, and so does text outside the Integer range, such as
+                ' "3000000000".
+                If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             ' Setting Text raises TextChanged again when the value changed. The nested call finds
             ' the text already normalised, so it stops after one level, but the row is written
@@ -100,7 +100,7 @@ Partial Public Class Form2
                 TmpStr = ""
             Else
                 ' Same rule as T4, saving to q5.
-                If Not IsNumeric(TmpStr) Then TmpStr = "" Else TmpStr = CInt(TmpStr)
+                If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T5.Text = TmpStr
             Dim MyDBCmd As New OleDbCommand
@@ -123,7 +123,7 @@ Partial Public Class Form2
                 TmpStr = ""
             Else
                 ' Same rule as T4, saving to q6.
-                If Not IsNumeric(TmpStr) Then TmpStr = "" Else TmpStr = CInt(TmpStr)
+                If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T6.Text = TmpStr
             Dim MyDBCmd As New OleDbCommand
@@ -146,7 +146,7 @@ Partial Public Class Form2
                 TmpStr = ""
             Else
                 ' Same rule as T4, saving to q7.
-                If Not IsNumeric(TmpStr) Then TmpStr = "" Else TmpStr = CInt(TmpStr)
+                If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T7.Text = TmpStr
             Dim MyDBCmd As New OleDbCommand
@@ -169,7 +169,7 @@ Partial Public Class Form2
                 TmpStr = ""
             Else
                 ' Same rule as T4, saving to q12.
-                If Not IsNumeric(TmpStr) Then TmpStr = "" Else TmpStr = CInt(TmpStr)
+                If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T12.Text = TmpStr
             Dim MyDBCmd As New OleDbCommand
@@ -239,7 +239,7 @@ Partial Public Class Form2
                 TmpInt = 4
                 T14.Text = CInt(4)
             Else
-                If Not IsNumeric(T14.Text) Then
+                If Not IsNumeric(T14.Text) OrElse Math.Abs(CDbl(T14.Text)) >= Integer.MaxValue Then
                     TmpInt = 4
                     T14.Text = CInt(4)
                 Else
@@ -476,7 +476,7 @@ Partial Public Class Form2
                 TmpStr = ""
             Else
                 ' Same rule as T4, saving to q23.
-                If Not IsNumeric(TmpStr) Then TmpStr = "" Else TmpStr = CInt(TmpStr)
+                If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T23.Text = TmpStr
             Dim MyDBCmd As New OleDbCommand
@@ -499,7 +499,7 @@ Partial Public Class Form2
                 TmpStr = ""
             Else
                 ' Same rule as T4, saving to q24.
-                If Not IsNumeric(TmpStr) Then TmpStr = "" Else TmpStr = CInt(TmpStr)
+                If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T24.Text = TmpStr
             Dim MyDBCmd As New OleDbCommand
@@ -593,7 +593,7 @@ Partial Public Class Form2
                 TmpStr = ""
             Else
                 ' Same rule as T4, saving to q28.
-                If Not IsNumeric(TmpStr) Then TmpStr = "" Else TmpStr = CInt(TmpStr)
+                If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T28.Text = TmpStr
             Dim MyDBCmd As New OleDbCommand
@@ -616,7 +616,7 @@ Partial Public Class Form2
                 TmpStr = ""
             Else
                 ' Same rule as T4, saving to q29.
-                If Not IsNumeric(TmpStr) Then TmpStr = "" Else TmpStr = CInt(TmpStr)
+                If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T29.Text = TmpStr
             Dim MyDBCmd As New OleDbCommand

@@ -19,7 +19,7 @@ Partial Public Class Form2
         Dim uV As String = SR1b.Text
         If IsDBNull(uV) Then
             uV = 1
-        ElseIf Not IsNumeric(uV) Then
+        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
             ' IsNumeric("") is False, so an empty box lands here and is reset to the default.
             uV = 1
         ElseIf uV < 0 Then
@@ -28,7 +28,7 @@ Partial Public Class Form2
             uV = 1
         Else
             ' CInt rounds half to even: "7.6" gives 8, "2.5" gives 2 and "3.5" gives 4. A number
-            ' past Integer range makes CInt throw, and nothing is written.
+            ' past Integer range gets the default 1, as above.
             uV = CInt(uV)
         End If
         ' If the cleaned text differs from what was typed, this assignment raises TextChanged once
@@ -53,7 +53,7 @@ Partial Public Class Form2
         Dim uV As String = SR2b.Text
         If IsDBNull(uV) Then
             uV = 2
-        ElseIf Not IsNumeric(uV) Then
+        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
             uV = 2
         ElseIf uV < 0 Then
             uV = 2
@@ -79,7 +79,7 @@ Partial Public Class Form2
         Dim uV As String = SR3b.Text
         If IsDBNull(uV) Then
             uV = 3
-        ElseIf Not IsNumeric(uV) Then
+        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
             uV = 3
         ElseIf uV < 0 Then
             uV = 3
@@ -105,7 +105,7 @@ Partial Public Class Form2
         Dim uV As String = SR4b.Text
         If IsDBNull(uV) Then
             uV = 4
-        ElseIf Not IsNumeric(uV) Then
+        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
             uV = 4
         ElseIf uV < 0 Then
             uV = 4
@@ -316,7 +316,7 @@ Partial Public Class Form2
         If IsDBNull(T33.Text) Then
             uV = 1
             T33.Text = 1
-        ElseIf Not IsNumeric(T33.Text) Then
+        ElseIf Not IsNumeric(T33.Text) OrElse Math.Abs(CDbl(T33.Text)) >= Integer.MaxValue Then
             uV = 1
             T33.Text = 1
         ElseIf T33.Text < 0 Then
@@ -414,7 +414,7 @@ Partial Public Class Form2
         If IsDBNull(T37.Text) Then
             uV = 5
             T37.Text = 5
-        ElseIf Not IsNumeric(T37.Text) Then
+        ElseIf Not IsNumeric(T37.Text) OrElse Math.Abs(CDbl(T37.Text)) >= Integer.MaxValue Then
             uV = 5
             T37.Text = 5
         ElseIf T37.Text < 0 Then
@@ -445,7 +445,7 @@ Partial Public Class Form2
         Dim uV As String = T38.Text
         If IsDBNull(uV) Then
             uV = ""
-        ElseIf Not IsNumeric(uV) Then
+        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
             uV = ""
         Else
             ' "4.5" is stored as "4" and "5.5" as "6", because CInt rounds half to even.
@@ -472,7 +472,7 @@ Partial Public Class Form2
         Dim uV As String = T39.Text
         If IsDBNull(uV) Then
             uV = ""
-        ElseIf Not IsNumeric(uV) Then
+        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
             uV = ""
         Else
             uV = CInt(uV)
@@ -496,7 +496,7 @@ Partial Public Class Form2
         Dim uV As String = T40.Text
         If IsDBNull(uV) Then
             uV = ""
-        ElseIf Not IsNumeric(uV) Then
+        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
             uV = ""
         Else
             uV = CInt(uV)
@@ -520,7 +520,7 @@ Partial Public Class Form2
         Dim uV As String = T41.Text
         If IsDBNull(uV) Then
             uV = ""
-        ElseIf Not IsNumeric(uV) Then
+        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
             uV = ""
         Else
             uV = CInt(uV)
@@ -544,7 +544,7 @@ Partial Public Class Form2
         Dim uV As String = T42.Text
         If IsDBNull(uV) Then
             uV = ""
-        ElseIf Not IsNumeric(uV) Then
+        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
             uV = ""
         Else
             uV = CInt(uV)
@@ -568,7 +568,7 @@ Partial Public Class Form2
         Dim uV As String = T43.Text
         If IsDBNull(uV) Then
             uV = ""
-        ElseIf Not IsNumeric(uV) Then
+        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
             uV = ""
         Else
             uV = CInt(uV)
@@ -635,7 +635,7 @@ Partial Public Class Form2
         Dim uV As String = SR5b.Text
         If IsDBNull(uV) Then
             uV = 5
-        ElseIf Not IsNumeric(uV) Then
+        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
             uV = 5
         ElseIf uV < 0 Then
             uV = 5

@@ -276,12 +276,12 @@ Partial Public Class Forma2
         Str = SR1f.Text
         If IsDBNull(Str) Then
             Str = ""
-        ElseIf Not IsNumeric(Str) Then
+        ElseIf Not IsNumeric(Str) OrElse Math.Abs(CDbl(Str)) >= Integer.MaxValue Then
             Str = ""
         Else
             ' CInt rounds to the nearest whole number, with halves going to the even one: "3.7"
-            ' becomes "4" and "2.5" becomes "2". Numeric text outside the Integer range makes CInt
-            ' throw an OverflowException.
+            ' becomes "4" and "2.5" becomes "2". Numeric text outside the Integer range becomes
+            ' empty above.
             Str = CInt(Str)
         End If
         ' When this changes the text, for example "3.7" to "4", TextChanged fires again and the
@@ -306,7 +306,7 @@ Partial Public Class Forma2
         Str = SR2f.Text
         If IsDBNull(Str) Then
             Str = ""
-        ElseIf Not IsNumeric(Str) Then
+        ElseIf Not IsNumeric(Str) OrElse Math.Abs(CDbl(Str)) >= Integer.MaxValue Then
             Str = ""
         Else
             Str = CInt(Str)
@@ -329,7 +329,7 @@ Partial Public Class Forma2
         Str = SR3f.Text
         If IsDBNull(Str) Then
             Str = ""
-        ElseIf Not IsNumeric(Str) Then
+        ElseIf Not IsNumeric(Str) OrElse Math.Abs(CDbl(Str)) >= Integer.MaxValue Then
             Str = ""
         Else
             Str = CInt(Str)
@@ -352,7 +352,7 @@ Partial Public Class Forma2
         Str = SR4f.Text
         If IsDBNull(Str) Then
             Str = ""
-        ElseIf Not IsNumeric(Str) Then
+        ElseIf Not IsNumeric(Str) OrElse Math.Abs(CDbl(Str)) >= Integer.MaxValue Then
             Str = ""
         Else
             Str = CInt(Str)
@@ -375,7 +375,7 @@ Partial Public Class Forma2
         Str = SR5f.Text
         If IsDBNull(Str) Then
             Str = ""
-        ElseIf Not IsNumeric(Str) Then
+        ElseIf Not IsNumeric(Str) OrElse Math.Abs(CDbl(Str)) >= Integer.MaxValue Then
             Str = ""
         Else
             Str = CInt(Str)
@@ -401,7 +401,7 @@ Partial Public Class Forma2
         Str = SR1g.Text
         If IsDBNull(Str) Then
             Str = ""
-        ElseIf Not IsNumeric(Str) Then
+        ElseIf Not IsNumeric(Str) OrElse Math.Abs(CDbl(Str)) >= Integer.MaxValue Then
             Str = ""
         Else
             Str = CInt(Str)
@@ -424,7 +424,7 @@ Partial Public Class Forma2
         Str = SR2g.Text
         If IsDBNull(Str) Then
             Str = ""
-        ElseIf Not IsNumeric(Str) Then
+        ElseIf Not IsNumeric(Str) OrElse Math.Abs(CDbl(Str)) >= Integer.MaxValue Then
             Str = ""
         Else
             Str = CInt(Str)
@@ -447,7 +447,7 @@ Partial Public Class Forma2
         Str = SR3g.Text
         If IsDBNull(Str) Then
             Str = ""
-        ElseIf Not IsNumeric(Str) Then
+        ElseIf Not IsNumeric(Str) OrElse Math.Abs(CDbl(Str)) >= Integer.MaxValue Then
             Str = ""
         Else
             Str = CInt(Str)
@@ -470,7 +470,7 @@ Partial Public Class Forma2
         Str = SR4g.Text
         If IsDBNull(Str) Then
             Str = ""
-        ElseIf Not IsNumeric(Str) Then
+        ElseIf Not IsNumeric(Str) OrElse Math.Abs(CDbl(Str)) >= Integer.MaxValue Then
             Str = ""
         Else
             Str = CInt(Str)
@@ -493,7 +493,7 @@ Partial Public Class Forma2
         Str = SR5g.Text
         If IsDBNull(Str) Then
             Str = ""
-        ElseIf Not IsNumeric(Str) Then
+        ElseIf Not IsNumeric(Str) OrElse Math.Abs(CDbl(Str)) >= Integer.MaxValue Then
             Str = ""
         Else
             Str = CInt(Str)
@@ -519,7 +519,7 @@ Partial Public Class Forma2
         Str = SR1h.Text
         If IsDBNull(Str) Then
             Str = ""
-        ElseIf Not IsNumeric(Str) Then
+        ElseIf Not IsNumeric(Str) OrElse Math.Abs(CDbl(Str)) >= Integer.MaxValue Then
             Str = ""
         Else
             Str = CInt(Str)
@@ -545,7 +545,7 @@ Partial Public Class Forma2
         Str = SR2h.Text
         If IsDBNull(Str) Then
             Str = ""
-        ElseIf Not IsNumeric(Str) Then
+        ElseIf Not IsNumeric(Str) OrElse Math.Abs(CDbl(Str)) >= Integer.MaxValue Then
             Str = ""
         Else
             Str = CInt(Str)
@@ -568,7 +568,7 @@ Partial Public Class Forma2
         Str = SR3h.Text
         If IsDBNull(Str) Then
             Str = ""
-        ElseIf Not IsNumeric(Str) Then
+        ElseIf Not IsNumeric(Str) OrElse Math.Abs(CDbl(Str)) >= Integer.MaxValue Then
             Str = ""
         Else
             Str = CInt(Str)
@@ -591,7 +591,7 @@ Partial Public Class Forma2
         Str = SR4h.Text
         If IsDBNull(Str) Then
             Str = ""
-        ElseIf Not IsNumeric(Str) Then
+        ElseIf Not IsNumeric(Str) OrElse Math.Abs(CDbl(Str)) >= Integer.MaxValue Then
             Str = ""
         Else
             Str = CInt(Str)
@@ -614,7 +614,7 @@ Partial Public Class Forma2
         Str = SR5h.Text
         If IsDBNull(Str) Then
             Str = ""
-        ElseIf Not IsNumeric(Str) Then
+        ElseIf Not IsNumeric(Str) OrElse Math.Abs(CDbl(Str)) >= Integer.MaxValue Then
             Str = ""
         Else
             Str = CInt(Str)

@@ -19,11 +19,10 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            ' Whole numbers only. Text that IsNumeric rejects becomes empty. Numeric text is
-            ' rounded by CInt with ties going to even, so "3.7" becomes "4", "2.5" becomes "2" and
-            ' " 12 " becomes "12". Numeric text beyond the Integer range makes CInt throw, and
-            ' nothing in this handler catches it.
-            If Not IsNumeric(TXT_Content) Then
+            ' Whole numbers only. Text that IsNumeric rejects, or that lies beyond the Integer
+            ' range, becomes empty. Numeric text is rounded by CInt with ties going to even, so
+            ' "3.7" becomes "4", "2.5" becomes "2" and " 12 " becomes "12".
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -55,7 +54,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -82,7 +81,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -109,7 +108,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -136,7 +135,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -164,7 +163,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -191,7 +190,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -218,7 +217,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -245,7 +244,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -272,7 +271,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -347,7 +346,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -374,7 +373,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -460,7 +459,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -487,7 +486,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -530,7 +529,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -557,7 +556,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -584,7 +583,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -611,7 +610,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -736,7 +735,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -763,7 +762,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)
@@ -790,7 +789,7 @@ Partial Public Class Forma2
         If IsDBNull(TXT_Content) Then
             TXT_Content = ""
         Else
-            If Not IsNumeric(TXT_Content) Then
+            If Not IsNumeric(TXT_Content) OrElse Math.Abs(CDbl(TXT_Content)) >= Integer.MaxValue Then
                 TXT_Content = ""
             Else
                 TXT_Content = CInt(TXT_Content)

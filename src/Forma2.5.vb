@@ -21,14 +21,14 @@ Partial Public Class Forma2
             Strr = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) Then
+            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
                 ' Empty text and non-numeric text such as "abc" are stored as an empty string, and
                 ' the box is cleared.
                 Strr = ""
             Else
                 ' CInt rounds to the nearest integer, and halves go to the even neighbour: "3.7"
-                ' gives 4, "2.5" gives 2. A number outside the Integer range throws here before
-                ' anything is saved.
+                ' gives 4, "2.5" gives 2. A number outside the Integer range became empty
+                ' above.
                 Strr = CInt(Strr)
             End If
         End If
@@ -157,7 +157,7 @@ Partial Public Class Forma2
             Strr = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) Then
+            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
                 Strr = ""
             Else
                 Strr = CInt(Strr)
@@ -187,7 +187,7 @@ Partial Public Class Forma2
             Strr = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) Then
+            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
                 Strr = ""
             Else
                 Strr = CInt(Strr)
@@ -279,7 +279,7 @@ Partial Public Class Forma2
             Strr = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) Then
+            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
                 Strr = ""
             Else
                 Strr = CInt(Strr)
@@ -309,7 +309,7 @@ Partial Public Class Forma2
             Strr = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) Then
+            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
                 Strr = ""
             Else
                 Strr = CInt(Strr)
@@ -339,7 +339,7 @@ Partial Public Class Forma2
             Strr = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) Then
+            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
                 Strr = ""
             Else
                 Strr = CInt(Strr)
@@ -369,7 +369,7 @@ Partial Public Class Forma2
             Strr = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) Then
+            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
                 Strr = ""
             Else
                 Strr = CInt(Strr)
@@ -559,7 +559,7 @@ Partial Public Class Forma2
             Strr = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) Then
+            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
                 Strr = ""
             Else
                 Strr = CInt(Strr)
@@ -589,7 +589,7 @@ Partial Public Class Forma2
             Strr = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) Then
+            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
                 Strr = ""
             Else
                 Strr = CInt(Strr)
@@ -619,7 +619,7 @@ Partial Public Class Forma2
             Strr = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) Then
+            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
                 Strr = ""
             Else
                 Strr = CInt(Strr)
@@ -649,7 +649,7 @@ Partial Public Class Forma2
             Strr = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) Then
+            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
                 Strr = ""
             Else
                 Strr = CInt(Strr)
@@ -784,7 +784,7 @@ Partial Public Class Forma2
             Strr = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) Then
+            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
                 Strr = ""
             Else
                 Strr = CInt(Strr)
@@ -814,7 +814,7 @@ Partial Public Class Forma2
             Strr = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) Then
+            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
                 Strr = ""
             Else
                 Strr = CInt(Strr)
@@ -844,7 +844,7 @@ Partial Public Class Forma2
             Strr = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) Then
+            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
                 Strr = ""
             Else
                 Strr = CInt(Strr)

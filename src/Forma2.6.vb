@@ -22,11 +22,11 @@ Partial Public Class Forma2
         ' typed before the digits.
         If IsDBNull(ss) = True Then
             ss = ""
-        ElseIf IsNumeric(ss) = False Then
+        ElseIf IsNumeric(ss) = False OrElse Math.Abs(CDbl(ss)) >= Integer.MaxValue Then
             ss = ""
         Else
             ' CInt rounds to a whole number, half to even: "12.6" becomes 13 and "2.5" becomes 2.
-            ' A value beyond ±2147483647 raises OverflowException.
+            ' A value beyond ±2147483647 became empty above.
             ss = CInt(ss)
         End If
         ' Writing the cleaned text back can raise TextChanged again. That pass already sees an
@@ -188,7 +188,7 @@ Partial Public Class Forma2
         ss = T91.Text
         If IsDBNull(ss) = True Then
             ss = ""
-        ElseIf IsNumeric(ss) = False Then
+        ElseIf IsNumeric(ss) = False OrElse Math.Abs(CDbl(ss)) >= Integer.MaxValue Then
             ss = ""
         Else
             ' Same rule as Q87: non-numeric text becomes empty and numbers are rounded to whole
@@ -212,7 +212,7 @@ Partial Public Class Forma2
         ss = T92.Text
         If IsDBNull(ss) = True Then
             ss = ""
-        ElseIf IsNumeric(ss) = False Then
+        ElseIf IsNumeric(ss) = False OrElse Math.Abs(CDbl(ss)) >= Integer.MaxValue Then
             ss = ""
         Else
             ss = CInt(ss)
@@ -253,7 +253,7 @@ Partial Public Class Forma2
         ss = T95.Text
         If IsDBNull(ss) = True Then
             ss = ""
-        ElseIf IsNumeric(ss) = False Then
+        ElseIf IsNumeric(ss) = False OrElse Math.Abs(CDbl(ss)) >= Integer.MaxValue Then
             ss = ""
         Else
             ss = CInt(ss)
@@ -275,7 +275,7 @@ Partial Public Class Forma2
         ss = T96.Text
         If IsDBNull(ss) = True Then
             ss = ""
-        ElseIf IsNumeric(ss) = False Then
+        ElseIf IsNumeric(ss) = False OrElse Math.Abs(CDbl(ss)) >= Integer.MaxValue Then
             ss = ""
         Else
             ss = CInt(ss)
@@ -316,7 +316,7 @@ Partial Public Class Forma2
         ss = T99.Text
         If IsDBNull(ss) = True Then
             ss = ""
-        ElseIf IsNumeric(ss) = False Then
+        ElseIf IsNumeric(ss) = False OrElse Math.Abs(CDbl(ss)) >= Integer.MaxValue Then
             ss = ""
         Else
             ' Photo position and size follow the same cleanup: whole numbers or empty.
@@ -339,7 +339,7 @@ Partial Public Class Forma2
         ss = T100.Text
         If IsDBNull(ss) = True Then
             ss = ""
-        ElseIf IsNumeric(ss) = False Then
+        ElseIf IsNumeric(ss) = False OrElse Math.Abs(CDbl(ss)) >= Integer.MaxValue Then
             ss = ""
         Else
             ss = CInt(ss)
@@ -361,7 +361,7 @@ Partial Public Class Forma2
         ss = T101.Text
         If IsDBNull(ss) = True Then
             ss = ""
-        ElseIf IsNumeric(ss) = False Then
+        ElseIf IsNumeric(ss) = False OrElse Math.Abs(CDbl(ss)) >= Integer.MaxValue Then
             ss = ""
         Else
             ss = CInt(ss)
@@ -383,7 +383,7 @@ Partial Public Class Forma2
         ss = T102.Text
         If IsDBNull(ss) = True Then
             ss = ""
-        ElseIf IsNumeric(ss) = False Then
+        ElseIf IsNumeric(ss) = False OrElse Math.Abs(CDbl(ss)) >= Integer.MaxValue Then
             ss = ""
         Else
             ss = CInt(ss)
@@ -603,7 +603,7 @@ Partial Public Class Forma2
         ss = T123.Text
         If IsDBNull(ss) = True Then
             ss = ""
-        ElseIf IsNumeric(ss) = False Then
+        ElseIf IsNumeric(ss) = False OrElse Math.Abs(CDbl(ss)) >= Integer.MaxValue Then
             ss = ""
         Else
             ss = CInt(ss)
@@ -625,7 +625,7 @@ Partial Public Class Forma2
         ss = T124.Text
         If IsDBNull(ss) = True Then
             ss = ""
-        ElseIf IsNumeric(ss) = False Then
+        ElseIf IsNumeric(ss) = False OrElse Math.Abs(CDbl(ss)) >= Integer.MaxValue Then
             ss = ""
         Else
             ss = CInt(ss)
@@ -647,7 +647,7 @@ Partial Public Class Forma2
         ss = T125.Text
         If IsDBNull(ss) = True Then
             ss = ""
-        ElseIf IsNumeric(ss) = False Then
+        ElseIf IsNumeric(ss) = False OrElse Math.Abs(CDbl(ss)) >= Integer.MaxValue Then
             ss = ""
         Else
             ss = CInt(ss)
@@ -671,7 +671,7 @@ Partial Public Class Forma2
             ss = ""
         ElseIf ss = "c" Then
             ss = "c"
-        ElseIf IsNumeric(ss) = False Then
+        ElseIf IsNumeric(ss) = False OrElse Math.Abs(CDbl(ss)) >= Integer.MaxValue Then
             ss = ""
         Else
             ss = CInt(ss)

@@ -125,12 +125,12 @@ Partial Public Class Forma2
         tmp = T131.Text
         If IsDBNull(tmp) Then
             tmp = ""
-        ElseIf Not IsNumeric(tmp) Then
+        ElseIf Not IsNumeric(tmp) OrElse Math.Abs(CDbl(tmp)) >= Integer.MaxValue Then
             tmp = ""
         Else
             ' CInt rounds half to even, so "2.5" becomes 2 and "3.5" becomes 4. "1e3" passes
-            ' IsNumeric and becomes 1000. A value outside the Integer range throws
-            ' OverflowException.
+            ' IsNumeric and becomes 1000. A value outside the Integer range became
+            ' empty above.
             tmp = CInt(tmp)
         End If
         ' If normalising changed the text, this assignment raises TextChanged again. The nested
@@ -156,7 +156,7 @@ Partial Public Class Forma2
         tmp = T132.Text
         If IsDBNull(tmp) Then
             tmp = ""
-        ElseIf Not IsNumeric(tmp) Then
+        ElseIf Not IsNumeric(tmp) OrElse Math.Abs(CDbl(tmp)) >= Integer.MaxValue Then
             tmp = ""
         Else
             tmp = CInt(tmp)

@@ -55,7 +55,7 @@ Partial Public Class Forma2
     ' The whole number a box holds: "" for text that is not a number; with MoRen given, MoRen for
     ' that and for a negative number.
     Function ZhengShu(ByVal s As String, Optional ByVal MoRen As String = "") As String
-        If Not IsNumeric(s) Then Return MoRen
+        If Not IsNumeric(s) OrElse Math.Abs(CDbl(s)) >= Integer.MaxValue Then Return MoRen
         If MoRen <> "" AndAlso CDbl(s) < 0 Then Return MoRen
         Return CInt(s)
     End Function
@@ -292,7 +292,7 @@ Partial Public Class Forma2
     Private Sub JX2_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
         If isFirstPostBack = False Then Exit Sub
         If JX2Str <> sender.text Then
-            If Not IsNumeric(sender.text) OrElse sender.text < 0 Then sender.text = 1
+            If Not IsNumeric(sender.text) OrElse Math.Abs(CDbl(sender.text)) >= Integer.MaxValue OrElse sender.text < 0 Then sender.text = 1
             JXSave(sender, "q8", CInt(sender.text))
             Me.Panel1.Controls.Clear()
             Me.ShowJX()
@@ -319,7 +319,7 @@ Partial Public Class Forma2
     ' The count: empty, not a number or negative gives 0; the rates are refreshed.
     Private Sub JX4_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If isFirstPostBack = False Then Exit Sub
-        If Not IsNumeric(sender.text) OrElse sender.text < 0 Then sender.text = 0 Else sender.text = CInt(sender.text)
+        If Not IsNumeric(sender.text) OrElse Math.Abs(CDbl(sender.text)) >= Integer.MaxValue OrElse sender.text < 0 Then sender.text = 0 Else sender.text = CInt(sender.text)
         JXSave(sender, "q4", CInt(sender.text))
         Me.ShowJXGL()
     End Sub
@@ -327,7 +327,7 @@ Partial Public Class Forma2
     ' The stock: empty or not a number gives 0. Unless by probability, the count follows it.
     Private Sub JX5_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If isFirstPostBack = False Then Exit Sub
-        If Not IsNumeric(sender.text) Then sender.text = 0 Else sender.text = CInt(sender.text)
+        If Not IsNumeric(sender.text) OrElse Math.Abs(CDbl(sender.text)) >= Integer.MaxValue Then sender.text = 0 Else sender.text = CInt(sender.text)
         Dim JX7 As Integer = sender.text
         JXSave(sender, "q5", JX7)
         If T16.Text = "按概率出奖" Then Exit Sub
@@ -340,7 +340,7 @@ Partial Public Class Forma2
 
     ' The number of draws: empty, not a number or negative gives 0.
     Private Sub JX10_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        If Not IsNumeric(sender.text) OrElse sender.text < 0 Then sender.text = 0 Else sender.text = CInt(sender.text)
+        If Not IsNumeric(sender.text) OrElse Math.Abs(CDbl(sender.text)) >= Integer.MaxValue OrElse sender.text < 0 Then sender.text = 0 Else sender.text = CInt(sender.text)
         JXSave(sender, "q10", CStr(sender.text))
     End Sub
 

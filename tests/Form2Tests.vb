@@ -78,6 +78,21 @@ Public Class Form2Tests
     End Sub
 
     <Fact>
+    Public Sub NumbersPastTheIntegerRangeCountAsNoNumber()
+        Dim f As Form2 = Open()
+        Click(f.JXAdd)
+        For Each c As Control In New Control() {f.SR2f, f.SR1b, f.T50, f.T71, f.T95, f.T4, f.T14, Jx(f, "4", 1), Jx(f, "5", 1), Jx(f, "10", 1)}
+            c.Text = "3000000000"
+        Next
+        Raise(Jx(f, "2", 1), "OnGotFocus", EventArgs.Empty)
+        Jx(f, "2", 1).Text = "3000000000"
+        Raise(Jx(f, "2", 1), "OnLostFocus", EventArgs.Empty)
+        Assert.Equal("|1", Sql("select s2.Q4||'|'||s1.Q9 from shuru s1, shuru s2 where s1.Q0=1 and s2.Q0=2"))
+        Assert.Equal("||||4", Sql("select Q50||'|'||Q71||'|'||Q95||'|'||Q4||'|'||Q14 from qnbase"))
+        Assert.Equal("0|0|1|0", Sql("select Q4||'|'||Q5||'|'||Q8||'|'||Q10 from jiangxiang"))
+    End Sub
+
+    <Fact>
     Public Sub BatchImportMakesPrizesFromTheTemplate()
         Dim f As Form2 = Open()
         Click(f.JXAdd)

@@ -23,6 +23,17 @@ Public Class Forma2Tests
     End Sub
 
     <Fact>
+    Public Sub NumbersPastTheIntegerRangeCountAsNoNumber()
+        Dim f As New Forma2
+        f.Show()
+        For Each c As Control In New Control() {f.SR1f, f.SR1i, f.T62, f.T87, f.T131, f.T14}
+            c.Text = "3000000000"
+        Next
+        Assert.Equal("|", Sql("select Q4||'|'||Q7 from shuru where Q0=1"))
+        Assert.Equal("|||4", Sql("select Q62||'|'||Q87||'|'||Q131||'|'||Q14 from qnbase"))
+    End Sub
+
+    <Fact>
     Public Sub APrizeIsAddedAndListed()
         Sql("update qnbase set Q16=? where Q0=1", "按概率出奖")
         Sql("insert into jiangxiang(Q1,Q4,Q5) values(?,3,2)", "一等奖")
