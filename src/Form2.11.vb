@@ -21,7 +21,7 @@ Partial Public Class Form2
                 ' A picture already inside the program folder is used in place and stored as a
                 ' path relative to it. With the folder "C:\App", "C:\App\images\a.png" becomes
                 ' "images\a.png" once the leading separator is dropped.
-                If Strings.Left(PicFileName, Len(Dpath)) = Dpath Then '图片在同一目录下
+                If Strings.Left(PicFileName, Len(Dpath) + 1) = Dpath & IO.Path.DirectorySeparatorChar Then '图片在同一目录下
                     PicFileName = Strings.Right(Replace(PicFileName, Dpath, ""), Len(Replace(PicFileName, Dpath, "")) - 1)
                 Else
                     ' A picture from elsewhere is shrunk, saved into the images folder under its
@@ -72,7 +72,7 @@ Partial Public Class Form2
             Dpath = Application.StartupPath
             PicFileName = OpenFileDialog1.FileName
             If PicFileName <> "" Then
-                If Strings.Left(PicFileName, Len(Dpath)) = Dpath Then '图片在同一目录下
+                If Strings.Left(PicFileName, Len(Dpath) + 1) = Dpath & IO.Path.DirectorySeparatorChar Then '图片在同一目录下
                     PicFileName = Strings.Right(Replace(PicFileName, Dpath, ""), Len(Replace(PicFileName, Dpath, "")) - 1)
                 Else
                     PicFileName = Application.StartupPath + "/images/"
@@ -109,7 +109,7 @@ Partial Public Class Form2
             Dpath = Application.StartupPath
             PicFileName = OpenFileDialog1.FileName
             If PicFileName <> "" Then
-                If Strings.Left(PicFileName, Len(Dpath)) = Dpath Then '图片在同一目录下
+                If Strings.Left(PicFileName, Len(Dpath) + 1) = Dpath & IO.Path.DirectorySeparatorChar Then '图片在同一目录下
                     PicFileName = Strings.Right(Replace(PicFileName, Dpath, ""), Len(Replace(PicFileName, Dpath, "")) - 1)
                 Else
                     PicFileName = Application.StartupPath + "/images/"
@@ -146,7 +146,7 @@ Partial Public Class Form2
             Dpath = Application.StartupPath
             PicFileName = OpenFileDialog1.FileName
             If PicFileName <> "" Then
-                If Strings.Left(PicFileName, Len(Dpath)) = Dpath Then '图片在同一目录下
+                If Strings.Left(PicFileName, Len(Dpath) + 1) = Dpath & IO.Path.DirectorySeparatorChar Then '图片在同一目录下
                     PicFileName = Strings.Right(Replace(PicFileName, Dpath, ""), Len(Replace(PicFileName, Dpath, "")) - 1)
                 Else
                     PicFileName = Application.StartupPath + "/images/"
@@ -247,9 +247,9 @@ Partial Public Class Form2
             ' font.
             T64.Font = FontDialog1.Font
             T64.ForeColor = FontDialog1.Color
-            Dim ss As String = FontDialog1.Color.ToString
-            ' Color.ToString gives "Color [Gray]" for a named colour, which is reduced here to
-            ' "Gray".
+            Dim ss As String = ColorTranslator.ToHtml(FontDialog1.Color)
+            ' ToHtml gives "Gray" for a named colour and "#0A141E" for any other, with no commas
+            ' to shift the fields after it.
             Dim str As String = Replace(Replace(ss, "Color [", ""), "]", "") '转换颜色显示 Color [Gray]
 
             ' Font.ToString has the form "[Font: Name=Arial, Size=9, Units=3, GdiCharSet=1,

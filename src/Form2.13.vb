@@ -541,7 +541,7 @@ Partial Public Class Form2
             ' A file anywhere under the startup folder is stored by its relative path, so
             ' C:\App\sound\x.wav becomes sound\x.wav. Unlike Button12, no particular subfolder is
             ' required.
-            If Strings.Left(LuJin, Len(AppPath)) = AppPath Then
+            If Strings.Left(LuJin, Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
                 LuJin = Strings.Right(Replace(LuJin, AppPath, ""), Len(Replace(LuJin, AppPath, "")) - 1)
             Else
                 ' Files from elsewhere are copied into the sound folder, overwriting a file of the
@@ -612,7 +612,7 @@ Partial Public Class Form2
 
     '水印
     Private Sub T131_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T131.TextChanged
-        '水印透明度
+        '上间距 (L131)
         If isFirstPostBack Then
             Dim cn As New OleDbConnection
             cn.ConnectionString = DB_CnStr()
@@ -639,7 +639,7 @@ Partial Public Class Form2
         End If
     End Sub
     Private Sub T132_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T132.TextChanged
-        '水印文字
+        '左间距 (L132)
         If isFirstPostBack Then
             Dim cn As New OleDbConnection
             cn.ConnectionString = DB_CnStr()
@@ -692,7 +692,7 @@ Partial Public Class Form2
             If LuJin = "" Then Exit Sub
             ' This uses the same relative-path rule as the sound button. Files outside the startup
             ' folder are shrunk and saved into images, as in Button12.
-            If Strings.Left(LuJin, Len(AppPath)) = AppPath Then
+            If Strings.Left(LuJin, Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
                 LuJin = Strings.Right(Replace(LuJin, AppPath, ""), Len(Replace(LuJin, AppPath, "")) - 1)
             Else
                 Dim di As String = Application.StartupPath & "/images/"

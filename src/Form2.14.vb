@@ -23,7 +23,7 @@ Partial Public Class Form2
                 ' Files inside the program folder are stored relative to it. Example: StartupPath
                 ' "C:\App" and "C:\App\images\bg.jpg" give "images\bg.jpg". Files elsewhere go
                 ' through GetMinPic1 and are saved under images with the same name.
-                If Microsoft.VisualBasic.Left(sImg, Len(sAPP)) = sAPP Then
+                If Microsoft.VisualBasic.Left(sImg, Len(sAPP) + 1) = sAPP & IO.Path.DirectorySeparatorChar Then
                     sImg = Microsoft.VisualBasic.Right(Replace(sImg, sAPP, ""), Len(Replace(sImg, sAPP, "")) - 1)
                 Else
                     sImg = Application.StartupPath + "/images/"
@@ -60,7 +60,7 @@ Partial Public Class Form2
             Dim sAPP As String = Application.StartupPath
             Dim sMus As String = OpenFileDialog1.FileName
             If sMus <> "" Then
-                If Microsoft.VisualBasic.Left(sMus, Len(sAPP)) = sAPP Then
+                If Microsoft.VisualBasic.Left(sMus, Len(sAPP) + 1) = sAPP & IO.Path.DirectorySeparatorChar Then
                     sMus = Microsoft.VisualBasic.Right(Replace(sMus, sAPP, ""), Len(Replace(sMus, sAPP, "")) - 1)
                 Else
                     ' Copy overwrites any file of the same name already in the sound folder. Any
@@ -82,7 +82,7 @@ Partial Public Class Form2
             Dim sAPP As String = Application.StartupPath
             Dim sImg As String = OpenFileDialog1.FileName
             If sImg <> "" Then
-                If Microsoft.VisualBasic.Left(sImg, Len(sAPP)) = sAPP Then
+                If Microsoft.VisualBasic.Left(sImg, Len(sAPP) + 1) = sAPP & IO.Path.DirectorySeparatorChar Then
                     sImg = Microsoft.VisualBasic.Right(Replace(sImg, sAPP, ""), Len(Replace(sImg, sAPP, "")) - 1)
                 Else
                     sImg = Application.StartupPath + "/images/"
@@ -185,9 +185,10 @@ Partial Public Class Form2
                     End If
                 Next
             Catch ex As Exception
+                ' A list that cannot be read imports nothing.
+                MsgBox(ex.Message & vbCrLf & vbCrLf & LianXi)
+                Exit Sub
             End Try
-            ' If reading fails, the error is swallowed and the loop below runs over whatever
-            ' ChouJiangHaoMaArr already held.
             ProgressBar1.Maximum = ChouJiangHaoMaArr.Length
             sSQL = ""
             For iLoop = 0 To UBound(ChouJiangHaoMaArr)

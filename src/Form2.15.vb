@@ -46,14 +46,17 @@ Partial Public Class Form2
             If cd = "" Then Return
             ' Removes the program-folder prefix and the separator after it. With the folder C:\App
             ' and the file C:\App\pics\a.png, cd becomes pics\a.png.
-            If Strings.Left(cd, Len(cangDian的目录)) = cangDian的目录 Then
+            If Strings.Left(cd, Len(cangDian的目录) + 1) = cangDian的目录 & IO.Path.DirectorySeparatorChar Then
                 cd = Strings.Right(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary), Len(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary)) - 1)
             Else
                 ' The copy keeps only the file name, so pictures with the same name from different
                 ' folders go to the same file in images.
                 cd = Application.StartupPath & "/images/"
-                Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                Pzz = GetMinPic1(yuanTu)
                 Pzz.Save(cd & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                yuanTu.Dispose()
+                Pzz.Dispose()
                 Pzz = Nothing
                 cd = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
 
@@ -90,12 +93,15 @@ Partial Public Class Form2
             cangDian的目录 = Application.StartupPath
             cd = OpenFileDialog1.FileName
             If cd = "" Then Return
-            If Strings.Left(cd, Len(cangDian的目录)) = cangDian的目录 Then
+            If Strings.Left(cd, Len(cangDian的目录) + 1) = cangDian的目录 & IO.Path.DirectorySeparatorChar Then
                 cd = Strings.Right(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary), Len(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary)) - 1)
             Else
                 cd = Application.StartupPath & "/images/"
-                Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                Pzz = GetMinPic1(yuanTu)
                 Pzz.Save(cd & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                yuanTu.Dispose()
+                Pzz.Dispose()
                 Pzz = Nothing
                 cd = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
             End If
@@ -125,12 +131,15 @@ Partial Public Class Form2
             cangDian的目录 = Application.StartupPath
             cd = OpenFileDialog1.FileName
             If cd = "" Then Return
-            If Strings.Left(cd, Len(cangDian的目录)) = cangDian的目录 Then
+            If Strings.Left(cd, Len(cangDian的目录) + 1) = cangDian的目录 & IO.Path.DirectorySeparatorChar Then
                 cd = Strings.Right(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary), Len(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary)) - 1)
             Else
                 cd = Application.StartupPath & "/images/"
-                Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                Pzz = GetMinPic1(yuanTu)
                 Pzz.Save(cd & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                yuanTu.Dispose()
+                Pzz.Dispose()
                 Pzz = Nothing
                 cd = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
             End If
@@ -160,12 +169,15 @@ Partial Public Class Form2
             cangDian的目录 = Application.StartupPath
             cd = OpenFileDialog1.FileName
             If cd = "" Then Return
-            If Strings.Left(cd, Len(cangDian的目录)) = cangDian的目录 Then
+            If Strings.Left(cd, Len(cangDian的目录) + 1) = cangDian的目录 & IO.Path.DirectorySeparatorChar Then
                 cd = Strings.Right(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary), Len(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary)) - 1)
             Else
                 cd = Application.StartupPath & "/images/"
-                Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                Pzz = GetMinPic1(yuanTu)
                 Pzz.Save(cd & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                yuanTu.Dispose()
+                Pzz.Dispose()
                 Pzz = Nothing
                 cd = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
             End If

@@ -58,7 +58,7 @@ Partial Public Class Form2
             If PathStr = "" Then Exit Sub
             ' A file under the startup folder is stored as a relative path; Right drops the
             ' separator left after removing the folder.
-            If Strings.Left(PathStr, Len(StartPath)) = StartPath Then
+            If Strings.Left(PathStr, Len(StartPath) + 1) = StartPath & IO.Path.DirectorySeparatorChar Then
                 PathStr = Strings.Right(Replace(PathStr, StartPath, ""), Len(Replace(PathStr, StartPath, "")) - 1)
             Else
                 ' A file from elsewhere is copied into the images folder, shrunk to at most
@@ -246,7 +246,7 @@ Partial Public Class Form2
         Dim PathStr As String = OpenFileDialog1.FileName
         ' A sound under the startup folder is stored as a relative path; a cancelled dialog
         ' gives an empty path and nothing is saved.
-        If Strings.Left(PathStr, Len(path)) = path Then
+        If Strings.Left(PathStr, Len(path) + 1) = path & IO.Path.DirectorySeparatorChar Then
             PathStr = Strings.Right(Replace(PathStr, path, ""), Len(Replace(PathStr, path, "")) - 1)
         End If
         If PathStr <> "" Then
@@ -254,11 +254,11 @@ Partial Public Class Form2
             YSCm = New System.Data.OleDb.OleDbCommand("update jiangxiang set [q3]=? where [q0]=" & JX1S(1) & "", OleCn)
             YSCm.Parameters.AddWithValue("@q3", PathStr)
             YSCm.ExecuteNonQuery()
-            OleCn.Close()
-            OleCn = Nothing
             ' Plays the chosen sound once it has been saved.
             PlayFile(PathStr)
         End If
+        OleCn.Close()
+        OleCn = Nothing
 
     End Sub
 

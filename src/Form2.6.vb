@@ -115,8 +115,8 @@ Partial Public Class Form2
             Dim txt6 As New TextBox '中奖率
             txt6.Name = "JX6_" & reader("Q0")
             ' Win rate is Q4 / RS * 100, rounded to 2 places. For example, 5 of RS = 40 gives
-            ' "12.5%".
-            txt6.Text = Math.Round(CInt(txt4.Text) / RS * 100, 2) & "%"
+            ' "12.5%". With no total, as in ShowJXGL, it is "0%".
+            txt6.Text = If(RS > 0, Math.Round(Val(txt4.Text) / RS * 100, 2) & "%", "0%")
             txt6.Enabled = False
             txt6.Width = "42"
             txt6.Location = New System.Drawing.Point(298, 30 * xeli)
@@ -253,13 +253,13 @@ Partial Public Class Form2
                 Panel1.Controls.Item("JX4_" & reader("Q0")).Enabled = False
                 ' Stock is copied into the Q4 box only when it is above 0. Otherwise the box keeps
                 ' its database value.
-                If CInt(reader("Q5").ToString) > 0 Then Panel1.Controls.Item("JX4_" & reader("Q0")).Text = Panel1.Controls.Item("JX5_" & reader("Q0")).text
+                If Val(reader("Q5").ToString) > 0 Then Panel1.Controls.Item("JX4_" & reader("Q0")).Text = Panel1.Controls.Item("JX5_" & reader("Q0")).text
                 Panel1.Controls.Item("JX5_" & reader("Q0")).BackColor = Color.PaleTurquoise
             End If
             ' With no total from ZJS, every rate shows "0%".
             RS = ZJS()
             If RS > 0 Then
-                Panel1.Controls.Item("JX6_" & reader("Q0")).text = Math.Round(CInt(Panel1.Controls.Item("JX4_" & reader("Q0")).Text) / RS * 100, 2) & "%"
+                Panel1.Controls.Item("JX6_" & reader("Q0")).text = Math.Round(Val(Panel1.Controls.Item("JX4_" & reader("Q0")).Text) / RS * 100, 2) & "%"
             Else
                 Panel1.Controls.Item("JX6_" & reader("Q0")).text = "0%"
             End If
@@ -282,7 +282,7 @@ Partial Public Class Form2
             ' Cancelling the dialog leaves FileName empty, and the method exits at the check
             ' below.
             If LPMC <> "" Then
-                If Strings.Left(LPMC, Len(lpath)) = lpath Then
+                If Strings.Left(LPMC, Len(lpath) + 1) = lpath & IO.Path.DirectorySeparatorChar Then
                     ' A file under StartupPath is stored relative to it, with the leading
                     ' separator removed. C:\App\images\a.png becomes "images\a.png".
                     LPMC = Strings.Right(Replace(LPMC, lpath, ""), Len(Replace(LPMC, lpath, "")) - 1)

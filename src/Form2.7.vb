@@ -339,7 +339,7 @@ Partial Public Class Form2
             If TmpPath <> "" Then
                 ' A file already under the program folder is stored relative to it. After the
                 ' prefix and its separator are cut, "C:\App\sound\a.wav" becomes "sound\a.wav".
-                If Strings.Left(TmpPath, Len(TmpDir)) = TmpDir Then
+                If Strings.Left(TmpPath, Len(TmpDir) + 1) = TmpDir & IO.Path.DirectorySeparatorChar Then
                     TmpPath = Strings.Right(Replace(TmpPath, TmpDir, ""), Len(Replace(TmpPath, TmpDir, "")) - 1)
                 Else
                     ' Any other file is copied into the sound folder, replacing a file of the same
@@ -397,10 +397,9 @@ Partial Public Class Form2
             '设置好字体
             B21.Font = FontDialog1.Font
             B21.ForeColor = FontDialog1.Color
-            ' Color.ToString is "Color [Red]" for a named colour, which leaves "Red". A colour
-            ' without a name leaves "A=255, R=10, G=20, B=30", which has its own commas and so
-            ' adds fields to the list.
-            Dim TmpStr As String = Replace(Replace(FontDialog1.Color.ToString, "Color [", ""), "]", "")
+            ' ToHtml is "Red" for a named colour and "#0A141E" for a colour without a name, so
+            ' the colour adds no commas of its own to the list.
+            Dim TmpStr As String = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
             Dim v(), Tmpv()
             ' FontDialog1.Font.ToString gives text like "[Font: Name=Arial, Size=9, Units=3,
             ' GdiCharSet=1, GdiVerticalFont=False]". The brackets are cut off here and each
@@ -542,7 +541,7 @@ Partial Public Class Form2
             '设置好字体
             B26.Font = FontDialog1.Font
             B26.ForeColor = FontDialog1.Color
-            Dim TmpStr As String = Replace(Replace(FontDialog1.Color.ToString, "Color [", ""), "]", "")
+            Dim TmpStr As String = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
             Dim v(), Tmpv()
             v = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",") '去掉括号
             Dim i

@@ -705,9 +705,9 @@ Partial Public Class Form2
             SR1d.Font = FontDialog1.Font
             SR1d.ForeColor = FontDialog1.Color
             Dim uV As String, uV1() As Object
-            ' Color.ToString gives "Color [Red]" for a named colour, which leaves "Red". A custom
-            ' colour leaves "A=255, R=10, G=20, B=30", which holds commas of its own.
-            uV = FontDialog1.Color.ToString
+            ' ToHtml gives "Red" for a named colour and "#0A141E" for any other, without the
+            ' commas that would shift the fields after it; FromHtml reads both back.
+            uV = ColorTranslator.ToHtml(FontDialog1.Color)
             uV = Replace(uV, "Color [", "")
             uV = Replace(uV, "]", "")
             Dim tm1() As Object

@@ -48,12 +48,15 @@ Public Class Form2Tests
         f.SR1c.SelectedIndex = 0
         f.SR1f.Text = "100"
         f.SR1j.Text = "7"
+        ' A colour without a name, chosen in the font dialog, is stored without commas of its own.
+        f.SR1d.ForeColor = Color.FromArgb(10, 20, 30)
+        Answer(Sub() Click(f.SR1d))
 
         f = Reopen(f)
         Assert.True(f.SR1.Checked)
         Assert.Equal({"姓名", "3", "文本", "100", "7"}, {f.SR1a.Text, f.SR1b.Text, f.SR1c.Text, f.SR1f.Text, f.SR1j.Text})
         Assert.True(f.SR1d.Font.Bold)
-        Assert.Equal(Color.Blue.ToArgb(), f.SR1d.ForeColor.ToArgb())
+        Assert.Equal(Color.FromArgb(10, 20, 30).ToArgb(), f.SR1d.ForeColor.ToArgb())
         ' Filling the fields wrote nothing back.
         Assert.True(IsDBNull(Sql("select Q9 from shuru where Q0=2")))
     End Sub
@@ -107,6 +110,11 @@ Public Class Form2Tests
         IO.File.Delete(file)
         Assert.Equal("恭喜，共成功导入2条奖项", said.Single())
         Assert.Equal("张三:4:4:2|李四:4:4:2", Sql("select group_concat(Q1||':'||Q4||':'||Q5||':'||Q10, '|') from jiangxiang where Q0>1"))
+        ' A list that can no longer be read is reported, and the names read before are not
+        ' imported again.
+        said = Answer(Sub() f.DaoRu())
+        Assert.DoesNotContain("恭喜", said.Single())
+        Assert.Equal(3L, Sql("select count(*) from jiangxiang"))
     End Sub
 
     <Fact>
@@ -128,10 +136,12 @@ Public Class Form2Tests
     <Fact>
     Public Sub RatesAddUpAfterSwitchingTheMode()
         Sql("update qnbase set Q16='按概率出奖'")
-        Sql("insert into jiangxiang(Q1,Q4,Q5) values('一等奖',1,1),('二等奖',1,3)")
+        Sql("insert into jiangxiang(Q1,Q4,Q5) values('一等奖',0,1),('二等奖',0,3),('三等奖',NULL,NULL)")
+        ' With no weight above 0 there is no total, and every rate is 0%.
         Dim f As Form2 = Open()
+        Assert.Equal({"0%", "0%", "0%"}, {Jx(f, "6", 1).Text, Jx(f, "6", 2).Text, Jx(f, "6", 3).Text})
         f.T16.SelectedItem = "按实际奖品数出奖"
-        Assert.Equal({"25%", "75%"}, {Jx(f, "6", 1).Text, Jx(f, "6", 2).Text})
+        Assert.Equal({"25%", "75%", "0%"}, {Jx(f, "6", 1).Text, Jx(f, "6", 2).Text, Jx(f, "6", 3).Text})
     End Sub
 
     <Fact>

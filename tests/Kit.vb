@@ -51,7 +51,8 @@ Public Module Kit
         Raise(c, "OnClick", EventArgs.Empty)
     End Sub
 
-    ' Runs an action and answers each message box it shows with reply; gives back their texts.
+    ' Runs an action and answers each message box and common dialog (a font dialog, say) it shows
+    ' with reply; gives back the message boxes' texts.
     Public Function Answer(ByVal action As Action, Optional ByVal reply As DialogResult = DialogResult.OK) As List(Of String)
         Dim texts As New List(Of String)
         Dim t As New Timer
@@ -60,6 +61,8 @@ Public Module Kit
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                    If f.GetType().Name = "MessageBoxForm" Then
                                        texts.Add(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+                                       f.DialogResult = reply
+                                   ElseIf f.GetType().Name = "DialogForm" Then
                                        f.DialogResult = reply
                                    End If
                                Next
