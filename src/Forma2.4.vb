@@ -431,8 +431,11 @@ Partial Public Class Forma2
                     ' in the images folder beneath the program folder. If that folder does not
                     ' exist, the save throws and the catch below reports it.
                     xt_path = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(xt_path & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     ' The stored path uses a forward slash here, while paths kept in place use the
                     ' separators of the picked file.
@@ -644,8 +647,11 @@ Partial Public Class Forma2
                     xt_path = Strings.Right(Replace(xt_path, AppPath, ""), Len(Replace(xt_path, AppPath, "")) - 1)
                 Else
                     xt_path = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic1(yuanTu)
                     Pzz.Save(xt_path & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     xt_path = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -711,8 +717,11 @@ Partial Public Class Forma2
                     xt_path = Strings.Right(Replace(xt_path, AppPath, ""), Len(Replace(xt_path, AppPath, "")) - 1)
                 Else
                     xt_path = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic1(yuanTu)
                     Pzz.Save(xt_path & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     xt_path = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If

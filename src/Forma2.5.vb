@@ -247,10 +247,13 @@ Partial Public Class Forma2
                     '绝对路径
                     Pathcc = Application.StartupPath & "/images/"
                     '缩小图片
-                    Pzz = GetMinPic1(System.Drawing.Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As System.Drawing.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic1(yuanTu)
                     ' The shrunk copy keeps the source file name. Pictures with the same name from
                     ' different folders therefore target the same file in images.
                     Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     ' Stored paths are always relative to the program folder, so the settings row
                     ' stays valid if the folder moves.
@@ -493,8 +496,11 @@ Partial Public Class Forma2
                     '绝对路径
                     Pathcc = Application.StartupPath & "/images/"
                     '缩小图片
-                    Pzz = GetMinPic(System.Drawing.Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As System.Drawing.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     Pathcc = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -723,8 +729,11 @@ Partial Public Class Forma2
                     '绝对路径
                     Pathcc = Application.StartupPath & "/images/"
                     '缩小图片
-                    Pzz = GetMinPic1(System.Drawing.Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As System.Drawing.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic1(yuanTu)
                     Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     Pathcc = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -758,8 +767,11 @@ Partial Public Class Forma2
                     '绝对路径
                     Pathcc = Application.StartupPath & "/images/"
                     '缩小图片
-                    Pzz = GetMinPic1(System.Drawing.Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As System.Drawing.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic1(yuanTu)
                     Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     Pathcc = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If

@@ -579,8 +579,11 @@ Partial Public Class Forma2
                     ' A file from anywhere else is passed through GetMinPic1 and saved under the
                     ' same file name in the images folder. It replaces any file there with that
                     ' name.
-                    Dim pic As System.Drawing.Image = GetMinPic1(System.Drawing.Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As System.Drawing.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
+                    Dim pic As System.Drawing.Image = GetMinPic1(yuanTu)
                     pic.Save(fpath & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    pic.Dispose()
                     pic = Nothing
                     ' Setting T122.Text fires T122_TextChanged, which writes the path to Q122.
                     ' This branch stores "/" while the branch above keeps "\".

@@ -227,8 +227,11 @@ Partial Public Class Forma2
                     SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
                 Else
                     SelectFilepath = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(SelectFilepath & Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     SelectFilepath = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -259,8 +262,11 @@ Partial Public Class Forma2
                     SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
                 Else
                     SelectFilepath = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(SelectFilepath & Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     SelectFilepath = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -287,8 +293,11 @@ Partial Public Class Forma2
                     SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
                 Else
                     SelectFilepath = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(SelectFilepath & Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     SelectFilepath = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -374,8 +383,11 @@ Partial Public Class Forma2
                     SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
                 Else
                     SelectFilepath = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(SelectFilepath & Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     SelectFilepath = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -401,8 +413,11 @@ Partial Public Class Forma2
                     SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
                 Else
                     SelectFilepath = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(SelectFilepath & Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     SelectFilepath = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -467,8 +482,11 @@ Partial Public Class Forma2
                     SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
                 Else
                     SelectFilepath = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(SelectFilepath & Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     SelectFilepath = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If

@@ -369,8 +369,11 @@ Partial Public Class Forma2
         Dim SelectFilepath As String = OpenFileDialog1.FileName
         If SelectFilepath = "" Then Return ""
         If Strings.Left(SelectFilepath, Len(NowFilepath)) = NowFilepath Then Return Mid(SelectFilepath, Len(NowFilepath) + 2)
-        Pzz = GetMinPic(Image.FromFile(SelectFilepath))
+        Dim yuanTu As Image = Image.FromFile(SelectFilepath)
+        Pzz = GetMinPic(yuanTu)
         Pzz.Save(NowFilepath & "/images/" & IO.Path.GetFileName(SelectFilepath))
+        yuanTu.Dispose()
+        Pzz.Dispose()
         Pzz = Nothing
         Return "images/" & IO.Path.GetFileName(SelectFilepath)
     End Function
