@@ -424,7 +424,7 @@ Partial Public Class Forma2
                 ' relative to that folder. With StartupPath "C:\App" and file
                 ' "C:\App\images\a.png", Replace leaves "\images\a.png", and Right drops the
                 ' leading separator, giving "images\a.png".
-                If Strings.Left(xt_path, Len(AppPath)) = AppPath Then
+                If Strings.Left(xt_path, Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
                     xt_path = Strings.Right(Replace(xt_path, AppPath, ""), Len(Replace(xt_path, AppPath, "")) - 1)
                 Else
                     ' Any other picture is resized by GetMinPic and saved under its own file name
@@ -643,7 +643,7 @@ Partial Public Class Forma2
             AppPath = Application.StartupPath
             xt_path = OpenFileDialog1.FileName
             If xt_path <> "" Then
-                If Strings.Left(xt_path, Len(AppPath)) = AppPath Then
+                If Strings.Left(xt_path, Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
                     xt_path = Strings.Right(Replace(xt_path, AppPath, ""), Len(Replace(xt_path, AppPath, "")) - 1)
                 Else
                     xt_path = Application.StartupPath & "/images/"
@@ -713,7 +713,7 @@ Partial Public Class Forma2
             AppPath = Application.StartupPath
             xt_path = OpenFileDialog1.FileName
             If xt_path <> "" Then
-                If Strings.Left(xt_path, Len(AppPath)) = AppPath Then
+                If Strings.Left(xt_path, Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
                     xt_path = Strings.Right(Replace(xt_path, AppPath, ""), Len(Replace(xt_path, AppPath, "")) - 1)
                 Else
                     xt_path = Application.StartupPath & "/images/"

@@ -240,7 +240,7 @@ Partial Public Class Forma2
             If Not Pathcc = "" Then
                 ' The prefix test compares text exactly. A path under the program folder written
                 ' with different letter case is treated as outside and gets copied into images.
-                If Strings.Left(Pathcc, Len(SITE)) = SITE Then
+                If Strings.Left(Pathcc, Len(SITE) + 1) = SITE & IO.Path.DirectorySeparatorChar Then
                     '相对路径
                     Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
                 Else
@@ -489,7 +489,7 @@ Partial Public Class Forma2
             Dim Pathcc As String = OpenFileDialog1.FileName
 
             If Not Pathcc = "" Then
-                If Strings.Left(Pathcc, Len(SITE)) = SITE Then
+                If Strings.Left(Pathcc, Len(SITE) + 1) = SITE & IO.Path.DirectorySeparatorChar Then
                     '相对路径
                     Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
                 Else
@@ -722,7 +722,7 @@ Partial Public Class Forma2
             Dim Pathcc As String = OpenFileDialog1.FileName
 
             If Not Pathcc = "" Then
-                If Strings.Left(Pathcc, Len(SITE)) = SITE Then
+                If Strings.Left(Pathcc, Len(SITE) + 1) = SITE & IO.Path.DirectorySeparatorChar Then
                     '相对路径
                     Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
                 Else
@@ -760,7 +760,7 @@ Partial Public Class Forma2
             Dim Pathcc As String = OpenFileDialog1.FileName
 
             If Not Pathcc = "" Then
-                If Strings.Left(Pathcc, Len(SITE)) = SITE Then
+                If Strings.Left(Pathcc, Len(SITE) + 1) = SITE & IO.Path.DirectorySeparatorChar Then
                     '相对路径
                     Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
                 Else

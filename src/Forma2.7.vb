@@ -25,7 +25,7 @@ Partial Public Class Forma2
         If SelectFilepath <> "" Then
             ' This is a case-sensitive prefix test against the startup folder. A file already
             ' inside that folder is used where it is and is not copied.
-            If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath)) = NowFilepath Then
+            If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                 ' Example: with startup path C:\Draw and file C:\Draw\sound\a.wav, the Replace
                 ' leaves "\sound\a.wav" (12 characters). Right(..., 11) then drops the leading
                 ' separator to give "sound\a.wav".
@@ -222,7 +222,7 @@ Partial Public Class Forma2
             SelectFilepath = OpenFileDialog1.FileName
             Dim fpzz As Integer
             If SelectFilepath <> "" Then
-                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath)) = NowFilepath Then
+                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
                     SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
                 Else
@@ -257,7 +257,7 @@ Partial Public Class Forma2
             SelectFilepath = OpenFileDialog1.FileName
             Dim fpzz As Integer
             If SelectFilepath <> "" Then
-                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath)) = NowFilepath Then
+                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
                     SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
                 Else
@@ -288,7 +288,7 @@ Partial Public Class Forma2
             SelectFilepath = OpenFileDialog1.FileName
             Dim fpzz As Integer
             If SelectFilepath <> "" Then
-                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath)) = NowFilepath Then
+                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
                     SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
                 Else
@@ -378,7 +378,7 @@ Partial Public Class Forma2
             SelectFilepath = OpenFileDialog1.FileName
             Dim fpzz As Integer
             If SelectFilepath <> "" Then
-                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath)) = NowFilepath Then
+                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
                     SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
                 Else
@@ -408,7 +408,7 @@ Partial Public Class Forma2
             SelectFilepath = OpenFileDialog1.FileName
             Dim fpzz As Integer
             If SelectFilepath <> "" Then
-                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath)) = NowFilepath Then
+                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
                     SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
                 Else
@@ -440,7 +440,7 @@ Partial Public Class Forma2
         SelectFilepath = OpenFileDialog1.FileName
         Dim fpzz As Integer
         If SelectFilepath <> "" Then
-            If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath)) = NowFilepath Then
+            If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                 fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
                 SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
             Else
@@ -477,7 +477,7 @@ Partial Public Class Forma2
             SelectFilepath = OpenFileDialog1.FileName
             Dim fpzz As Integer
             If SelectFilepath <> "" Then
-                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath)) = NowFilepath Then
+                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
                     SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
                 Else

@@ -309,7 +309,7 @@ Partial Public Class Forma2
         OpenFileDialog1.ShowDialog()
         Dim path = Application.StartupPath
         Dim PathStr As String = OpenFileDialog1.FileName
-        If Strings.Left(PathStr, Len(path)) = path Then PathStr = Mid(PathStr, Len(path) + 2)
+        If Strings.Left(PathStr, Len(path) + 1) = path & IO.Path.DirectorySeparatorChar Then PathStr = Mid(PathStr, Len(path) + 2)
         If PathStr <> "" Then
             JXSave(sender, "q3", PathStr)
             PlayFile(PathStr)

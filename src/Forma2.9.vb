@@ -368,7 +368,7 @@ Partial Public Class Forma2
         Dim NowFilepath As String = Application.StartupPath
         Dim SelectFilepath As String = OpenFileDialog1.FileName
         If SelectFilepath = "" Then Return ""
-        If Strings.Left(SelectFilepath, Len(NowFilepath)) = NowFilepath Then Return Mid(SelectFilepath, Len(NowFilepath) + 2)
+        If Strings.Left(SelectFilepath, Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then Return Mid(SelectFilepath, Len(NowFilepath) + 2)
         Dim yuanTu As Image = Image.FromFile(SelectFilepath)
         Pzz = GetMinPic(yuanTu)
         Pzz.Save(NowFilepath & "/images/" & IO.Path.GetFileName(SelectFilepath))
@@ -407,7 +407,7 @@ Partial Public Class Forma2
             Dim TmpDir As String = Application.StartupPath
             Dim TmpPath As String = OpenFileDialog1.FileName
             If TmpPath = "" Then Exit Sub
-            If Strings.Left(TmpPath, Len(TmpDir)) = TmpDir Then
+            If Strings.Left(TmpPath, Len(TmpDir) + 1) = TmpDir & IO.Path.DirectorySeparatorChar Then
                 TmpPath = Mid(TmpPath, Len(TmpDir) + 2)
             Else
                 IO.File.Copy(TmpPath, TmpDir & "/sound/" & IO.Path.GetFileName(TmpPath), True)
