@@ -598,7 +598,7 @@ Partial Public Class Forma2
     End Sub
 
     Private Sub T123_TextChanged(sender As Object, e As System.EventArgs) Handles T123.TextChanged
-        '小客栈标题文字[Q123]
+        'Logo宽度[Q123]
         Dim cn As New System.Data.OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
