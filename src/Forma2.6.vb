@@ -453,7 +453,12 @@ Partial Public Class Forma2
     End Sub
     Private Sub Button11_Click(sender As System.Object, e As System.EventArgs) Handles Button11.Click
         ' Panel1 is emptied before ShowJX is called.
+        Dim jiuKongJian(Panel1.Controls.Count - 1) As Control
+        Panel1.Controls.CopyTo(jiuKongJian, 0)
         Panel1.Controls.Clear()
+        For Each kj As Control In jiuKongJian
+            kj.Dispose()
+        Next
         ShowJX()
     End Sub
     Private Sub T104_CheckedChanged(sender As Object, e As System.EventArgs) Handles T104.CheckedChanged

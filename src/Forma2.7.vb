@@ -47,8 +47,13 @@ Partial Public Class Forma2
 
 
     Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click
-        ' Controls.Clear removes the panel's child controls without disposing them.
+        ' Controls.Clear removes the panel's child controls, which are then disposed.
+        Dim jiuKongJian(Panel1.Controls.Count - 1) As Control
+        Panel1.Controls.CopyTo(jiuKongJian, 0)
         Panel1.Controls.Clear()
+        For Each kj As Control In jiuKongJian
+            kj.Dispose()
+        Next
         ' ReStar finishes its update and closes its connection before ShowJX is called.
         ReStar()
         ShowJX()

@@ -369,7 +369,12 @@ Partial Public Class Forma2
             cmd.ExecuteNonQuery()
             Conn.Close()
             Conn = Nothing
+            Dim jiuKongJian(Me.Panel1.Controls.Count - 1) As Control
+            Me.Panel1.Controls.CopyTo(jiuKongJian, 0)
             Me.Panel1.Controls.Clear()
+            For Each kj As Control In jiuKongJian
+                kj.Dispose()
+            Next
             ShowJX()
         End If
     End Sub

@@ -431,7 +431,12 @@ Partial Public Class Forma2
         MyDBCmd.ExecuteNonQuery()
         myDBConn.Close()
         myDBConn = Nothing
+        Dim jiuKongJian(Panel1.Controls.Count - 1) As Control
+        Panel1.Controls.CopyTo(jiuKongJian, 0)
         Panel1.Controls.Clear()
+        For Each kj As Control In jiuKongJian
+            kj.Dispose()
+        Next
         ShowJX()
     End Sub
 
