@@ -424,15 +424,18 @@ Partial Public Class Forma2
                 ' relative to that folder. With StartupPath "C:\App" and file
                 ' "C:\App\images\a.png", Replace leaves "\images\a.png", and Right drops the
                 ' leading separator, giving "images\a.png".
-                If Strings.Left(xt_path, Len(AppPath)) = AppPath Then
+                If Strings.Left(xt_path, Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
                     xt_path = Strings.Right(Replace(xt_path, AppPath, ""), Len(Replace(xt_path, AppPath, "")) - 1)
                 Else
                     ' Any other picture is resized by GetMinPic and saved under its own file name
                     ' in the images folder beneath the program folder. If that folder does not
                     ' exist, the save throws and the catch below reports it.
                     xt_path = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(xt_path & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     ' The stored path uses a forward slash here, while paths kept in place use the
                     ' separators of the picked file.
@@ -640,12 +643,15 @@ Partial Public Class Forma2
             AppPath = Application.StartupPath
             xt_path = OpenFileDialog1.FileName
             If xt_path <> "" Then
-                If Strings.Left(xt_path, Len(AppPath)) = AppPath Then
+                If Strings.Left(xt_path, Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
                     xt_path = Strings.Right(Replace(xt_path, AppPath, ""), Len(Replace(xt_path, AppPath, "")) - 1)
                 Else
                     xt_path = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic1(yuanTu)
                     Pzz.Save(xt_path & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     xt_path = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -707,12 +713,15 @@ Partial Public Class Forma2
             AppPath = Application.StartupPath
             xt_path = OpenFileDialog1.FileName
             If xt_path <> "" Then
-                If Strings.Left(xt_path, Len(AppPath)) = AppPath Then
+                If Strings.Left(xt_path, Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
                     xt_path = Strings.Right(Replace(xt_path, AppPath, ""), Len(Replace(xt_path, AppPath, "")) - 1)
                 Else
                     xt_path = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic1(yuanTu)
                     Pzz.Save(xt_path & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     xt_path = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If

@@ -240,17 +240,20 @@ Partial Public Class Forma2
             If Not Pathcc = "" Then
                 ' The prefix test compares text exactly. A path under the program folder written
                 ' with different letter case is treated as outside and gets copied into images.
-                If Strings.Left(Pathcc, Len(SITE)) = SITE Then
+                If Strings.Left(Pathcc, Len(SITE) + 1) = SITE & IO.Path.DirectorySeparatorChar Then
                     '相对路径
                     Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
                 Else
                     '绝对路径
                     Pathcc = Application.StartupPath & "/images/"
                     '缩小图片
-                    Pzz = GetMinPic1(System.Drawing.Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As System.Drawing.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic1(yuanTu)
                     ' The shrunk copy keeps the source file name. Pictures with the same name from
                     ' different folders therefore target the same file in images.
                     Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     ' Stored paths are always relative to the program folder, so the settings row
                     ' stays valid if the folder moves.
@@ -486,15 +489,18 @@ Partial Public Class Forma2
             Dim Pathcc As String = OpenFileDialog1.FileName
 
             If Not Pathcc = "" Then
-                If Strings.Left(Pathcc, Len(SITE)) = SITE Then
+                If Strings.Left(Pathcc, Len(SITE) + 1) = SITE & IO.Path.DirectorySeparatorChar Then
                     '相对路径
                     Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
                 Else
                     '绝对路径
                     Pathcc = Application.StartupPath & "/images/"
                     '缩小图片
-                    Pzz = GetMinPic(System.Drawing.Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As System.Drawing.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     Pathcc = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -716,15 +722,18 @@ Partial Public Class Forma2
             Dim Pathcc As String = OpenFileDialog1.FileName
 
             If Not Pathcc = "" Then
-                If Strings.Left(Pathcc, Len(SITE)) = SITE Then
+                If Strings.Left(Pathcc, Len(SITE) + 1) = SITE & IO.Path.DirectorySeparatorChar Then
                     '相对路径
                     Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
                 Else
                     '绝对路径
                     Pathcc = Application.StartupPath & "/images/"
                     '缩小图片
-                    Pzz = GetMinPic1(System.Drawing.Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As System.Drawing.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic1(yuanTu)
                     Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     Pathcc = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -751,15 +760,18 @@ Partial Public Class Forma2
             Dim Pathcc As String = OpenFileDialog1.FileName
 
             If Not Pathcc = "" Then
-                If Strings.Left(Pathcc, Len(SITE)) = SITE Then
+                If Strings.Left(Pathcc, Len(SITE) + 1) = SITE & IO.Path.DirectorySeparatorChar Then
                     '相对路径
                     Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
                 Else
                     '绝对路径
                     Pathcc = Application.StartupPath & "/images/"
                     '缩小图片
-                    Pzz = GetMinPic1(System.Drawing.Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As System.Drawing.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic1(yuanTu)
                     Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     Pathcc = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If

@@ -453,7 +453,12 @@ Partial Public Class Forma2
     End Sub
     Private Sub Button11_Click(sender As System.Object, e As System.EventArgs) Handles Button11.Click
         ' Panel1 is emptied before ShowJX is called.
+        Dim jiuKongJian(Panel1.Controls.Count - 1) As Control
+        Panel1.Controls.CopyTo(jiuKongJian, 0)
         Panel1.Controls.Clear()
+        For Each kj As Control In jiuKongJian
+            kj.Dispose()
+        Next
         ShowJX()
     End Sub
     Private Sub T104_CheckedChanged(sender As Object, e As System.EventArgs) Handles T104.CheckedChanged
@@ -579,8 +584,11 @@ Partial Public Class Forma2
                     ' A file from anywhere else is passed through GetMinPic1 and saved under the
                     ' same file name in the images folder. It replaces any file there with that
                     ' name.
-                    Dim pic As System.Drawing.Image = GetMinPic1(System.Drawing.Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As System.Drawing.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
+                    Dim pic As System.Drawing.Image = GetMinPic1(yuanTu)
                     pic.Save(fpath & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    pic.Dispose()
                     pic = Nothing
                     ' Setting T122.Text fires T122_TextChanged, which writes the path to Q122.
                     ' This branch stores "/" while the branch above keeps "\".
@@ -595,7 +603,7 @@ Partial Public Class Forma2
     End Sub
 
     Private Sub T123_TextChanged(sender As Object, e As System.EventArgs) Handles T123.TextChanged
-        '小客栈标题文字[Q123]
+        'Logo宽度[Q123]
         Dim cn As New System.Data.OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()

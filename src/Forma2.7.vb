@@ -25,7 +25,7 @@ Partial Public Class Forma2
         If SelectFilepath <> "" Then
             ' This is a case-sensitive prefix test against the startup folder. A file already
             ' inside that folder is used where it is and is not copied.
-            If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath)) = NowFilepath Then
+            If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                 ' Example: with startup path C:\Draw and file C:\Draw\sound\a.wav, the Replace
                 ' leaves "\sound\a.wav" (12 characters). Right(..., 11) then drops the leading
                 ' separator to give "sound\a.wav".
@@ -47,8 +47,13 @@ Partial Public Class Forma2
 
 
     Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click
-        ' Controls.Clear removes the panel's child controls without disposing them.
+        ' Controls.Clear removes the panel's child controls, which are then disposed.
+        Dim jiuKongJian(Panel1.Controls.Count - 1) As Control
+        Panel1.Controls.CopyTo(jiuKongJian, 0)
         Panel1.Controls.Clear()
+        For Each kj As Control In jiuKongJian
+            kj.Dispose()
+        Next
         ' ReStar finishes its update and closes its connection before ShowJX is called.
         ReStar()
         ShowJX()
@@ -222,13 +227,16 @@ Partial Public Class Forma2
             SelectFilepath = OpenFileDialog1.FileName
             Dim fpzz As Integer
             If SelectFilepath <> "" Then
-                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath)) = NowFilepath Then
+                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
                     SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
                 Else
                     SelectFilepath = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(SelectFilepath & Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     SelectFilepath = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -254,13 +262,16 @@ Partial Public Class Forma2
             SelectFilepath = OpenFileDialog1.FileName
             Dim fpzz As Integer
             If SelectFilepath <> "" Then
-                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath)) = NowFilepath Then
+                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
                     SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
                 Else
                     SelectFilepath = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(SelectFilepath & Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     SelectFilepath = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -282,13 +293,16 @@ Partial Public Class Forma2
             SelectFilepath = OpenFileDialog1.FileName
             Dim fpzz As Integer
             If SelectFilepath <> "" Then
-                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath)) = NowFilepath Then
+                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
                     SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
                 Else
                     SelectFilepath = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(SelectFilepath & Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     SelectFilepath = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -369,13 +383,16 @@ Partial Public Class Forma2
             SelectFilepath = OpenFileDialog1.FileName
             Dim fpzz As Integer
             If SelectFilepath <> "" Then
-                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath)) = NowFilepath Then
+                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
                     SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
                 Else
                     SelectFilepath = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(SelectFilepath & Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     SelectFilepath = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -396,13 +413,16 @@ Partial Public Class Forma2
             SelectFilepath = OpenFileDialog1.FileName
             Dim fpzz As Integer
             If SelectFilepath <> "" Then
-                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath)) = NowFilepath Then
+                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
                     SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
                 Else
                     SelectFilepath = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(SelectFilepath & Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     SelectFilepath = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -425,7 +445,7 @@ Partial Public Class Forma2
         SelectFilepath = OpenFileDialog1.FileName
         Dim fpzz As Integer
         If SelectFilepath <> "" Then
-            If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath)) = NowFilepath Then
+            If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                 fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
                 SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
             Else
@@ -462,13 +482,16 @@ Partial Public Class Forma2
             SelectFilepath = OpenFileDialog1.FileName
             Dim fpzz As Integer
             If SelectFilepath <> "" Then
-                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath)) = NowFilepath Then
+                If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
                     SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
                 Else
                     SelectFilepath = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(SelectFilepath & Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     SelectFilepath = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If

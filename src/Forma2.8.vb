@@ -309,7 +309,7 @@ Partial Public Class Forma2
         OpenFileDialog1.ShowDialog()
         Dim path = Application.StartupPath
         Dim PathStr As String = OpenFileDialog1.FileName
-        If Strings.Left(PathStr, Len(path)) = path Then PathStr = Mid(PathStr, Len(path) + 2)
+        If Strings.Left(PathStr, Len(path) + 1) = path & IO.Path.DirectorySeparatorChar Then PathStr = Mid(PathStr, Len(path) + 2)
         If PathStr <> "" Then
             JXSave(sender, "q3", PathStr)
             PlayFile(PathStr)
@@ -369,7 +369,12 @@ Partial Public Class Forma2
             cmd.ExecuteNonQuery()
             Conn.Close()
             Conn = Nothing
+            Dim jiuKongJian(Me.Panel1.Controls.Count - 1) As Control
+            Me.Panel1.Controls.CopyTo(jiuKongJian, 0)
             Me.Panel1.Controls.Clear()
+            For Each kj As Control In jiuKongJian
+                kj.Dispose()
+            Next
             ShowJX()
         End If
     End Sub

@@ -368,9 +368,12 @@ Partial Public Class Forma2
         Dim NowFilepath As String = Application.StartupPath
         Dim SelectFilepath As String = OpenFileDialog1.FileName
         If SelectFilepath = "" Then Return ""
-        If Strings.Left(SelectFilepath, Len(NowFilepath)) = NowFilepath Then Return Mid(SelectFilepath, Len(NowFilepath) + 2)
-        Pzz = GetMinPic(Image.FromFile(SelectFilepath))
+        If Strings.Left(SelectFilepath, Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then Return Mid(SelectFilepath, Len(NowFilepath) + 2)
+        Dim yuanTu As Image = Image.FromFile(SelectFilepath)
+        Pzz = GetMinPic(yuanTu)
         Pzz.Save(NowFilepath & "/images/" & IO.Path.GetFileName(SelectFilepath))
+        yuanTu.Dispose()
+        Pzz.Dispose()
         Pzz = Nothing
         Return "images/" & IO.Path.GetFileName(SelectFilepath)
     End Function
@@ -404,7 +407,7 @@ Partial Public Class Forma2
             Dim TmpDir As String = Application.StartupPath
             Dim TmpPath As String = OpenFileDialog1.FileName
             If TmpPath = "" Then Exit Sub
-            If Strings.Left(TmpPath, Len(TmpDir)) = TmpDir Then
+            If Strings.Left(TmpPath, Len(TmpDir) + 1) = TmpDir & IO.Path.DirectorySeparatorChar Then
                 TmpPath = Mid(TmpPath, Len(TmpDir) + 2)
             Else
                 IO.File.Copy(TmpPath, TmpDir & "/sound/" & IO.Path.GetFileName(TmpPath), True)
@@ -428,7 +431,12 @@ Partial Public Class Forma2
         MyDBCmd.ExecuteNonQuery()
         myDBConn.Close()
         myDBConn = Nothing
+        Dim jiuKongJian(Panel1.Controls.Count - 1) As Control
+        Panel1.Controls.CopyTo(jiuKongJian, 0)
         Panel1.Controls.Clear()
+        For Each kj As Control In jiuKongJian
+            kj.Dispose()
+        Next
         ShowJX()
     End Sub
 
