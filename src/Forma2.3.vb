@@ -21,10 +21,9 @@ Partial Public Class Forma2
         SR1e.ForeColor = FontDialog1.Color
         Dim Str As String
         Dim i As Object
-        ' A named colour prints as "Color [Red]" and is stored as "Red". A colour with no name
-        ' prints as "Color [A=255, R=10, G=20, B=30]". That form keeps its inner commas, so it
-        ' takes four comma fields instead of one.
-        Str = Replace(Replace(FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        ' A named colour is stored as "Red" and a colour with no name as "#0A141E", one comma
+        ' field either way.
+        Str = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
         Dim Ar1(), Ar2() As Object
         ' Font.ToString gives text such as "[Font: Name=Arial, Size=9, Units=3, GdiCharSet=134,
         ' GdiVerticalFont=False]". Mid drops the outer brackets. Splitting on commas then gives
@@ -83,7 +82,7 @@ Partial Public Class Forma2
         SR2e.ForeColor = FontDialog1.Color
         Dim Str As String
         Dim i As Object
-        Str = Replace(Replace(FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        Str = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
         Dim Ar1(), Ar2() As Object
         Ar1 = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
         For i = LBound(Ar1) To UBound(Ar1)
@@ -131,7 +130,7 @@ Partial Public Class Forma2
         SR3e.ForeColor = FontDialog1.Color
         Dim Str As String
         Dim i As Object
-        Str = Replace(Replace(FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        Str = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
         Dim Ar1(), Ar2() As Object
         Ar1 = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
         For i = LBound(Ar1) To UBound(Ar1)
@@ -179,7 +178,7 @@ Partial Public Class Forma2
         SR4e.ForeColor = FontDialog1.Color
         Dim Str As String
         Dim i As Object
-        Str = Replace(Replace(FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        Str = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
         Dim Ar1(), Ar2() As Object
         Ar1 = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
         For i = LBound(Ar1) To UBound(Ar1)
@@ -227,7 +226,7 @@ Partial Public Class Forma2
         SR5e.ForeColor = FontDialog1.Color
         Dim Str As String
         Dim i As Object
-        Str = Replace(Replace(FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        Str = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
         Dim Ar1(), Ar2() As Object
         Ar1 = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
         For i = LBound(Ar1) To UBound(Ar1)

@@ -69,7 +69,7 @@ Partial Public Class Forma2
         FontDialog1.ShowDialog()
         b.Font = FontDialog1.Font
         b.ForeColor = FontDialog1.Color
-        Dim TmpStr As String = Replace(Replace(FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        Dim TmpStr As String = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
         For Each v As String In Split(Mid(b.Font.ToString, 2, Len(b.Font.ToString) - 2), ",")
             TmpStr = TmpStr & "," & Replace(Replace(Split(v, "=")(1), "True", "1"), "False", "0")
         Next
@@ -196,7 +196,7 @@ Partial Public Class Forma2
             txt6.Name = "JX6_" & id
             txt6.Enabled = False
             txt6.SetBounds(298, 30 * xeli, 42, 20)
-            txt6.Text = If(RS > 0, Math.Round(CInt(txt4.Text) / RS * 100, 2) & "%", "0%")
+            txt6.Text = If(RS > 0, Math.Round(Val(txt4.Text) / RS * 100, 2) & "%", "0%")
             AddHandler txt6.TextChanged, AddressOf JX6_TextChanged
 
             Dim pic As New Panel
@@ -256,10 +256,10 @@ Partial Public Class Forma2
             Else
                 JX4.BackColor = Color.White
                 JX4.Enabled = False
-                If CInt(reader("Q5").ToString) > 0 Then JX4.Text = JX5.Text
+                If Val(reader("Q5").ToString) > 0 Then JX4.Text = JX5.Text
                 JX5.BackColor = Color.PaleTurquoise
             End If
-            Panel1.Controls.Item("JX6_" & reader("Q0")).Text = If(RS > 0, Math.Round(CInt(JX4.Text) / RS * 100, 2) & "%", "0%")
+            Panel1.Controls.Item("JX6_" & reader("Q0")).Text = If(RS > 0, Math.Round(Val(JX4.Text) / RS * 100, 2) & "%", "0%")
         End While
         reader.Close()
         conn.Close()
