@@ -21,7 +21,7 @@ Partial Public Class Form2
                 ' A picture already inside the program folder is used in place and stored as a
                 ' path relative to it. With the folder "C:\App", "C:\App\images\a.png" becomes
                 ' "images\a.png" once the leading separator is dropped.
-                If Strings.Left(PicFileName, Len(Dpath)) = Dpath Then '图片在同一目录下
+                If Strings.Left(PicFileName, Len(Dpath) + 1) = Dpath & IO.Path.DirectorySeparatorChar Then '图片在同一目录下
                     PicFileName = Strings.Right(Replace(PicFileName, Dpath, ""), Len(Replace(PicFileName, Dpath, "")) - 1)
                 Else
                     ' A picture from elsewhere is shrunk, saved into the images folder under its
@@ -72,7 +72,7 @@ Partial Public Class Form2
             Dpath = Application.StartupPath
             PicFileName = OpenFileDialog1.FileName
             If PicFileName <> "" Then
-                If Strings.Left(PicFileName, Len(Dpath)) = Dpath Then '图片在同一目录下
+                If Strings.Left(PicFileName, Len(Dpath) + 1) = Dpath & IO.Path.DirectorySeparatorChar Then '图片在同一目录下
                     PicFileName = Strings.Right(Replace(PicFileName, Dpath, ""), Len(Replace(PicFileName, Dpath, "")) - 1)
                 Else
                     PicFileName = Application.StartupPath + "/images/"
@@ -109,7 +109,7 @@ Partial Public Class Form2
             Dpath = Application.StartupPath
             PicFileName = OpenFileDialog1.FileName
             If PicFileName <> "" Then
-                If Strings.Left(PicFileName, Len(Dpath)) = Dpath Then '图片在同一目录下
+                If Strings.Left(PicFileName, Len(Dpath) + 1) = Dpath & IO.Path.DirectorySeparatorChar Then '图片在同一目录下
                     PicFileName = Strings.Right(Replace(PicFileName, Dpath, ""), Len(Replace(PicFileName, Dpath, "")) - 1)
                 Else
                     PicFileName = Application.StartupPath + "/images/"
@@ -146,7 +146,7 @@ Partial Public Class Form2
             Dpath = Application.StartupPath
             PicFileName = OpenFileDialog1.FileName
             If PicFileName <> "" Then
-                If Strings.Left(PicFileName, Len(Dpath)) = Dpath Then '图片在同一目录下
+                If Strings.Left(PicFileName, Len(Dpath) + 1) = Dpath & IO.Path.DirectorySeparatorChar Then '图片在同一目录下
                     PicFileName = Strings.Right(Replace(PicFileName, Dpath, ""), Len(Replace(PicFileName, Dpath, "")) - 1)
                 Else
                     PicFileName = Application.StartupPath + "/images/"

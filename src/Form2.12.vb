@@ -174,7 +174,7 @@ Partial Public Class Form2
             ' A file already inside the program folder stays where it is and is stored by its path
             ' relative to that folder, with the leading separator removed. StartupPath C:\App and
             ' file C:\App\images\a.png give images\a.png.
-            If Strings.Left(str, Strings.Len(sstr)) = sstr Then
+            If Strings.Left(str, Strings.Len(sstr) + 1) = sstr & IO.Path.DirectorySeparatorChar Then
                 str = Strings.Right(Strings.Replace(str, sstr, ""), Strings.Len(Strings.Replace(str, sstr, "")) - 1)
             Else
                 ' Any other file is passed through GetMinPic and saved into the images folder
@@ -406,7 +406,7 @@ Partial Public Class Form2
             Dim sstr As String = Application.StartupPath
             Dim str As String = OpenFileDialog1.FileName
             If str = "" Then Exit Sub
-            If Strings.Left(str, Strings.Len(sstr)) = sstr Then
+            If Strings.Left(str, Strings.Len(sstr) + 1) = sstr & IO.Path.DirectorySeparatorChar Then
                 str = Strings.Right(Strings.Replace(str, sstr, ""), Strings.Len(Strings.Replace(str, sstr, "")) - 1)
             Else
                 str = Application.StartupPath & "/images/"
@@ -440,7 +440,7 @@ Partial Public Class Form2
             Dim sstr As String = Application.StartupPath
             Dim str As String = OpenFileDialog1.FileName
             If str = "" Then Exit Sub
-            If Strings.Left(str, Strings.Len(sstr)) = sstr Then
+            If Strings.Left(str, Strings.Len(sstr) + 1) = sstr & IO.Path.DirectorySeparatorChar Then
                 str = Strings.Right(Strings.Replace(str, sstr, ""), Strings.Len(Strings.Replace(str, sstr, "")) - 1)
             Else
                 str = Application.StartupPath & "/images/"

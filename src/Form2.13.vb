@@ -541,7 +541,7 @@ Partial Public Class Form2
             ' A file anywhere under the startup folder is stored by its relative path, so
             ' C:\App\sound\x.wav becomes sound\x.wav. Unlike Button12, no particular subfolder is
             ' required.
-            If Strings.Left(LuJin, Len(AppPath)) = AppPath Then
+            If Strings.Left(LuJin, Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
                 LuJin = Strings.Right(Replace(LuJin, AppPath, ""), Len(Replace(LuJin, AppPath, "")) - 1)
             Else
                 ' Files from elsewhere are copied into the sound folder, overwriting a file of the
@@ -692,7 +692,7 @@ Partial Public Class Form2
             If LuJin = "" Then Exit Sub
             ' This uses the same relative-path rule as the sound button. Files outside the startup
             ' folder are shrunk and saved into images, as in Button12.
-            If Strings.Left(LuJin, Len(AppPath)) = AppPath Then
+            If Strings.Left(LuJin, Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
                 LuJin = Strings.Right(Replace(LuJin, AppPath, ""), Len(Replace(LuJin, AppPath, "")) - 1)
             Else
                 Dim di As String = Application.StartupPath & "/images/"

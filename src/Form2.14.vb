@@ -60,7 +60,7 @@ Partial Public Class Form2
             Dim sAPP As String = Application.StartupPath
             Dim sMus As String = OpenFileDialog1.FileName
             If sMus <> "" Then
-                If Microsoft.VisualBasic.Left(sMus, Len(sAPP)) = sAPP Then
+                If Microsoft.VisualBasic.Left(sMus, Len(sAPP) + 1) = sAPP & IO.Path.DirectorySeparatorChar Then
                     sMus = Microsoft.VisualBasic.Right(Replace(sMus, sAPP, ""), Len(Replace(sMus, sAPP, "")) - 1)
                 Else
                     ' Copy overwrites any file of the same name already in the sound folder. Any
@@ -82,7 +82,7 @@ Partial Public Class Form2
             Dim sAPP As String = Application.StartupPath
             Dim sImg As String = OpenFileDialog1.FileName
             If sImg <> "" Then
-                If Microsoft.VisualBasic.Left(sImg, Len(sAPP)) = sAPP Then
+                If Microsoft.VisualBasic.Left(sImg, Len(sAPP) + 1) = sAPP & IO.Path.DirectorySeparatorChar Then
                     sImg = Microsoft.VisualBasic.Right(Replace(sImg, sAPP, ""), Len(Replace(sImg, sAPP, "")) - 1)
                 Else
                     sImg = Application.StartupPath + "/images/"

@@ -90,7 +90,7 @@ Partial Public Class Form2
             cangDian的目录 = Application.StartupPath
             cd = OpenFileDialog1.FileName
             If cd = "" Then Return
-            If Strings.Left(cd, Len(cangDian的目录)) = cangDian的目录 Then
+            If Strings.Left(cd, Len(cangDian的目录) + 1) = cangDian的目录 & IO.Path.DirectorySeparatorChar Then
                 cd = Strings.Right(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary), Len(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary)) - 1)
             Else
                 cd = Application.StartupPath & "/images/"
@@ -125,7 +125,7 @@ Partial Public Class Form2
             cangDian的目录 = Application.StartupPath
             cd = OpenFileDialog1.FileName
             If cd = "" Then Return
-            If Strings.Left(cd, Len(cangDian的目录)) = cangDian的目录 Then
+            If Strings.Left(cd, Len(cangDian的目录) + 1) = cangDian的目录 & IO.Path.DirectorySeparatorChar Then
                 cd = Strings.Right(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary), Len(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary)) - 1)
             Else
                 cd = Application.StartupPath & "/images/"
@@ -160,7 +160,7 @@ Partial Public Class Form2
             cangDian的目录 = Application.StartupPath
             cd = OpenFileDialog1.FileName
             If cd = "" Then Return
-            If Strings.Left(cd, Len(cangDian的目录)) = cangDian的目录 Then
+            If Strings.Left(cd, Len(cangDian的目录) + 1) = cangDian的目录 & IO.Path.DirectorySeparatorChar Then
                 cd = Strings.Right(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary), Len(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary)) - 1)
             Else
                 cd = Application.StartupPath & "/images/"

@@ -58,7 +58,7 @@ Partial Public Class Form2
             If PathStr = "" Then Exit Sub
             ' A file under the startup folder is stored as a relative path; Right drops the
             ' separator left after removing the folder.
-            If Strings.Left(PathStr, Len(StartPath)) = StartPath Then
+            If Strings.Left(PathStr, Len(StartPath) + 1) = StartPath & IO.Path.DirectorySeparatorChar Then
                 PathStr = Strings.Right(Replace(PathStr, StartPath, ""), Len(Replace(PathStr, StartPath, "")) - 1)
             Else
                 ' A file from elsewhere is copied into the images folder, shrunk to at most

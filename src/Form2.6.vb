@@ -282,7 +282,7 @@ Partial Public Class Form2
             ' Cancelling the dialog leaves FileName empty, and the method exits at the check
             ' below.
             If LPMC <> "" Then
-                If Strings.Left(LPMC, Len(lpath)) = lpath Then
+                If Strings.Left(LPMC, Len(lpath) + 1) = lpath & IO.Path.DirectorySeparatorChar Then
                     ' A file under StartupPath is stored relative to it, with the leading
                     ' separator removed. C:\App\images\a.png becomes "images\a.png".
                     LPMC = Strings.Right(Replace(LPMC, lpath, ""), Len(Replace(LPMC, lpath, "")) - 1)

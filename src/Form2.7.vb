@@ -339,7 +339,7 @@ Partial Public Class Form2
             If TmpPath <> "" Then
                 ' A file already under the program folder is stored relative to it. After the
                 ' prefix and its separator are cut, "C:\App\sound\a.wav" becomes "sound\a.wav".
-                If Strings.Left(TmpPath, Len(TmpDir)) = TmpDir Then
+                If Strings.Left(TmpPath, Len(TmpDir) + 1) = TmpDir & IO.Path.DirectorySeparatorChar Then
                     TmpPath = Strings.Right(Replace(TmpPath, TmpDir, ""), Len(Replace(TmpPath, TmpDir, "")) - 1)
                 Else
                     ' Any other file is copied into the sound folder, replacing a file of the same
