@@ -28,8 +28,11 @@ Partial Public Class Form2
                     ' own file name, and referred to as "images/<name>".
                     PicFileName = Application.StartupPath + "/images/"
                     ' Only this picker shrinks with GetMinPic; the other three use GetMinPic1.
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(PicFileName + Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     PicFileName = "images/" + Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -76,8 +79,11 @@ Partial Public Class Form2
                     PicFileName = Strings.Right(Replace(PicFileName, Dpath, ""), Len(Replace(PicFileName, Dpath, "")) - 1)
                 Else
                     PicFileName = Application.StartupPath + "/images/"
-                    Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic1(yuanTu)
                     Pzz.Save(PicFileName + Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     PicFileName = "images/" + Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -113,8 +119,11 @@ Partial Public Class Form2
                     PicFileName = Strings.Right(Replace(PicFileName, Dpath, ""), Len(Replace(PicFileName, Dpath, "")) - 1)
                 Else
                     PicFileName = Application.StartupPath + "/images/"
-                    Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic1(yuanTu)
                     Pzz.Save(PicFileName + Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     PicFileName = "images/" + Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -150,8 +159,11 @@ Partial Public Class Form2
                     PicFileName = Strings.Right(Replace(PicFileName, Dpath, ""), Len(Replace(PicFileName, Dpath, "")) - 1)
                 Else
                     PicFileName = Application.StartupPath + "/images/"
-                    Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic1(yuanTu)
                     Pzz.Save(PicFileName + Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     PicFileName = "images/" + Path.GetFileName(OpenFileDialog1.FileName)
                 End If

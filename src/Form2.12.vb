@@ -410,8 +410,11 @@ Partial Public Class Form2
                 str = Strings.Right(Strings.Replace(str, sstr, ""), Strings.Len(Strings.Replace(str, sstr, "")) - 1)
             Else
                 str = Application.StartupPath & "/images/"
-                Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                Pzz = GetMinPic1(yuanTu)
                 Pzz.Save(str & Path.GetFileName(OpenFileDialog1.FileName))
+                yuanTu.Dispose()
+                Pzz.Dispose()
                 Pzz = Nothing
                 str = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
             End If
@@ -444,8 +447,11 @@ Partial Public Class Form2
                 str = Strings.Right(Strings.Replace(str, sstr, ""), Strings.Len(Strings.Replace(str, sstr, "")) - 1)
             Else
                 str = Application.StartupPath & "/images/"
-                Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                Pzz = GetMinPic1(yuanTu)
                 Pzz.Save(str & Path.GetFileName(OpenFileDialog1.FileName))
+                yuanTu.Dispose()
+                Pzz.Dispose()
                 Pzz = Nothing
                 str = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
             End If

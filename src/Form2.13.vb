@@ -387,8 +387,11 @@ Partial Public Class Form2
                     ' Any other file is passed through GetMinPic1 and saved into the images folder
                     ' under its own file name. It is then stored as images/ plus that name.
                     di = Application.StartupPath & "/images/"
-                    ii = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    ii = GetMinPic1(yuanTu)
                     ii.Save(di & Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    ii.Dispose()
                     ii = Nothing
                     result = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -696,9 +699,12 @@ Partial Public Class Form2
                 LuJin = Strings.Right(Replace(LuJin, AppPath, ""), Len(Replace(LuJin, AppPath, "")) - 1)
             Else
                 Dim di As String = Application.StartupPath & "/images/"
-                ' Pzz only holds the shrunk copy and is cleared once it has been saved.
-                Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                ' Pzz only holds the shrunk copy; it and the loaded picture are disposed once it is saved.
+                Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                Pzz = GetMinPic1(yuanTu)
                 Pzz.Save(di & Path.GetFileName(OpenFileDialog1.FileName))
+                yuanTu.Dispose()
+                Pzz.Dispose()
                 Pzz = Nothing
                 LuJin = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
             End If

@@ -27,8 +27,11 @@ Partial Public Class Form2
                     sImg = Microsoft.VisualBasic.Right(Replace(sImg, sAPP, ""), Len(Replace(sImg, sAPP, "")) - 1)
                 Else
                     sImg = Application.StartupPath + "/images/"
-                    Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic1(yuanTu)
                     Pzz.Save(sImg & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     sImg = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -86,8 +89,11 @@ Partial Public Class Form2
                     sImg = Microsoft.VisualBasic.Right(Replace(sImg, sAPP, ""), Len(Replace(sImg, sAPP, "")) - 1)
                 Else
                     sImg = Application.StartupPath + "/images/"
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(sImg & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     sImg = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -460,7 +466,8 @@ DoAgain:
                         Dim ff As String = LCase(fi.Name)
                         If Microsoft.VisualBasic.Right(ff, 3) = "jpg" Or Microsoft.VisualBasic.Right(ff, 3) = "gif" Or Microsoft.VisualBasic.Right(ff, 3) = "bmp" Or Microsoft.VisualBasic.Right(ff, 3) = "png" Or Microsoft.VisualBasic.Right(ff, 4) = "jpeg" Then
                             Try
-                                Pzz = GetMinPic(Image.FromFile(fl))
+                                Dim yuanTu As Image = Image.FromFile(fl)
+                                Pzz = GetMinPic(yuanTu)
                                 ' Rebuilds the file's subfolder, relative to HM9.Text, under
                                 ' images/tu. Example: HM9.Text "D:\pics" and file
                                 ' "D:\pics\a\b.jpg" give "a\", so the copy goes to
@@ -469,6 +476,7 @@ DoAgain:
                                 System.IO.Directory.CreateDirectory(sSaveFile)
                                 Pzz.Save(sSaveFile & fi.Name)
                                 Pzz.Dispose()
+                                yuanTu.Dispose()
                                 System.GC.Collect()
                             Catch ex As Exception
                                 ' A failed copy only shows its message; the row is still inserted

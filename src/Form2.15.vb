@@ -94,8 +94,11 @@ Partial Public Class Form2
                 cd = Strings.Right(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary), Len(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary)) - 1)
             Else
                 cd = Application.StartupPath & "/images/"
-                Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                Pzz = GetMinPic1(yuanTu)
                 Pzz.Save(cd & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                yuanTu.Dispose()
+                Pzz.Dispose()
                 Pzz = Nothing
                 cd = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
             End If
@@ -129,8 +132,11 @@ Partial Public Class Form2
                 cd = Strings.Right(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary), Len(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary)) - 1)
             Else
                 cd = Application.StartupPath & "/images/"
-                Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                Pzz = GetMinPic1(yuanTu)
                 Pzz.Save(cd & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                yuanTu.Dispose()
+                Pzz.Dispose()
                 Pzz = Nothing
                 cd = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
             End If
@@ -164,8 +170,11 @@ Partial Public Class Form2
                 cd = Strings.Right(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary), Len(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary)) - 1)
             Else
                 cd = Application.StartupPath & "/images/"
-                Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                Pzz = GetMinPic1(yuanTu)
                 Pzz.Save(cd & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                yuanTu.Dispose()
+                Pzz.Dispose()
                 Pzz = Nothing
                 cd = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
             End If

@@ -64,8 +64,11 @@ Partial Public Class Form2
                 ' A file from elsewhere is copied into the images folder, shrunk to at most
                 ' 2560 pixels, and stored as "images/<name>".
                 PathStr = Application.StartupPath & "/images/"
-                Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                Pzz = GetMinPic(yuanTu)
                 Pzz.Save(PathStr & Path.GetFileName(OpenFileDialog1.FileName))
+                yuanTu.Dispose()
+                Pzz.Dispose()
 
                 Pzz = Nothing
                 PathStr = "images/" & Path.GetFileName(OpenFileDialog1.FileName)

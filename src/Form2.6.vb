@@ -290,8 +290,11 @@ Partial Public Class Form2
                     ' A file outside StartupPath is shrunk with GetMinPic and saved into the
                     ' images folder under its own name. Only that relative path is stored.
                     LPMC = Application.StartupPath & "/images/"
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(LPMC & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     LPMC = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
