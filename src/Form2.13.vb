@@ -548,14 +548,15 @@ Partial Public Class Form2
                 LuJin = Strings.Right(Replace(LuJin, AppPath, ""), Len(Replace(LuJin, AppPath, "")) - 1)
             Else
                 ' Files from elsewhere are copied into the sound folder, overwriting a file of the
-                ' same name. Any failure in this handler, such as a missing sound folder, is
-                ' swallowed without a message.
+                ' same name. Any failure in this handler, such as a missing sound folder, ends in
+                ' a message and saves nothing.
                 File.Copy(LuJin, Application.StartupPath & "/sound/" & Path.GetFileName(OpenFileDialog1.FileName), True)
                 LuJin = "sound/" & Path.GetFileName(OpenFileDialog1.FileName)
             End If
             EditTextSub(LuJin, "q108", 1)
             PlayFile(LuJin)
         Catch ex As Exception
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
     ''' <summary>

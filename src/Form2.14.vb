@@ -67,7 +67,7 @@ Partial Public Class Form2
                     sMus = Microsoft.VisualBasic.Right(Replace(sMus, sAPP, ""), Len(Replace(sMus, sAPP, "")) - 1)
                 Else
                     ' Copy overwrites any file of the same name already in the sound folder. Any
-                    ' error in this handler is swallowed without a message.
+                    ' error in this handler ends in a message and saves nothing.
                     System.IO.File.Copy(sMus, Application.StartupPath + "/sound/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName), True)
                     sMus = "sound/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -75,6 +75,7 @@ Partial Public Class Form2
                 PlayFile(sMus)
             End If
         Catch ex As Exception
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
     Private Sub Button21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button21.Click

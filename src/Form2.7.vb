@@ -326,8 +326,8 @@ Partial Public Class Form2
     End Sub
 
     Private Sub B4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B4.Click
-        ' A failure at any step ends the handler silently and skips the steps after it. A failed
-        ' copy therefore saves and plays nothing.
+        ' A failure at any step ends the handler with a message and skips the steps after it. A
+        ' failed copy therefore saves and plays nothing.
         Try
             ' Clearing FileName first means a cancelled dialog leaves it empty, and the check
             ' below treats that as no choice.
@@ -351,7 +351,7 @@ Partial Public Class Form2
                 Call PlayFile(TmpPath)
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
 
