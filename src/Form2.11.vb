@@ -241,6 +241,8 @@ Partial Public Class Form2
     ''' string in q64.
     ''' </summary>
     Private Sub T64_Click(sender As Object, e As EventArgs) Handles T64.Click
+        Dim cn As OleDbConnection
+        cn = New OleDbConnection
         Try
             ' The dialog starts from the button's current font and colour. A cancelled dialog
             ' leaves them unchanged, so the same values are written back.
@@ -248,14 +250,12 @@ Partial Public Class Form2
             FontDialog1.Color = T64.ForeColor
             FontDialog1.ShowDialog()
             Dim strCon As String
-            Dim cn As OleDbConnection
             Dim selectCmd As OleDbCommand
-            cn = New OleDbConnection
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
             ' The button takes the chosen font and colour before the value is built and written.
-            ' Any later error is swallowed by the empty Catch, leaving the button showing the new
+            ' Any later error ends in the message in Catch, leaving the button showing the new
             ' font.
             T64.Font = FontDialog1.Font
             T64.ForeColor = FontDialog1.Color
@@ -308,7 +308,8 @@ Partial Public Class Form2
             cn.Close()
             cn = Nothing
         Catch error_str As Exception
-
+            cn.Close()
+            MsgBox(error_str.Message + vbCrLf + "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
 

@@ -642,8 +642,9 @@ Partial Public Class Form2
     ''' isFirstPostBack check because it runs only on a click.
     ''' </summary>
     Private Sub T90_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T90.Click
-        ' Any failure, including a database error, is dropped without a message. In that case the
-        ' button may already show a font that was never stored.
+        ' Any failure, including a database error, ends in a message. In that case the button may
+        ' already show a font that was never stored.
+        Dim Cn As New OleDb.OleDbConnection
         Try
 
             ' Preloading the dialog with the button's font and color means a cancelled dialog
@@ -652,7 +653,6 @@ Partial Public Class Form2
             FontDialog1.Color = T90.ForeColor
             FontDialog1.ShowDialog()
 
-            Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
 
@@ -710,7 +710,8 @@ Partial Public Class Form2
             Cn.Close()
             Cn = Nothing
         Catch ex As Exception
-
+            Cn.Close()
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & Me.LianXi)
         End Try
     End Sub
 
@@ -718,13 +719,13 @@ Partial Public Class Form2
     ''' Same encoding as T90, stored in q94.
     ''' </summary>
     Private Sub T94_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T94.Click
+        Dim Cn As New OleDb.OleDbConnection
         Try
 
             FontDialog1.Font = T94.Font
             FontDialog1.Color = T94.ForeColor
             FontDialog1.ShowDialog()
 
-            Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
 
@@ -772,7 +773,8 @@ Partial Public Class Form2
             Cn.Close()
             Cn = Nothing
         Catch ex As Exception
-
+            Cn.Close()
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & Me.LianXi)
         End Try
     End Sub
 

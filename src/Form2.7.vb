@@ -383,6 +383,7 @@ Partial Public Class Form2
     End Sub
 
     Private Sub B21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B21.Click
+        Dim myDBConn As New OleDbConnection()
         Try
             FontDialog1.Font = B21.Font
             FontDialog1.Color = B21.ForeColor
@@ -390,7 +391,6 @@ Partial Public Class Form2
             ' and colour, so the same values are applied and saved again.
             FontDialog1.ShowDialog()
 
-            Dim myDBConn As New OleDbConnection()
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
@@ -443,7 +443,8 @@ Partial Public Class Form2
             myDBConn.Close()
             myDBConn = Nothing
         Catch ex As Exception
-
+            myDBConn.Close()
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
 
@@ -529,13 +530,13 @@ Partial Public Class Form2
     End Sub
 
     Private Sub B26_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles B26.Click
+        Dim myDBConn As New OleDbConnection()
         Try
             ' Works like B21, but uses B26's font and saves the same string layout to q26.
             FontDialog1.Font = B26.Font
             FontDialog1.Color = B26.ForeColor
             FontDialog1.ShowDialog()
 
-            Dim myDBConn As New OleDbConnection()
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
@@ -578,7 +579,8 @@ Partial Public Class Form2
             myDBConn.Close()
             myDBConn = Nothing
         Catch ex As Exception
-
+            myDBConn.Close()
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
 

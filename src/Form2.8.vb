@@ -691,16 +691,16 @@ Partial Public Class Form2
     ''' comma-separated string.
     ''' </summary>
     Private Sub SR1d_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SR1d.Click
+        Dim cn As OleDbConnection = New OleDbConnection
         Try
             ' The dialog is seeded with the current font and colour. The result of ShowDialog is
             ' not checked, so on Cancel these same values are applied and saved again.
             FontDialog1.Font = SR1d.Font
             FontDialog1.Color = SR1d.ForeColor
             FontDialog1.ShowDialog()
-            Dim cn As OleDbConnection = New OleDbConnection
             cn.ConnectionString = DB_CnStr()
             ' The connection opens before the font is applied, so if Open fails the control keeps
-            ' its old look. Any exception ends the handler without a message.
+            ' its old look. Any exception ends the handler with a message.
             cn.Open()
             SR1d.Font = FontDialog1.Font
             SR1d.ForeColor = FontDialog1.Color
@@ -750,7 +750,8 @@ Partial Public Class Form2
             cn.Close()
             cn = Nothing
         Catch ex As Exception
-
+            cn.Close()
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
 

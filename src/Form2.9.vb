@@ -10,6 +10,7 @@ Partial Public Class Form2
         Dim 临时() As Object
         Dim 临时1() As Object
         Dim 临时2 As String
+        Dim DBO As New System.Data.OleDb.OleDbConnection
 
         Try
 
@@ -19,11 +20,11 @@ Partial Public Class Form2
             FontDialog1.Color = SR2d.ForeColor
 
             FontDialog1.ShowDialog()
-            Dim DBO As New System.Data.OleDb.OleDbConnection
             DBO.ConnectionString = DB_CnStr()
             ' The connection is opened before the button is restyled. If Open throws, control goes
             ' straight to Catch and the button keeps its old look. If the update throws later, the
-            ' new look stays on screen but is not stored.
+            ' new look stays on screen but is not stored. Either way Catch closes the connection
+            ' and says so.
             DBO.Open()
             SR2d.Font = FontDialog1.Font
             SR2d.ForeColor = FontDialog1.Color
@@ -86,7 +87,8 @@ Partial Public Class Form2
             DBO = Nothing
 
         Catch ex As Exception
-
+            DBO.Close()
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
 
@@ -97,6 +99,7 @@ Partial Public Class Form2
         Dim 临时() As Object
         Dim 临时1() As Object
         Dim 临时2 As String
+        Dim DBO As New System.Data.OleDb.OleDbConnection
 
         Try
 
@@ -104,7 +107,6 @@ Partial Public Class Form2
             FontDialog1.Color = SR3d.ForeColor
             FontDialog1.ShowDialog()
 
-            Dim DBO As New System.Data.OleDb.OleDbConnection
             DBO.ConnectionString = DB_CnStr()
             DBO.Open()
             SR3d.Font = FontDialog1.Font
@@ -157,7 +159,8 @@ Partial Public Class Form2
             DBO = Nothing
 
         Catch ex As Exception
-
+            DBO.Close()
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
 
@@ -168,6 +171,7 @@ Partial Public Class Form2
         Dim 临时() As Object
         Dim 临时1() As Object
         Dim 临时2 As String
+        Dim DBO As New System.Data.OleDb.OleDbConnection
 
         Try
 
@@ -175,7 +179,6 @@ Partial Public Class Form2
             FontDialog1.Color = SR4d.ForeColor
             FontDialog1.ShowDialog()
 
-            Dim DBO As New System.Data.OleDb.OleDbConnection
             DBO.ConnectionString = DB_CnStr()
             DBO.Open()
             SR4d.Font = FontDialog1.Font
@@ -228,7 +231,8 @@ Partial Public Class Form2
             DBO = Nothing
 
         Catch ex As Exception
-
+            DBO.Close()
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
 
@@ -239,6 +243,7 @@ Partial Public Class Form2
         Dim 临时() As Object
         Dim 临时1() As Object
         Dim 临时2 As String
+        Dim DBO As New System.Data.OleDb.OleDbConnection
 
         Try
 
@@ -246,7 +251,6 @@ Partial Public Class Form2
             FontDialog1.Color = SR5d.ForeColor
             FontDialog1.ShowDialog()
 
-            Dim DBO As New System.Data.OleDb.OleDbConnection
             DBO.ConnectionString = DB_CnStr()
             DBO.Open()
             SR5d.Font = FontDialog1.Font
@@ -298,7 +302,8 @@ Partial Public Class Form2
             DBO = Nothing
 
         Catch ex As Exception
-
+            DBO.Close()
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
 
@@ -309,13 +314,13 @@ Partial Public Class Form2
         Dim 临时() As Object
         Dim 临时1() As Object
         Dim 临时2 As String
+        Dim DBO As New System.Data.OleDb.OleDbConnection
 
         Try
 
             FontDialog1.Font = SR1e.Font
             FontDialog1.Color = SR1e.ForeColor
             FontDialog1.ShowDialog()
-            Dim DBO As New System.Data.OleDb.OleDbConnection
             DBO.ConnectionString = DB_CnStr()
             DBO.Open()
             SR1e.Font = FontDialog1.Font
@@ -370,7 +375,8 @@ Partial Public Class Form2
             DBO = Nothing
 
         Catch ex As Exception
-
+            DBO.Close()
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
 
@@ -381,13 +387,13 @@ Partial Public Class Form2
         Dim 临时() As Object
         Dim 临时1() As Object
         Dim 临时2 As String
+        Dim DBO As New System.Data.OleDb.OleDbConnection
 
         Try
 
             FontDialog1.Font = SR2e.Font
             FontDialog1.Color = SR2e.ForeColor
             FontDialog1.ShowDialog()
-            Dim DBO As New System.Data.OleDb.OleDbConnection
             DBO.ConnectionString = DB_CnStr()
             DBO.Open()
             SR2e.Font = FontDialog1.Font
@@ -439,7 +445,8 @@ Partial Public Class Form2
             DBO = Nothing
 
         Catch ex As Exception
-
+            DBO.Close()
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
 
@@ -450,13 +457,13 @@ Partial Public Class Form2
         Dim 临时() As Object
         Dim 临时1() As Object
         Dim 临时2 As String
+        Dim DBO As New System.Data.OleDb.OleDbConnection
 
         Try
 
             FontDialog1.Font = SR3e.Font
             FontDialog1.Color = SR3e.ForeColor
             FontDialog1.ShowDialog()
-            Dim DBO As New System.Data.OleDb.OleDbConnection
             DBO.ConnectionString = DB_CnStr()
             DBO.Open()
             SR3e.Font = FontDialog1.Font
@@ -508,7 +515,8 @@ Partial Public Class Form2
             DBO = Nothing
 
         Catch ex As Exception
-
+            DBO.Close()
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
 
@@ -519,13 +527,13 @@ Partial Public Class Form2
         Dim 临时() As Object
         Dim 临时1() As Object
         Dim 临时2 As String
+        Dim DBO As New System.Data.OleDb.OleDbConnection
 
         Try
 
             FontDialog1.Font = SR4e.Font
             FontDialog1.Color = SR4e.ForeColor
             FontDialog1.ShowDialog()
-            Dim DBO As New System.Data.OleDb.OleDbConnection
             DBO.ConnectionString = DB_CnStr()
             DBO.Open()
             SR4e.Font = FontDialog1.Font
@@ -577,7 +585,8 @@ Partial Public Class Form2
             DBO = Nothing
 
         Catch ex As Exception
-
+            DBO.Close()
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
 
@@ -588,13 +597,13 @@ Partial Public Class Form2
         Dim 临时() As Object
         Dim 临时1() As Object
         Dim 临时2 As String
+        Dim DBO As New System.Data.OleDb.OleDbConnection
 
         Try
 
             FontDialog1.Font = SR5e.Font
             FontDialog1.Color = SR5e.ForeColor
             FontDialog1.ShowDialog()
-            Dim DBO As New System.Data.OleDb.OleDbConnection
             DBO.ConnectionString = DB_CnStr()
             DBO.Open()
             SR5e.Font = FontDialog1.Font
@@ -646,7 +655,8 @@ Partial Public Class Form2
             DBO = Nothing
 
         Catch ex As Exception
-
+            DBO.Close()
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
 
