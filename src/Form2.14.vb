@@ -225,8 +225,11 @@ Partial Public Class Form2
         cmd.Parameters.AddWithValue("Q1", If(sName, ""))
         cmd.Parameters.AddWithValue("Q3", If(sMus, ""))
         cmd.Parameters.AddWithValue("Q11", If(sImg, ""))
-        cmd.ExecuteNonQuery()
-        sqlcon.Close()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            sqlcon.Close()
+        End Try
         sqlcon = Nothing
     End Sub
     Private Sub ZuiXiaoHua_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZuiXiaoHua.Click

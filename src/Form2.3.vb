@@ -103,8 +103,11 @@ Partial Public Class Form2
         Dim YSCm As New System.Data.OleDb.OleDbCommand
         YSCm = New System.Data.OleDb.OleDbCommand("update qnbase set [" & IdStr & "]=? where [q0]=" & IdInt, OleCn)
         YSCm.Parameters.AddWithValue("@NameStr", If(NameStr, ""))
-        YSCm.ExecuteNonQuery()
-        OleCn.Close()
+        Try
+            YSCm.ExecuteNonQuery()
+        Finally
+            OleCn.Close()
+        End Try
         OleCn = Nothing
     End Sub
 

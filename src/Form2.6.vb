@@ -271,6 +271,7 @@ Partial Public Class Form2
     End Sub
 
     Private Sub JX11_click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim conn As New OleDbConnection
         Try
             Dim lpath As String
             Dim LPMC As String
@@ -310,7 +311,6 @@ Partial Public Class Form2
             sender.BackgroundImage = bmpp
             Dim STR12() As Object
             STR12 = Split(sender.name, "_")
-            Dim conn As New OleDbConnection
             Dim cmd As OleDbCommand
             Dim STR1 As String
             conn.ConnectionString = DB_CnStr()
@@ -325,6 +325,7 @@ Partial Public Class Form2
             conn.Close()
             conn = Nothing
         Catch ex As Exception
+            conn.Close()
             ' The message asks the user to close the draw screen and try again, then shows LianXi.
             MsgBox(ex.Message + vbNewLine + "请关闭抽奖界面后重试。" + vbNewLine + vbNewLine + LianXi)
         End Try
