@@ -483,9 +483,10 @@ DoAgain:
                                 yuanTu.Dispose()
                                 System.GC.Collect()
                             Catch ex As Exception
-                                ' A failed copy only shows its message; the row is still inserted
-                                ' with the path built below.
+                                ' A failed copy shows its message and the file is skipped, so no
+                                ' row points at a copy that was never made.
                                 MsgBox(ex.Message)
+                                Continue For
                             End Try
                             Dim sImg As String = "/images/tu/" & Microsoft.VisualBasic.Left(Mid(fl, Microsoft.VisualBasic.Len(HM9.Text) + 2), Microsoft.VisualBasic.Len(Mid(fl, Microsoft.VisualBasic.Len(HM9.Text) + 2)) - Microsoft.VisualBasic.Len(fi.Name)) & fi.Name
                             Dim sName As String
