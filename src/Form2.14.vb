@@ -238,14 +238,18 @@ Partial Public Class Form2
     Private Sub ZuiXiaoHua_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZuiXiaoHua.MouseHover
         Try
             ' This relative path is resolved against the current directory, not StartupPath. A
-            ' missing file leaves the old image in place.
+            ' missing file leaves the old image in place; else the image it replaces is disposed.
+            Dim jiuTu As Image = ZuiXiaoHua.BackgroundImage
             ZuiXiaoHua.BackgroundImage = Image.FromFile("images/sys/zuixiao_bg.png")
+            If jiuTu IsNot Nothing Then jiuTu.Dispose()
         Catch ex As Exception
         End Try
     End Sub
     Private Sub ZuiXiaoHua_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZuiXiaoHua.MouseLeave
         Try
+            Dim jiuTu As Image = ZuiXiaoHua.BackgroundImage
             ZuiXiaoHua.BackgroundImage = Image.FromFile("images/sys/zuixiao.png")
+            If jiuTu IsNot Nothing Then jiuTu.Dispose()
         Catch ex As Exception
         End Try
     End Sub
@@ -258,13 +262,17 @@ Partial Public Class Form2
     End Sub
     Private Sub GuanBi_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuanBi.MouseHover
         Try
+            Dim jiuTu As Image = GuanBi.BackgroundImage
             GuanBi.BackgroundImage = Image.FromFile("images/sys/guanbi_bg.png")
+            If jiuTu IsNot Nothing Then jiuTu.Dispose()
         Catch ex As Exception
         End Try
     End Sub
     Private Sub GuanBi_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuanBi.MouseLeave
         Try
+            Dim jiuTu As Image = GuanBi.BackgroundImage
             GuanBi.BackgroundImage = Image.FromFile("images/sys/guanbi.png")
+            If jiuTu IsNot Nothing Then jiuTu.Dispose()
         Catch ex As Exception
         End Try
     End Sub
