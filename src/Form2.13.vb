@@ -564,6 +564,9 @@ Partial Public Class Form2
     ''' update has finished.
     ''' </summary>
     Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
+        For xuHao As Integer = Panel1.Controls.Count - 1 To 0 Step -1
+            Panel1.Controls(xuHao).Dispose()
+        Next
         Panel1.Controls.Clear()
         ReStar()
         ShowJX()

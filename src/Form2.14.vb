@@ -154,6 +154,9 @@ Partial Public Class Form2
             ProgressBar1.Value = 0
             ' DaoRu reads the path from HM7.Text, so HM7.Text must be set first.
             DaoRu()
+            For xuHao As Integer = Panel1.Controls.Count - 1 To 0 Step -1
+                Panel1.Controls(xuHao).Dispose()
+            Next
             Panel1.Controls.Clear()
             ShowJX()
             Panel6.Visible = False
@@ -422,6 +425,9 @@ Partial Public Class Form2
                 ImgChuShiHua()
             End If
             ' Runs even when nothing was imported, rebuilding the list through ShowJX.
+            For xuHao As Integer = Panel1.Controls.Count - 1 To 0 Step -1
+                Panel1.Controls(xuHao).Dispose()
+            Next
             Panel1.Controls.Clear()
             ShowJX()
         Catch ex As Exception

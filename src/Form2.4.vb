@@ -107,6 +107,9 @@ Partial Public Class Form2
             Conn = Nothing
             ' The panel is emptied before ShowJX so the list is built again from the remaining
             ' rows only.
+            For xuHao As Integer = Me.Panel1.Controls.Count - 1 To 0 Step -1
+                Me.Panel1.Controls(xuHao).Dispose()
+            Next
             Me.Panel1.Controls.Clear()
 
             ShowJX()

@@ -224,6 +224,9 @@ Partial Public Class Form2
         myDBConn.Close()
         myDBConn = Nothing
         ' The panel is emptied before ShowJX, so ShowJX starts from an empty panel.
+        For xuHao As Integer = Panel1.Controls.Count - 1 To 0 Step -1
+            Panel1.Controls(xuHao).Dispose()
+        Next
         Panel1.Controls.Clear()
         Call ShowJX()
     End Sub
