@@ -520,6 +520,7 @@ DoAgain:
                         d = d + 1
                     End If
                 Catch ex As Exception
+                    MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
                 End Try
             Next
         Next
