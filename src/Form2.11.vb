@@ -28,8 +28,11 @@ Partial Public Class Form2
                     ' own file name, and referred to as "images/<name>".
                     PicFileName = Application.StartupPath + "/images/"
                     ' Only this picker shrinks with GetMinPic; the other three use GetMinPic1.
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(PicFileName + Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     PicFileName = "images/" + Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -76,8 +79,11 @@ Partial Public Class Form2
                     PicFileName = Strings.Right(Replace(PicFileName, Dpath, ""), Len(Replace(PicFileName, Dpath, "")) - 1)
                 Else
                     PicFileName = Application.StartupPath + "/images/"
-                    Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic1(yuanTu)
                     Pzz.Save(PicFileName + Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     PicFileName = "images/" + Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -113,8 +119,11 @@ Partial Public Class Form2
                     PicFileName = Strings.Right(Replace(PicFileName, Dpath, ""), Len(Replace(PicFileName, Dpath, "")) - 1)
                 Else
                     PicFileName = Application.StartupPath + "/images/"
-                    Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic1(yuanTu)
                     Pzz.Save(PicFileName + Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     PicFileName = "images/" + Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -150,8 +159,11 @@ Partial Public Class Form2
                     PicFileName = Strings.Right(Replace(PicFileName, Dpath, ""), Len(Replace(PicFileName, Dpath, "")) - 1)
                 Else
                     PicFileName = Application.StartupPath + "/images/"
-                    Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic1(yuanTu)
                     Pzz.Save(PicFileName + Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     PicFileName = "images/" + Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -229,6 +241,8 @@ Partial Public Class Form2
     ''' string in q64.
     ''' </summary>
     Private Sub T64_Click(sender As Object, e As EventArgs) Handles T64.Click
+        Dim cn As OleDbConnection
+        cn = New OleDbConnection
         Try
             ' The dialog starts from the button's current font and colour. A cancelled dialog
             ' leaves them unchanged, so the same values are written back.
@@ -236,14 +250,12 @@ Partial Public Class Form2
             FontDialog1.Color = T64.ForeColor
             FontDialog1.ShowDialog()
             Dim strCon As String
-            Dim cn As OleDbConnection
             Dim selectCmd As OleDbCommand
-            cn = New OleDbConnection
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
             ' The button takes the chosen font and colour before the value is built and written.
-            ' Any later error is swallowed by the empty Catch, leaving the button showing the new
+            ' Any later error ends in the message in Catch, leaving the button showing the new
             ' font.
             T64.Font = FontDialog1.Font
             T64.ForeColor = FontDialog1.Color
@@ -296,7 +308,8 @@ Partial Public Class Form2
             cn.Close()
             cn = Nothing
         Catch error_str As Exception
-
+            cn.Close()
+            MsgBox(error_str.Message + vbCrLf + "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
 

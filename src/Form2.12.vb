@@ -413,8 +413,11 @@ Partial Public Class Form2
                 str = Strings.Right(Strings.Replace(str, sstr, ""), Strings.Len(Strings.Replace(str, sstr, "")) - 1)
             Else
                 str = Application.StartupPath & "/images/"
-                Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                Pzz = GetMinPic1(yuanTu)
                 Pzz.Save(str & Path.GetFileName(OpenFileDialog1.FileName))
+                yuanTu.Dispose()
+                Pzz.Dispose()
                 Pzz = Nothing
                 str = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
             End If
@@ -447,8 +450,11 @@ Partial Public Class Form2
                 str = Strings.Right(Strings.Replace(str, sstr, ""), Strings.Len(Strings.Replace(str, sstr, "")) - 1)
             Else
                 str = Application.StartupPath & "/images/"
-                Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                Pzz = GetMinPic1(yuanTu)
                 Pzz.Save(str & Path.GetFileName(OpenFileDialog1.FileName))
+                yuanTu.Dispose()
+                Pzz.Dispose()
                 Pzz = Nothing
                 str = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
             End If
@@ -639,8 +645,9 @@ Partial Public Class Form2
     ''' isFirstPostBack check because it runs only on a click.
     ''' </summary>
     Private Sub T90_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T90.Click
-        ' Any failure, including a database error, is dropped without a message. In that case the
-        ' button may already show a font that was never stored.
+        ' Any failure, including a database error, ends in a message. In that case the button may
+        ' already show a font that was never stored.
+        Dim Cn As New OleDb.OleDbConnection
         Try
 
             ' Preloading the dialog with the button's font and color means a cancelled dialog
@@ -649,7 +656,6 @@ Partial Public Class Form2
             FontDialog1.Color = T90.ForeColor
             FontDialog1.ShowDialog()
 
-            Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
 
@@ -707,7 +713,8 @@ Partial Public Class Form2
             Cn.Close()
             Cn = Nothing
         Catch ex As Exception
-
+            Cn.Close()
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & Me.LianXi)
         End Try
     End Sub
 
@@ -715,13 +722,13 @@ Partial Public Class Form2
     ''' Same encoding as T90, stored in q94.
     ''' </summary>
     Private Sub T94_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T94.Click
+        Dim Cn As New OleDb.OleDbConnection
         Try
 
             FontDialog1.Font = T94.Font
             FontDialog1.Color = T94.ForeColor
             FontDialog1.ShowDialog()
 
-            Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
 
@@ -769,7 +776,8 @@ Partial Public Class Form2
             Cn.Close()
             Cn = Nothing
         Catch ex As Exception
-
+            Cn.Close()
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & Me.LianXi)
         End Try
     End Sub
 

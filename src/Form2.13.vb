@@ -387,8 +387,11 @@ Partial Public Class Form2
                     ' Any other file is passed through GetMinPic1 and saved into the images folder
                     ' under its own file name. It is then stored as images/ plus that name.
                     di = Application.StartupPath & "/images/"
-                    ii = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    ii = GetMinPic1(yuanTu)
                     ii.Save(di & Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    ii.Dispose()
                     ii = Nothing
                     result = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -545,14 +548,15 @@ Partial Public Class Form2
                 LuJin = Strings.Right(Replace(LuJin, AppPath, ""), Len(Replace(LuJin, AppPath, "")) - 1)
             Else
                 ' Files from elsewhere are copied into the sound folder, overwriting a file of the
-                ' same name. Any failure in this handler, such as a missing sound folder, is
-                ' swallowed without a message.
+                ' same name. Any failure in this handler, such as a missing sound folder, ends in
+                ' a message and saves nothing.
                 File.Copy(LuJin, Application.StartupPath & "/sound/" & Path.GetFileName(OpenFileDialog1.FileName), True)
                 LuJin = "sound/" & Path.GetFileName(OpenFileDialog1.FileName)
             End If
             EditTextSub(LuJin, "q108", 1)
             PlayFile(LuJin)
         Catch ex As Exception
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
     ''' <summary>
@@ -560,6 +564,9 @@ Partial Public Class Form2
     ''' update has finished.
     ''' </summary>
     Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
+        For xuHao As Integer = Panel1.Controls.Count - 1 To 0 Step -1
+            Panel1.Controls(xuHao).Dispose()
+        Next
         Panel1.Controls.Clear()
         ReStar()
         ShowJX()
@@ -696,9 +703,12 @@ Partial Public Class Form2
                 LuJin = Strings.Right(Replace(LuJin, AppPath, ""), Len(Replace(LuJin, AppPath, "")) - 1)
             Else
                 Dim di As String = Application.StartupPath & "/images/"
-                ' Pzz only holds the shrunk copy and is cleared once it has been saved.
-                Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                ' Pzz only holds the shrunk copy; it and the loaded picture are disposed once it is saved.
+                Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                Pzz = GetMinPic1(yuanTu)
                 Pzz.Save(di & Path.GetFileName(OpenFileDialog1.FileName))
+                yuanTu.Dispose()
+                Pzz.Dispose()
                 Pzz = Nothing
                 LuJin = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
             End If

@@ -27,8 +27,11 @@ Partial Public Class Form2
                     sImg = Microsoft.VisualBasic.Right(Replace(sImg, sAPP, ""), Len(Replace(sImg, sAPP, "")) - 1)
                 Else
                     sImg = Application.StartupPath + "/images/"
-                    Pzz = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic1(yuanTu)
                     Pzz.Save(sImg & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     sImg = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -64,7 +67,7 @@ Partial Public Class Form2
                     sMus = Microsoft.VisualBasic.Right(Replace(sMus, sAPP, ""), Len(Replace(sMus, sAPP, "")) - 1)
                 Else
                     ' Copy overwrites any file of the same name already in the sound folder. Any
-                    ' error in this handler is swallowed without a message.
+                    ' error in this handler ends in a message and saves nothing.
                     System.IO.File.Copy(sMus, Application.StartupPath + "/sound/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName), True)
                     sMus = "sound/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -72,6 +75,7 @@ Partial Public Class Form2
                 PlayFile(sMus)
             End If
         Catch ex As Exception
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
     Private Sub Button21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button21.Click
@@ -86,8 +90,11 @@ Partial Public Class Form2
                     sImg = Microsoft.VisualBasic.Right(Replace(sImg, sAPP, ""), Len(Replace(sImg, sAPP, "")) - 1)
                 Else
                     sImg = Application.StartupPath + "/images/"
-                    Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Pzz = GetMinPic(yuanTu)
                     Pzz.Save(sImg & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    yuanTu.Dispose()
+                    Pzz.Dispose()
                     Pzz = Nothing
                     sImg = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -147,6 +154,9 @@ Partial Public Class Form2
             ProgressBar1.Value = 0
             ' DaoRu reads the path from HM7.Text, so HM7.Text must be set first.
             DaoRu()
+            For xuHao As Integer = Panel1.Controls.Count - 1 To 0 Step -1
+                Panel1.Controls(xuHao).Dispose()
+            Next
             Panel1.Controls.Clear()
             ShowJX()
             Panel6.Visible = False
@@ -219,8 +229,11 @@ Partial Public Class Form2
         cmd.Parameters.AddWithValue("Q1", If(sName, ""))
         cmd.Parameters.AddWithValue("Q3", If(sMus, ""))
         cmd.Parameters.AddWithValue("Q11", If(sImg, ""))
-        cmd.ExecuteNonQuery()
-        sqlcon.Close()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            sqlcon.Close()
+        End Try
         sqlcon = Nothing
     End Sub
     Private Sub ZuiXiaoHua_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZuiXiaoHua.Click
@@ -229,14 +242,18 @@ Partial Public Class Form2
     Private Sub ZuiXiaoHua_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZuiXiaoHua.MouseHover
         Try
             ' This relative path is resolved against the current directory, not StartupPath. A
-            ' missing file leaves the old image in place.
+            ' missing file leaves the old image in place; else the image it replaces is disposed.
+            Dim jiuTu As Image = ZuiXiaoHua.BackgroundImage
             ZuiXiaoHua.BackgroundImage = Image.FromFile("images/sys/zuixiao_bg.png")
+            If jiuTu IsNot Nothing Then jiuTu.Dispose()
         Catch ex As Exception
         End Try
     End Sub
     Private Sub ZuiXiaoHua_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZuiXiaoHua.MouseLeave
         Try
+            Dim jiuTu As Image = ZuiXiaoHua.BackgroundImage
             ZuiXiaoHua.BackgroundImage = Image.FromFile("images/sys/zuixiao.png")
+            If jiuTu IsNot Nothing Then jiuTu.Dispose()
         Catch ex As Exception
         End Try
     End Sub
@@ -249,13 +266,17 @@ Partial Public Class Form2
     End Sub
     Private Sub GuanBi_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuanBi.MouseHover
         Try
+            Dim jiuTu As Image = GuanBi.BackgroundImage
             GuanBi.BackgroundImage = Image.FromFile("images/sys/guanbi_bg.png")
+            If jiuTu IsNot Nothing Then jiuTu.Dispose()
         Catch ex As Exception
         End Try
     End Sub
     Private Sub GuanBi_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuanBi.MouseLeave
         Try
+            Dim jiuTu As Image = GuanBi.BackgroundImage
             GuanBi.BackgroundImage = Image.FromFile("images/sys/guanbi.png")
+            If jiuTu IsNot Nothing Then jiuTu.Dispose()
         Catch ex As Exception
         End Try
     End Sub
@@ -405,6 +426,9 @@ Partial Public Class Form2
                 ImgChuShiHua()
             End If
             ' Runs even when nothing was imported, rebuilding the list through ShowJX.
+            For xuHao As Integer = Panel1.Controls.Count - 1 To 0 Step -1
+                Panel1.Controls(xuHao).Dispose()
+            Next
             Panel1.Controls.Clear()
             ShowJX()
         Catch ex As Exception
@@ -461,7 +485,8 @@ DoAgain:
                         Dim ff As String = LCase(fi.Name)
                         If Microsoft.VisualBasic.Right(ff, 3) = "jpg" Or Microsoft.VisualBasic.Right(ff, 3) = "gif" Or Microsoft.VisualBasic.Right(ff, 3) = "bmp" Or Microsoft.VisualBasic.Right(ff, 3) = "png" Or Microsoft.VisualBasic.Right(ff, 4) = "jpeg" Then
                             Try
-                                Pzz = GetMinPic(Image.FromFile(fl))
+                                Dim yuanTu As Image = Image.FromFile(fl)
+                                Pzz = GetMinPic(yuanTu)
                                 ' Rebuilds the file's subfolder, relative to HM9.Text, under
                                 ' images/tu. Example: HM9.Text "D:\pics" and file
                                 ' "D:\pics\a\b.jpg" give "a\", so the copy goes to
@@ -470,11 +495,13 @@ DoAgain:
                                 System.IO.Directory.CreateDirectory(sSaveFile)
                                 Pzz.Save(sSaveFile & fi.Name)
                                 Pzz.Dispose()
+                                yuanTu.Dispose()
                                 System.GC.Collect()
                             Catch ex As Exception
-                                ' A failed copy only shows its message; the row is still inserted
-                                ' with the path built below.
+                                ' A failed copy shows its message and the file is skipped, so no
+                                ' row points at a copy that was never made.
                                 MsgBox(ex.Message)
+                                Continue For
                             End Try
                             Dim sImg As String = "/images/tu/" & Microsoft.VisualBasic.Left(Mid(fl, Microsoft.VisualBasic.Len(HM9.Text) + 2), Microsoft.VisualBasic.Len(Mid(fl, Microsoft.VisualBasic.Len(HM9.Text) + 2)) - Microsoft.VisualBasic.Len(fi.Name)) & fi.Name
                             Dim sName As String
@@ -494,6 +521,7 @@ DoAgain:
                         d = d + 1
                     End If
                 Catch ex As Exception
+                    MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
                 End Try
             Next
         Next

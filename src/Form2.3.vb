@@ -64,8 +64,11 @@ Partial Public Class Form2
                 ' A file from elsewhere is copied into the images folder, shrunk to at most
                 ' 2560 pixels, and stored as "images/<name>".
                 PathStr = Application.StartupPath & "/images/"
-                Pzz = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
+                Pzz = GetMinPic(yuanTu)
                 Pzz.Save(PathStr & Path.GetFileName(OpenFileDialog1.FileName))
+                yuanTu.Dispose()
+                Pzz.Dispose()
 
                 Pzz = Nothing
                 PathStr = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
@@ -100,8 +103,11 @@ Partial Public Class Form2
         Dim YSCm As New System.Data.OleDb.OleDbCommand
         YSCm = New System.Data.OleDb.OleDbCommand("update qnbase set [" & IdStr & "]=? where [q0]=" & IdInt, OleCn)
         YSCm.Parameters.AddWithValue("@NameStr", If(NameStr, ""))
-        YSCm.ExecuteNonQuery()
-        OleCn.Close()
+        Try
+            YSCm.ExecuteNonQuery()
+        Finally
+            OleCn.Close()
+        End Try
         OleCn = Nothing
     End Sub
 

@@ -224,6 +224,9 @@ Partial Public Class Form2
         myDBConn.Close()
         myDBConn = Nothing
         ' The panel is emptied before ShowJX, so ShowJX starts from an empty panel.
+        For xuHao As Integer = Panel1.Controls.Count - 1 To 0 Step -1
+            Panel1.Controls(xuHao).Dispose()
+        Next
         Panel1.Controls.Clear()
         Call ShowJX()
     End Sub
@@ -326,8 +329,8 @@ Partial Public Class Form2
     End Sub
 
     Private Sub B4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B4.Click
-        ' A failure at any step ends the handler silently and skips the steps after it. A failed
-        ' copy therefore saves and plays nothing.
+        ' A failure at any step ends the handler with a message and skips the steps after it. A
+        ' failed copy therefore saves and plays nothing.
         Try
             ' Clearing FileName first means a cancelled dialog leaves it empty, and the check
             ' below treats that as no choice.
@@ -351,7 +354,7 @@ Partial Public Class Form2
                 Call PlayFile(TmpPath)
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
 
@@ -383,6 +386,7 @@ Partial Public Class Form2
     End Sub
 
     Private Sub B21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B21.Click
+        Dim myDBConn As New OleDbConnection()
         Try
             FontDialog1.Font = B21.Font
             FontDialog1.Color = B21.ForeColor
@@ -390,7 +394,6 @@ Partial Public Class Form2
             ' and colour, so the same values are applied and saved again.
             FontDialog1.ShowDialog()
 
-            Dim myDBConn As New OleDbConnection()
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
@@ -442,7 +445,8 @@ Partial Public Class Form2
             myDBConn.Close()
             myDBConn = Nothing
         Catch ex As Exception
-
+            myDBConn.Close()
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
 
@@ -528,13 +532,13 @@ Partial Public Class Form2
     End Sub
 
     Private Sub B26_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles B26.Click
+        Dim myDBConn As New OleDbConnection()
         Try
             ' Works like B21, but uses B26's font and saves the same string layout to q26.
             FontDialog1.Font = B26.Font
             FontDialog1.Color = B26.ForeColor
             FontDialog1.ShowDialog()
 
-            Dim myDBConn As New OleDbConnection()
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
@@ -577,7 +581,8 @@ Partial Public Class Form2
             myDBConn.Close()
             myDBConn = Nothing
         Catch ex As Exception
-
+            myDBConn.Close()
+            MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
 
