@@ -29,13 +29,12 @@ Partial Public Class Form2
             SR2d.Font = FontDialog1.Font
             SR2d.ForeColor = FontDialog1.Color
 
-            临时2 = Replace(Replace(FontDialog1.Color.ToString(), "Color [", ""), "]", "")
+            临时2 = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
 
             临时1 = Split(Mid(FontDialog1.Font.ToString(), 2, Len(FontDialog1.Font.ToString()) - 2), ",")
 
-            ' The stored text starts with the colour name, e.g. "Red" from "Color [Red]". A colour
-            ' without a name prints as "A=255, R=…, G=…, B=…", which puts its own comma fields
-            ' before the font values. Font.ToString gives "[Font: Name=Arial, Size=9, Units=3,
+            ' The stored text starts with the colour name, e.g. "Red", or "#0A141E" for a colour
+            ' without a name, one comma field either way. Font.ToString gives "[Font: Name=Arial, Size=9, Units=3,
             ' GdiCharSet=1, GdiVerticalFont=False]". Mid drops the outer brackets, each comma part
             ' keeps the text after "=", and True/False become 1/0, giving "Red,Arial,9,3,1,0".
             For i = LBound(临时1) To UBound(临时1)
@@ -112,7 +111,7 @@ Partial Public Class Form2
             SR3d.Font = FontDialog1.Font
             SR3d.ForeColor = FontDialog1.Color
 
-            临时2 = Replace(Replace(FontDialog1.Color.ToString(), "Color [", ""), "]", "")
+            临时2 = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
 
             临时1 = Split(Mid(FontDialog1.Font.ToString(), 2, Len(FontDialog1.Font.ToString()) - 2), ",")
 
@@ -185,7 +184,7 @@ Partial Public Class Form2
             SR4d.ForeColor = FontDialog1.Color
 
 
-            临时2 = Replace(Replace(FontDialog1.Color.ToString(), "Color [", ""), "]", "")
+            临时2 = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
 
             临时1 = Split(Mid(FontDialog1.Font.ToString(), 2, Len(FontDialog1.Font.ToString()) - 2), ",")
 
@@ -256,7 +255,7 @@ Partial Public Class Form2
             SR5d.Font = FontDialog1.Font
             SR5d.ForeColor = FontDialog1.Color
 
-            临时2 = Replace(Replace(FontDialog1.Color.ToString(), "Color [", ""), "]", "")
+            临时2 = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
 
             临时1 = Split(Mid(FontDialog1.Font.ToString(), 2, Len(FontDialog1.Font.ToString()) - 2), ",")
 
@@ -326,7 +325,7 @@ Partial Public Class Form2
             SR1e.Font = FontDialog1.Font
             SR1e.ForeColor = FontDialog1.Color
 
-            临时2 = Replace(Replace(FontDialog1.Color.ToString(), "Color [", ""), "]", "")
+            临时2 = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
 
             临时1 = Split(Mid(FontDialog1.Font.ToString(), 2, Len(FontDialog1.Font.ToString()) - 2), ",")
 
@@ -399,7 +398,7 @@ Partial Public Class Form2
             SR2e.Font = FontDialog1.Font
             SR2e.ForeColor = FontDialog1.Color
 
-            临时2 = Replace(Replace(FontDialog1.Color.ToString(), "Color [", ""), "]", "")
+            临时2 = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
 
             临时1 = Split(Mid(FontDialog1.Font.ToString(), 2, Len(FontDialog1.Font.ToString()) - 2), ",")
 
@@ -469,7 +468,7 @@ Partial Public Class Form2
             SR3e.Font = FontDialog1.Font
             SR3e.ForeColor = FontDialog1.Color
 
-            临时2 = Replace(Replace(FontDialog1.Color.ToString(), "Color [", ""), "]", "")
+            临时2 = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
 
             临时1 = Split(Mid(FontDialog1.Font.ToString(), 2, Len(FontDialog1.Font.ToString()) - 2), ",")
 
@@ -539,7 +538,7 @@ Partial Public Class Form2
             SR4e.Font = FontDialog1.Font
             SR4e.ForeColor = FontDialog1.Color
 
-            临时2 = Replace(Replace(FontDialog1.Color.ToString(), "Color [", ""), "]", "")
+            临时2 = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
 
             临时1 = Split(Mid(FontDialog1.Font.ToString(), 2, Len(FontDialog1.Font.ToString()) - 2), ",")
 
@@ -609,7 +608,7 @@ Partial Public Class Form2
             SR5e.Font = FontDialog1.Font
             SR5e.ForeColor = FontDialog1.Color
 
-            临时2 = Replace(Replace(FontDialog1.Color.ToString(), "Color [", ""), "]", "")
+            临时2 = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
 
             临时1 = Split(Mid(FontDialog1.Font.ToString(), 2, Len(FontDialog1.Font.ToString()) - 2), ",")
 
