@@ -452,12 +452,10 @@ Partial Public Class Forma2
     End Sub
     Private Sub Button11_Click(sender As System.Object, e As System.EventArgs) Handles Button11.Click
         ' Panel1 is emptied before ShowJX is called.
-        Dim jiuKongJian(Panel1.Controls.Count - 1) As Control
-        Panel1.Controls.CopyTo(jiuKongJian, 0)
-        Panel1.Controls.Clear()
-        For Each kj As Control In jiuKongJian
-            kj.Dispose()
+        For xuHao As Integer = Panel1.Controls.Count - 1 To 0 Step -1
+            Panel1.Controls(xuHao).Dispose()
         Next
+        Panel1.Controls.Clear()
         ShowJX()
     End Sub
     Private Sub T104_CheckedChanged(sender As Object, e As System.EventArgs) Handles T104.CheckedChanged

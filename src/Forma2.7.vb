@@ -47,13 +47,11 @@ Partial Public Class Forma2
 
 
     Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click
-        ' Controls.Clear removes the panel's child controls, which are then disposed.
-        Dim jiuKongJian(Panel1.Controls.Count - 1) As Control
-        Panel1.Controls.CopyTo(jiuKongJian, 0)
-        Panel1.Controls.Clear()
-        For Each kj As Control In jiuKongJian
-            kj.Dispose()
+        ' The panel's child controls are disposed, and Controls.Clear empties it.
+        For xuHao As Integer = Panel1.Controls.Count - 1 To 0 Step -1
+            Panel1.Controls(xuHao).Dispose()
         Next
+        Panel1.Controls.Clear()
         ' ReStar finishes its update and closes its connection before ShowJX is called.
         ReStar()
         ShowJX()

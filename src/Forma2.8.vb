@@ -369,12 +369,10 @@ Partial Public Class Forma2
             cmd.ExecuteNonQuery()
             Conn.Close()
             Conn = Nothing
-            Dim jiuKongJian(Me.Panel1.Controls.Count - 1) As Control
-            Me.Panel1.Controls.CopyTo(jiuKongJian, 0)
-            Me.Panel1.Controls.Clear()
-            For Each kj As Control In jiuKongJian
-                kj.Dispose()
+            For xuHao As Integer = Me.Panel1.Controls.Count - 1 To 0 Step -1
+                Me.Panel1.Controls(xuHao).Dispose()
             Next
+            Me.Panel1.Controls.Clear()
             ShowJX()
         End If
     End Sub

@@ -431,12 +431,10 @@ Partial Public Class Forma2
         MyDBCmd.ExecuteNonQuery()
         myDBConn.Close()
         myDBConn = Nothing
-        Dim jiuKongJian(Panel1.Controls.Count - 1) As Control
-        Panel1.Controls.CopyTo(jiuKongJian, 0)
-        Panel1.Controls.Clear()
-        For Each kj As Control In jiuKongJian
-            kj.Dispose()
+        For xuHao As Integer = Panel1.Controls.Count - 1 To 0 Step -1
+            Panel1.Controls(xuHao).Dispose()
         Next
+        Panel1.Controls.Clear()
         ShowJX()
     End Sub
 
