@@ -259,10 +259,9 @@ Partial Public Class Form2
             ' font.
             T64.Font = FontDialog1.Font
             T64.ForeColor = FontDialog1.Color
-            Dim ss As String = ColorTranslator.ToHtml(FontDialog1.Color)
             ' ToHtml gives "Gray" for a named colour and "#0A141E" for any other, with no commas
             ' to shift the fields after it.
-            Dim str As String = Replace(Replace(ss, "Color [", ""), "]", "") '转换颜色显示 Color [Gray]
+            Dim str As String = ColorTranslator.ToHtml(FontDialog1.Color)
 
             ' Font.ToString has the form "[Font: Name=Arial, Size=9, Units=3, GdiCharSet=1,
             ' GdiVerticalFont=False]". Mid drops the brackets, and each comma-separated part keeps

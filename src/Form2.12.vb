@@ -665,7 +665,7 @@ Partial Public Class Form2
             Dim ts As String
             Dim ss() As String
             ' Named colors are stored as "Red", others as "#0A141E", with no commas of their own.
-            ts = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+            ts = ColorTranslator.ToHtml(FontDialog1.Color)
 
             ' Font.ToString gives "[Font: Name=Arial, Size=9, Units=3, GdiCharSet=134,
             ' GdiVerticalFont=False]". Dropping the brackets and splitting on commas leaves one
@@ -737,7 +737,7 @@ Partial Public Class Form2
 
             Dim ts As String
             Dim ss() As String
-            ts = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+            ts = ColorTranslator.ToHtml(FontDialog1.Color)
 
             ss = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
             Dim i As Object

@@ -402,7 +402,7 @@ Partial Public Class Form2
             B21.ForeColor = FontDialog1.Color
             ' ToHtml is "Red" for a named colour and "#0A141E" for a colour without a name, so
             ' the colour adds no commas of its own to the list.
-            Dim TmpStr As String = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+            Dim TmpStr As String = ColorTranslator.ToHtml(FontDialog1.Color)
             Dim v(), Tmpv()
             ' FontDialog1.Font.ToString gives text like "[Font: Name=Arial, Size=9, Units=3,
             ' GdiCharSet=1, GdiVerticalFont=False]". The brackets are cut off here and each
@@ -545,7 +545,7 @@ Partial Public Class Form2
             '设置好字体
             B26.Font = FontDialog1.Font
             B26.ForeColor = FontDialog1.Color
-            Dim TmpStr As String = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+            Dim TmpStr As String = ColorTranslator.ToHtml(FontDialog1.Color)
             Dim v(), Tmpv()
             v = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",") '去掉括号
             Dim i

@@ -708,8 +708,6 @@ Partial Public Class Form2
             ' ToHtml gives "Red" for a named colour and "#0A141E" for any other, without the
             ' commas that would shift the fields after it; FromHtml reads both back.
             uV = ColorTranslator.ToHtml(FontDialog1.Color)
-            uV = Replace(uV, "Color [", "")
-            uV = Replace(uV, "]", "")
             Dim tm1() As Object
             ' Font.ToString looks like "[Font: Name=Arial, Size=12, Units=3, GdiCharSet=1,
             ' GdiVerticalFont=False]". Mid strips the outer brackets, and the split gives five

@@ -29,7 +29,7 @@ Partial Public Class Form2
             SR2d.Font = FontDialog1.Font
             SR2d.ForeColor = FontDialog1.Color
 
-            临时2 = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+            临时2 = ColorTranslator.ToHtml(FontDialog1.Color)
 
             临时1 = Split(Mid(FontDialog1.Font.ToString(), 2, Len(FontDialog1.Font.ToString()) - 2), ",")
 
@@ -111,7 +111,7 @@ Partial Public Class Form2
             SR3d.Font = FontDialog1.Font
             SR3d.ForeColor = FontDialog1.Color
 
-            临时2 = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+            临时2 = ColorTranslator.ToHtml(FontDialog1.Color)
 
             临时1 = Split(Mid(FontDialog1.Font.ToString(), 2, Len(FontDialog1.Font.ToString()) - 2), ",")
 
@@ -184,7 +184,7 @@ Partial Public Class Form2
             SR4d.ForeColor = FontDialog1.Color
 
 
-            临时2 = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+            临时2 = ColorTranslator.ToHtml(FontDialog1.Color)
 
             临时1 = Split(Mid(FontDialog1.Font.ToString(), 2, Len(FontDialog1.Font.ToString()) - 2), ",")
 
@@ -255,7 +255,7 @@ Partial Public Class Form2
             SR5d.Font = FontDialog1.Font
             SR5d.ForeColor = FontDialog1.Color
 
-            临时2 = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+            临时2 = ColorTranslator.ToHtml(FontDialog1.Color)
 
             临时1 = Split(Mid(FontDialog1.Font.ToString(), 2, Len(FontDialog1.Font.ToString()) - 2), ",")
 
@@ -325,7 +325,7 @@ Partial Public Class Form2
             SR1e.Font = FontDialog1.Font
             SR1e.ForeColor = FontDialog1.Color
 
-            临时2 = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+            临时2 = ColorTranslator.ToHtml(FontDialog1.Color)
 
             临时1 = Split(Mid(FontDialog1.Font.ToString(), 2, Len(FontDialog1.Font.ToString()) - 2), ",")
 
@@ -398,7 +398,7 @@ Partial Public Class Form2
             SR2e.Font = FontDialog1.Font
             SR2e.ForeColor = FontDialog1.Color
 
-            临时2 = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+            临时2 = ColorTranslator.ToHtml(FontDialog1.Color)
 
             临时1 = Split(Mid(FontDialog1.Font.ToString(), 2, Len(FontDialog1.Font.ToString()) - 2), ",")
 
@@ -468,7 +468,7 @@ Partial Public Class Form2
             SR3e.Font = FontDialog1.Font
             SR3e.ForeColor = FontDialog1.Color
 
-            临时2 = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+            临时2 = ColorTranslator.ToHtml(FontDialog1.Color)
 
             临时1 = Split(Mid(FontDialog1.Font.ToString(), 2, Len(FontDialog1.Font.ToString()) - 2), ",")
 
@@ -538,7 +538,7 @@ Partial Public Class Form2
             SR4e.Font = FontDialog1.Font
             SR4e.ForeColor = FontDialog1.Color
 
-            临时2 = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+            临时2 = ColorTranslator.ToHtml(FontDialog1.Color)
 
             临时1 = Split(Mid(FontDialog1.Font.ToString(), 2, Len(FontDialog1.Font.ToString()) - 2), ",")
 
@@ -608,7 +608,7 @@ Partial Public Class Form2
             SR5e.Font = FontDialog1.Font
             SR5e.ForeColor = FontDialog1.Color
 
-            临时2 = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+            临时2 = ColorTranslator.ToHtml(FontDialog1.Color)
 
             临时1 = Split(Mid(FontDialog1.Font.ToString(), 2, Len(FontDialog1.Font.ToString()) - 2), ",")
 

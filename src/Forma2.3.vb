@@ -23,7 +23,7 @@ Partial Public Class Forma2
         Dim i As Object
         ' A named colour is stored as "Red" and a colour with no name as "#0A141E", one comma
         ' field either way.
-        Str = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+        Str = ColorTranslator.ToHtml(FontDialog1.Color)
         Dim Ar1(), Ar2() As Object
         ' Font.ToString gives text such as "[Font: Name=Arial, Size=9, Units=3, GdiCharSet=134,
         ' GdiVerticalFont=False]". Mid drops the outer brackets. Splitting on commas then gives
@@ -82,7 +82,7 @@ Partial Public Class Forma2
         SR2e.ForeColor = FontDialog1.Color
         Dim Str As String
         Dim i As Object
-        Str = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+        Str = ColorTranslator.ToHtml(FontDialog1.Color)
         Dim Ar1(), Ar2() As Object
         Ar1 = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
         For i = LBound(Ar1) To UBound(Ar1)
@@ -130,7 +130,7 @@ Partial Public Class Forma2
         SR3e.ForeColor = FontDialog1.Color
         Dim Str As String
         Dim i As Object
-        Str = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+        Str = ColorTranslator.ToHtml(FontDialog1.Color)
         Dim Ar1(), Ar2() As Object
         Ar1 = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
         For i = LBound(Ar1) To UBound(Ar1)
@@ -178,7 +178,7 @@ Partial Public Class Forma2
         SR4e.ForeColor = FontDialog1.Color
         Dim Str As String
         Dim i As Object
-        Str = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+        Str = ColorTranslator.ToHtml(FontDialog1.Color)
         Dim Ar1(), Ar2() As Object
         Ar1 = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
         For i = LBound(Ar1) To UBound(Ar1)
@@ -226,7 +226,7 @@ Partial Public Class Forma2
         SR5e.ForeColor = FontDialog1.Color
         Dim Str As String
         Dim i As Object
-        Str = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+        Str = ColorTranslator.ToHtml(FontDialog1.Color)
         Dim Ar1(), Ar2() As Object
         Ar1 = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
         For i = LBound(Ar1) To UBound(Ar1)

@@ -92,7 +92,7 @@ Partial Public Class Forma2
         T64.ForeColor = FontDialog1.Color
 
         '强制更新字体颜色
-        Dim AAA As String = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+        Dim AAA As String = ColorTranslator.ToHtml(FontDialog1.Color)
         ' Font.ToString gives "[Font: Name=Arial, Size=9, Units=3, GdiCharSet=134,
         ' GdiVerticalFont=False]". Mid drops the two brackets, and the comma split yields one
         ' "key=value" piece per property.

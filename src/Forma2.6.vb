@@ -89,7 +89,7 @@ Partial Public Class Forma2
         T90.ForeColor = FontDialog1.Color
         ' ToHtml gives "Red" for a named colour and "#0A141E" for a colour without a name, so
         ' the colour is always one field before the font part.
-        Dim ColorA As String = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+        Dim ColorA As String = ColorTranslator.ToHtml(FontDialog1.Color)
         Dim str1(), str2() As Object
         ' Font.ToString reads "[Font: Name=…, Size=…, Units=…, GdiCharSet=…, GdiVerticalFont=…]";
         ' Mid drops the outer brackets before the split on commas.
@@ -142,7 +142,7 @@ Partial Public Class Forma2
         T94.Font = FontDialog1.Font
         T94.ForeColor = FontDialog1.Color
         ' Same field layout as Q90: colour, the five font fields, then the four style flags.
-        Dim ColorA As String = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+        Dim ColorA As String = ColorTranslator.ToHtml(FontDialog1.Color)
         Dim str1(), str2() As Object
         str1 = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
         Dim i As Object

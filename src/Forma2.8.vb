@@ -69,7 +69,7 @@ Partial Public Class Forma2
         FontDialog1.ShowDialog()
         b.Font = FontDialog1.Font
         b.ForeColor = FontDialog1.Color
-        Dim TmpStr As String = Replace(Replace(ColorTranslator.ToHtml(FontDialog1.Color), "Color [", ""), "]", "")
+        Dim TmpStr As String = ColorTranslator.ToHtml(FontDialog1.Color)
         For Each v As String In Split(Mid(b.Font.ToString, 2, Len(b.Font.ToString) - 2), ",")
             TmpStr = TmpStr & "," & Replace(Replace(Split(v, "=")(1), "True", "1"), "False", "0")
         Next
