@@ -1,6 +1,6 @@
 ' What Forma2's code calls and did not hold, as Form2 has it: the database path, picture shrinking,
 ' sound, the prize list in Panel1 (ShowJX, its row handlers and the shortcut list), and shuru,
-' which fills the five input rows. Saving helpers for the handlers in Forma2.9.vb.
+' which fills the five input rows. Saving helpers for the handlers in Forma2.BasicSettings.vb.
 Partial Public Class Forma2
     Inherits System.Windows.Forms.Form
 
