@@ -186,18 +186,18 @@ Public Class Form3
     Sub DuJiangXiang()
         JX = DuBiao("select * from jiangxiang order by Q8 asc,Q0 asc")
         JX.Columns.Add("Tu", GetType(Image))
-        Dim you As New List(Of DataRow)
+        Dim mingDan As New List(Of DataRow)
         For Each r As DataRow In JX.Rows
             Try
                 r("Tu") = TuPian(r("Q11").ToString)
             Catch ex As Exception
             End Try
-            If Q("Q144", "全部") <> "剩余" OrElse Val(r("Q5").ToString) > 0 Then you.Add(r)
+            If Q("Q144", "全部") <> "剩余" OrElse Val(r("Q5").ToString) > 0 Then mingDan.Add(r)
         Next
         GeZi.Clear()
-        If you.Count > 0 Then
+        If mingDan.Count > 0 Then
             For i As Integer = 0 To 2 * LieShu + 2 * (HangShu - 2) - 1
-                GeZi.Add(you(i Mod you.Count))
+                GeZi.Add(mingDan(i Mod mingDan.Count))
             Next
         End If
         GuangBiao = GuangBiao Mod Math.Max(GeZi.Count, 1)
@@ -250,9 +250,9 @@ Public Class Form3
         ' A 送奖 roll needs none and takes none.
         If Q("Q27", "1") = "0" AndAlso ShengYu <= 0 AndAlso Not SongZhong Then
             Dim f As New Form9(Me)
-            Dim jg As DialogResult = f.ShowDialog(Me)
+            Dim jieGuo As DialogResult = f.ShowDialog(Me)
             Focus() ' the keyboard back from the closed window
-            If jg <> DialogResult.OK Then Exit Sub
+            If jieGuo <> DialogResult.OK Then Exit Sub
             TiJiao = f.ZhiS
             ShengYu = Val(Q("Q33", "1"))
         End If
