@@ -59,15 +59,15 @@ Public Class Form9
             KuangS.Add(tb)
             y = Math.Max(lb.Bottom, tb.Bottom) + 10
         Next
-        Dim gb As Boolean = f.Q("Q72", "1") = "0"
+        Dim xianShiGuanBi As Boolean = f.Q("Q72", "1") = "0"
         AnNiu(QueDing, "确定", f.Q("Q52", ""), f.Q("Q53", "80"), f.Q("Q54", "30"))
         AnNiu(GuanBi, "关闭", f.Q("Q67", ""), f.Q("Q68", "80"), f.Q("Q69", "30"))
-        Dim kd As Integer = QueDing.Width + If(gb, GuanBi.Width + 20, 0)
+        Dim kd As Integer = QueDing.Width + If(xianShiGuanBi, GuanBi.Width + 20, 0)
         QueDing.Location = New Point(If(f.Q("Q56", "") = "", (ClientSize.Width - kd) \ 2, Val(f.Q("Q56", ""))), If(f.Q("Q55", "") = "", ClientSize.Height - QueDing.Height - 20, Val(f.Q("Q55", ""))))
         GuanBi.Location = New Point(If(f.Q("Q71", "") = "", (ClientSize.Width + kd) \ 2 - GuanBi.Width, Val(f.Q("Q71", ""))), If(f.Q("Q70", "") = "", ClientSize.Height - GuanBi.Height - 20, Val(f.Q("Q70", ""))))
         Controls.Add(QueDing)
         AcceptButton = QueDing
-        If gb Then
+        If xianShiGuanBi Then
             Controls.Add(GuanBi)
             CancelButton = GuanBi
         End If
