@@ -3,8 +3,6 @@ Imports System.Data.OleDb
 Partial Public Class Form2
     Inherits System.Windows.Forms.Form
 
-#Region "控件onChange事件(第九部分)"
-
     ''' <summary>
     ''' Saves the whole number typed for row 1 into shuru.q9. Empty, non-numeric or negative text
     ''' becomes 1, the same as the row number.
@@ -120,10 +118,6 @@ Partial Public Class Form2
         cn = Nothing
     End Sub
 
-#End Region
-
-#Region "控件onChange事件(第十部分)"
-
     ''' <summary>
     ''' Saves the row 1 text into shuru.q1 exactly as typed, with no cleanup. An empty box stores an
     ''' empty string.
@@ -236,10 +230,6 @@ Partial Public Class Form2
         cn.Close()
         cn = Nothing
     End Sub
-
-#End Region
-
-#Region "控件onChange事件(第十一部分)"
 
     ''' <summary>
     ''' Checked is stored as "0" and unchecked as "1". Anything reading q30 must use this reversed
@@ -581,10 +571,6 @@ Partial Public Class Form2
         cn = Nothing
     End Sub
 
-#End Region
-
-#Region "控件onChange事件(第十二部分)"
-
     ''' <summary>
     ''' Only row 5 has this check box. It goes to shuru.q11 with checked stored as "0".
     ''' </summary>
@@ -682,10 +668,6 @@ Partial Public Class Form2
         cn = Nothing
     End Sub
 
-#End Region
-
-#Region "控件onClick事件(第九部分)"
-
     ''' <summary>
     ''' Lets the operator pick the row 1 font and colour, then saves them to shuru.q2 as one
     ''' comma-separated string.
@@ -752,7 +734,5 @@ Partial Public Class Form2
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
-
-#End Region
 
 End Class
