@@ -14,24 +14,24 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim uV As String = SR1b.Text
-        If IsDBNull(uV) Then
-            uV = 1
-        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
+        Dim shuRuZhi As String = SR1b.Text
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = 1
+        ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
             ' IsNumeric("") is False, so an empty box lands here and is reset to the default.
-            uV = 1
-        ElseIf uV < 0 Then
+            shuRuZhi = 1
+        ElseIf shuRuZhi < 0 Then
             ' The string is compared as a number here, so "-0.4" counts as negative and gets the
             ' default, while "0" is kept.
-            uV = 1
+            shuRuZhi = 1
         Else
             ' CInt rounds half to even: "7.6" gives 8, "2.5" gives 2 and "3.5" gives 4. A number
             ' past Integer range gets the default 1, as above.
-            uV = CInt(uV)
+            shuRuZhi = CInt(shuRuZhi)
         End If
         ' If the cleaned text differs from what was typed, this assignment raises TextChanged once
         ' more. The second pass finds a whole number, leaves the text unchanged, and so stops.
-        SR1b.Text = uV
+        SR1b.Text = shuRuZhi
         Dim Command As New OleDb.OleDbCommand
         ' By this point q9 only ever receives a non-negative whole number, stored as text.
         Command = New OleDb.OleDbCommand("update shuru set [q9]='" & SR1b.Text & "' where [q0]=1", cn)
@@ -48,17 +48,17 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim uV As String = SR2b.Text
-        If IsDBNull(uV) Then
-            uV = 2
-        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
-            uV = 2
-        ElseIf uV < 0 Then
-            uV = 2
+        Dim shuRuZhi As String = SR2b.Text
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = 2
+        ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+            shuRuZhi = 2
+        ElseIf shuRuZhi < 0 Then
+            shuRuZhi = 2
         Else
-            uV = CInt(uV)
+            shuRuZhi = CInt(shuRuZhi)
         End If
-        SR2b.Text = uV
+        SR2b.Text = shuRuZhi
         Dim Command As New OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update shuru set [q9]='" & SR2b.Text & "' where [q0]=2", cn)
         Command.ExecuteNonQuery()
@@ -74,17 +74,17 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim uV As String = SR3b.Text
-        If IsDBNull(uV) Then
-            uV = 3
-        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
-            uV = 3
-        ElseIf uV < 0 Then
-            uV = 3
+        Dim shuRuZhi As String = SR3b.Text
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = 3
+        ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+            shuRuZhi = 3
+        ElseIf shuRuZhi < 0 Then
+            shuRuZhi = 3
         Else
-            uV = CInt(uV)
+            shuRuZhi = CInt(shuRuZhi)
         End If
-        SR3b.Text = uV
+        SR3b.Text = shuRuZhi
         Dim Command As New OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update shuru set [q9]='" & SR3b.Text & "' where [q0]=3", cn)
         Command.ExecuteNonQuery()
@@ -100,17 +100,17 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim uV As String = SR4b.Text
-        If IsDBNull(uV) Then
-            uV = 4
-        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
-            uV = 4
-        ElseIf uV < 0 Then
-            uV = 4
+        Dim shuRuZhi As String = SR4b.Text
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = 4
+        ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+            shuRuZhi = 4
+        ElseIf shuRuZhi < 0 Then
+            shuRuZhi = 4
         Else
-            uV = CInt(uV)
+            shuRuZhi = CInt(shuRuZhi)
         End If
-        SR4b.Text = uV
+        SR4b.Text = shuRuZhi
         Dim Command As New OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update shuru set [q9]='" & SR4b.Text & "' where [q0]=4", cn)
         Command.ExecuteNonQuery()
@@ -237,18 +237,18 @@ Partial Public Class Form2
     ''' </summary>
     Private Sub T30_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T30.CheckedChanged
         If Not isFirstPostBack Then Exit Sub
-        Dim uV As String
+        Dim kaiGuanZhi As String
         If T30.Checked = True Then
-            uV = "0"
+            kaiGuanZhi = "0"
         Else
-            uV = "1"
+            kaiGuanZhi = "1"
         End If
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim Command As New OleDb.OleDbCommand
         Dim sql As String
-        sql = "update qnbase set [q30]='" & uV & "' where [q0]=1"
+        sql = "update qnbase set [q30]='" & kaiGuanZhi & "' where [q0]=1"
         Command = New OleDb.OleDbCommand(sql, cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -257,18 +257,18 @@ Partial Public Class Form2
 
     Private Sub T31_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T31.CheckedChanged
         If Not isFirstPostBack Then Exit Sub
-        Dim uV As String
+        Dim kaiGuanZhi As String
         If T31.Checked = True Then
-            uV = "0"
+            kaiGuanZhi = "0"
         Else
-            uV = "1"
+            kaiGuanZhi = "1"
         End If
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim Command As New OleDb.OleDbCommand
         Dim sql As String
-        sql = "update qnbase set [q31]='" & uV & "' where [q0]=1"
+        sql = "update qnbase set [q31]='" & kaiGuanZhi & "' where [q0]=1"
         Command = New OleDb.OleDbCommand(sql, cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -302,23 +302,23 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim uV As Integer
+        Dim shuRuZhi As Integer
         If IsDBNull(T33.Text) Then
-            uV = 1
+            shuRuZhi = 1
             T33.Text = 1
         ElseIf Not IsNumeric(T33.Text) OrElse Math.Abs(CDbl(T33.Text)) >= Integer.MaxValue Then
-            uV = 1
+            shuRuZhi = 1
             T33.Text = 1
         ElseIf T33.Text < 0 Then
-            uV = 1
+            shuRuZhi = 1
             T33.Text = 1
         Else
-            uV = CInt(T33.Text)
+            shuRuZhi = CInt(T33.Text)
             T33.Text = CInt(T33.Text)
         End If
         Dim Command As New OleDb.OleDbCommand
         Dim sql As String
-        sql = "update qnbase set [q33]='" & uV & "' where [q0]=1"
+        sql = "update qnbase set [q33]='" & shuRuZhi & "' where [q0]=1"
         Command = New OleDb.OleDbCommand(sql, cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -330,18 +330,18 @@ Partial Public Class Form2
     ''' </summary>
     Private Sub T34_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T34.CheckedChanged
         If Not isFirstPostBack Then Exit Sub
-        Dim uV As String
+        Dim kaiGuanZhi As String
         If T34.Checked = True Then
-            uV = "0"
+            kaiGuanZhi = "0"
         Else
-            uV = "1"
+            kaiGuanZhi = "1"
         End If
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim Command As New OleDb.OleDbCommand
         Dim sql As String
-        sql = "update qnbase set [q34]='" & uV & "' where [q0]=1"
+        sql = "update qnbase set [q34]='" & kaiGuanZhi & "' where [q0]=1"
         Command = New OleDb.OleDbCommand(sql, cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -372,12 +372,12 @@ Partial Public Class Form2
     ''' </summary>
     Private Sub T36_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T36.CheckedChanged
         If Not isFirstPostBack Then Exit Sub
-        Dim uV As String
+        Dim kaiGuanZhi As String
         If T36.Checked = True Then
-            uV = "0"
+            kaiGuanZhi = "0"
             T37.Enabled = True
         Else
-            uV = "1"
+            kaiGuanZhi = "1"
             T37.Enabled = False
         End If
         Dim cn As OleDbConnection = New OleDbConnection
@@ -385,7 +385,7 @@ Partial Public Class Form2
         cn.Open()
         Dim Command As New OleDb.OleDbCommand
         Dim sql As String
-        sql = "update qnbase set [q36]='" & uV & "' where [q0]=1"
+        sql = "update qnbase set [q36]='" & kaiGuanZhi & "' where [q0]=1"
         Command = New OleDb.OleDbCommand(sql, cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -400,23 +400,23 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim uV As Integer
+        Dim shuRuZhi As Integer
         If IsDBNull(T37.Text) Then
-            uV = 5
+            shuRuZhi = 5
             T37.Text = 5
         ElseIf Not IsNumeric(T37.Text) OrElse Math.Abs(CDbl(T37.Text)) >= Integer.MaxValue Then
-            uV = 5
+            shuRuZhi = 5
             T37.Text = 5
         ElseIf T37.Text < 0 Then
-            uV = 5
+            shuRuZhi = 5
             T37.Text = 5
         Else
-            uV = CInt(T37.Text)
+            shuRuZhi = CInt(T37.Text)
             T37.Text = CInt(T37.Text)
         End If
         Dim Command As New OleDb.OleDbCommand
         Dim sql As String
-        sql = "update qnbase set [q37]='" & uV & "' where [q0]=1"
+        sql = "update qnbase set [q37]='" & shuRuZhi & "' where [q0]=1"
         Command = New OleDb.OleDbCommand(sql, cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -432,18 +432,18 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim uV As String = T38.Text
-        If IsDBNull(uV) Then
-            uV = ""
-        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
-            uV = ""
+        Dim shuRuZhi As String = T38.Text
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
+        ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+            shuRuZhi = ""
         Else
             ' "4.5" is stored as "4" and "5.5" as "6", because CInt rounds half to even.
-            uV = CInt(uV)
+            shuRuZhi = CInt(shuRuZhi)
         End If
         ' When the box held non-numeric text it is cleared here. The cleared box re-raises this
         ' handler, which writes the empty string once more.
-        T38.Text = uV
+        T38.Text = shuRuZhi
         Dim Command As New OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update qnbase set [q38]='" & T38.Text & "' where [q0]=1", cn)
         Command.ExecuteNonQuery()
@@ -459,15 +459,15 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim uV As String = T39.Text
-        If IsDBNull(uV) Then
-            uV = ""
-        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
-            uV = ""
+        Dim shuRuZhi As String = T39.Text
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
+        ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+            shuRuZhi = ""
         Else
-            uV = CInt(uV)
+            shuRuZhi = CInt(shuRuZhi)
         End If
-        T39.Text = uV
+        T39.Text = shuRuZhi
         Dim Command As New OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update qnbase set [q39]='" & T39.Text & "' where [q0]=1", cn)
         Command.ExecuteNonQuery()
@@ -483,15 +483,15 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim uV As String = T40.Text
-        If IsDBNull(uV) Then
-            uV = ""
-        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
-            uV = ""
+        Dim shuRuZhi As String = T40.Text
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
+        ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+            shuRuZhi = ""
         Else
-            uV = CInt(uV)
+            shuRuZhi = CInt(shuRuZhi)
         End If
-        T40.Text = uV
+        T40.Text = shuRuZhi
         Dim Command As New OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update qnbase set [q40]='" & T40.Text & "' where [q0]=1", cn)
         Command.ExecuteNonQuery()
@@ -507,15 +507,15 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim uV As String = T41.Text
-        If IsDBNull(uV) Then
-            uV = ""
-        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
-            uV = ""
+        Dim shuRuZhi As String = T41.Text
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
+        ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+            shuRuZhi = ""
         Else
-            uV = CInt(uV)
+            shuRuZhi = CInt(shuRuZhi)
         End If
-        T41.Text = uV
+        T41.Text = shuRuZhi
         Dim Command As New OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update qnbase set [q41]='" & T41.Text & "' where [q0]=1", cn)
         Command.ExecuteNonQuery()
@@ -531,15 +531,15 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim uV As String = T42.Text
-        If IsDBNull(uV) Then
-            uV = ""
-        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
-            uV = ""
+        Dim shuRuZhi As String = T42.Text
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
+        ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+            shuRuZhi = ""
         Else
-            uV = CInt(uV)
+            shuRuZhi = CInt(shuRuZhi)
         End If
-        T42.Text = uV
+        T42.Text = shuRuZhi
         Dim Command As New OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update qnbase set [q42]='" & T42.Text & "' where [q0]=1", cn)
         Command.ExecuteNonQuery()
@@ -555,15 +555,15 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim uV As String = T43.Text
-        If IsDBNull(uV) Then
-            uV = ""
-        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
-            uV = ""
+        Dim shuRuZhi As String = T43.Text
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
+        ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+            shuRuZhi = ""
         Else
-            uV = CInt(uV)
+            shuRuZhi = CInt(shuRuZhi)
         End If
-        T43.Text = uV
+        T43.Text = shuRuZhi
         Dim Command As New OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update qnbase set [q43]='" & T43.Text & "' where [q0]=1", cn)
         Command.ExecuteNonQuery()
@@ -576,18 +576,18 @@ Partial Public Class Form2
     ''' </summary>
     Private Sub SR5_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SR5.CheckedChanged
         If Not isFirstPostBack Then Exit Sub
-        Dim uV As String
+        Dim kaiGuanZhi As String
         If SR5.Checked = True Then
-            uV = "0"
+            kaiGuanZhi = "0"
         Else
-            uV = "1"
+            kaiGuanZhi = "1"
         End If
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim Command As New OleDb.OleDbCommand
         Dim sql As String
-        sql = "update shuru set [q11]='" & uV & "' where [q0]=5"
+        sql = "update shuru set [q11]='" & kaiGuanZhi & "' where [q0]=5"
         Command = New OleDb.OleDbCommand(sql, cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -618,17 +618,17 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim uV As String = SR5b.Text
-        If IsDBNull(uV) Then
-            uV = 5
-        ElseIf Not IsNumeric(uV) OrElse Math.Abs(CDbl(uV)) >= Integer.MaxValue Then
-            uV = 5
-        ElseIf uV < 0 Then
-            uV = 5
+        Dim shuRuZhi As String = SR5b.Text
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = 5
+        ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+            shuRuZhi = 5
+        ElseIf shuRuZhi < 0 Then
+            shuRuZhi = 5
         Else
-            uV = CInt(uV)
+            shuRuZhi = CInt(shuRuZhi)
         End If
-        SR5b.Text = uV
+        SR5b.Text = shuRuZhi
         Dim Command As New OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update shuru set [q9]='" & SR5b.Text & "' where [q0]=5", cn)
         Command.ExecuteNonQuery()
@@ -686,46 +686,46 @@ Partial Public Class Form2
             cn.Open()
             SR1d.Font = FontDialog1.Font
             SR1d.ForeColor = FontDialog1.Color
-            Dim uV As String, uV1() As Object
+            Dim ziTiStr As String, jianZhi() As Object
             ' ToHtml gives "Red" for a named colour and "#0A141E" for any other, without the
             ' commas that would shift the fields after it; FromHtml reads both back.
-            uV = ColorTranslator.ToHtml(FontDialog1.Color)
-            Dim tm1() As Object
+            ziTiStr = ColorTranslator.ToHtml(FontDialog1.Color)
+            Dim ziTiXiang() As Object
             ' Font.ToString looks like "[Font: Name=Arial, Size=12, Units=3, GdiCharSet=1,
             ' GdiVerticalFont=False]". Mid strips the outer brackets, and the split gives five
             ' "key=value" parts.
-            tm1 = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
-            For a As Object = LBound(tm1) To UBound(tm1)
-                uV1 = Split(tm1(a), "=")
+            ziTiXiang = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+            For a As Object = LBound(ziTiXiang) To UBound(ziTiXiang)
+                jianZhi = Split(ziTiXiang(a), "=")
                 ' Only the value after "=" is kept, with True/False turned into 1/0. The example
                 ' above adds ",Arial,12,3,1,0".
-                uV = uV & "," & Replace(Replace(uV1(1), "True", "1"), "False", "0")
+                ziTiStr = ziTiStr & "," & Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
             Next a
             ' Four style flags follow in a fixed order: Bold, Italic, Underline, Strikeout. A bold
             ' red Arial 12 font is saved as "Red,Arial,12,3,1,0,1,0,0,0".
             If FontDialog1.Font.Bold = True Then
-                uV = uV & ",1"
+                ziTiStr = ziTiStr & ",1"
             Else
-                uV = uV & ",0"
+                ziTiStr = ziTiStr & ",0"
             End If
             If FontDialog1.Font.Italic = True Then
-                uV = uV & ",1"
+                ziTiStr = ziTiStr & ",1"
             Else
-                uV = uV & ",0"
+                ziTiStr = ziTiStr & ",0"
             End If
             If FontDialog1.Font.Underline = True Then
-                uV = uV & ",1"
+                ziTiStr = ziTiStr & ",1"
             Else
-                uV = uV & ",0"
+                ziTiStr = ziTiStr & ",0"
             End If
             If FontDialog1.Font.Strikeout = True Then
-                uV = uV & ",1"
+                ziTiStr = ziTiStr & ",1"
             Else
-                uV = uV & ",0"
+                ziTiStr = ziTiStr & ",0"
             End If
             Dim Command As New OleDb.OleDbCommand
             Command = New OleDb.OleDbCommand("update shuru set [q2]=? where [q0]=1", cn)
-            Command.Parameters.AddWithValue("@q2", uV)
+            Command.Parameters.AddWithValue("@q2", ziTiStr)
             Command.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
