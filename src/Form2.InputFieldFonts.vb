@@ -10,7 +10,7 @@ Partial Public Class Form2
         Dim 临时() As Object
         Dim 临时1() As Object
         Dim 临时2 As String
-        Dim DBO As New System.Data.OleDb.OleDbConnection
+        Dim cn As New System.Data.OleDb.OleDbConnection
 
         Try
 
@@ -20,12 +20,12 @@ Partial Public Class Form2
             FontDialog1.Color = SR2d.ForeColor
 
             FontDialog1.ShowDialog()
-            DBO.ConnectionString = DB_CnStr()
+            cn.ConnectionString = DB_CnStr()
             ' The connection is opened before the button is restyled. If Open throws, control goes
             ' straight to Catch and the button keeps its old look. If the update throws later, the
             ' new look stays on screen but is not stored. Either way Catch closes the connection
             ' and says so.
-            DBO.Open()
+            cn.Open()
             SR2d.Font = FontDialog1.Font
             SR2d.ForeColor = FontDialog1.Color
 
@@ -72,21 +72,21 @@ Partial Public Class Form2
             End If
 
 
-            Dim dbc As New System.Data.OleDb.OleDbCommand
-            Dim aaaa As String
+            Dim Command As New System.Data.OleDb.OleDbCommand
+            Dim sql As String
             ' The row key is a fixed literal for each button. Only the style text goes in as a
             ' parameter.
-            aaaa = "update shuru set [q2]=? where [q0]=" & "2"
-            dbc = New OleDbCommand(aaaa, DBO)
+            sql = "update shuru set [q2]=? where [q0]=" & "2"
+            Command = New OleDbCommand(sql, cn)
             ' OLE DB binds parameters by position to the "?" marks, so the name "@q2" plays no
             ' part in matching. The one parameter fills the one "?".
-            dbc.Parameters.AddWithValue("@q2", 临时2)
-            dbc.ExecuteNonQuery()
-            DBO.Close()
-            DBO = Nothing
+            Command.Parameters.AddWithValue("@q2", 临时2)
+            Command.ExecuteNonQuery()
+            cn.Close()
+            cn = Nothing
 
         Catch ex As Exception
-            DBO.Close()
+            cn.Close()
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
@@ -98,7 +98,7 @@ Partial Public Class Form2
         Dim 临时() As Object
         Dim 临时1() As Object
         Dim 临时2 As String
-        Dim DBO As New System.Data.OleDb.OleDbConnection
+        Dim cn As New System.Data.OleDb.OleDbConnection
 
         Try
 
@@ -106,8 +106,8 @@ Partial Public Class Form2
             FontDialog1.Color = SR3d.ForeColor
             FontDialog1.ShowDialog()
 
-            DBO.ConnectionString = DB_CnStr()
-            DBO.Open()
+            cn.ConnectionString = DB_CnStr()
+            cn.Open()
             SR3d.Font = FontDialog1.Font
             SR3d.ForeColor = FontDialog1.Color
 
@@ -148,17 +148,17 @@ Partial Public Class Form2
             End If
 
 
-            Dim dbc As New System.Data.OleDb.OleDbCommand
-            Dim aaaa As String
-            aaaa = "update shuru set [q2]=? where [q0]=" & "3"
-            dbc = New OleDbCommand(aaaa, DBO)
-            dbc.Parameters.AddWithValue("@q2", 临时2)
-            dbc.ExecuteNonQuery()
-            DBO.Close()
-            DBO = Nothing
+            Dim Command As New System.Data.OleDb.OleDbCommand
+            Dim sql As String
+            sql = "update shuru set [q2]=? where [q0]=" & "3"
+            Command = New OleDbCommand(sql, cn)
+            Command.Parameters.AddWithValue("@q2", 临时2)
+            Command.ExecuteNonQuery()
+            cn.Close()
+            cn = Nothing
 
         Catch ex As Exception
-            DBO.Close()
+            cn.Close()
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
@@ -170,7 +170,7 @@ Partial Public Class Form2
         Dim 临时() As Object
         Dim 临时1() As Object
         Dim 临时2 As String
-        Dim DBO As New System.Data.OleDb.OleDbConnection
+        Dim cn As New System.Data.OleDb.OleDbConnection
 
         Try
 
@@ -178,8 +178,8 @@ Partial Public Class Form2
             FontDialog1.Color = SR4d.ForeColor
             FontDialog1.ShowDialog()
 
-            DBO.ConnectionString = DB_CnStr()
-            DBO.Open()
+            cn.ConnectionString = DB_CnStr()
+            cn.Open()
             SR4d.Font = FontDialog1.Font
             SR4d.ForeColor = FontDialog1.Color
 
@@ -220,17 +220,17 @@ Partial Public Class Form2
                 临时2 = 临时2 & ",0"
             End If
 
-            Dim dbc As New System.Data.OleDb.OleDbCommand
-            Dim aaaa As String
-            aaaa = "update shuru set [q2]=? where [q0]=" & "4"
-            dbc = New OleDbCommand(aaaa, DBO)
-            dbc.Parameters.AddWithValue("@q2", 临时2)
-            dbc.ExecuteNonQuery()
-            DBO.Close()
-            DBO = Nothing
+            Dim Command As New System.Data.OleDb.OleDbCommand
+            Dim sql As String
+            sql = "update shuru set [q2]=? where [q0]=" & "4"
+            Command = New OleDbCommand(sql, cn)
+            Command.Parameters.AddWithValue("@q2", 临时2)
+            Command.ExecuteNonQuery()
+            cn.Close()
+            cn = Nothing
 
         Catch ex As Exception
-            DBO.Close()
+            cn.Close()
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
@@ -242,7 +242,7 @@ Partial Public Class Form2
         Dim 临时() As Object
         Dim 临时1() As Object
         Dim 临时2 As String
-        Dim DBO As New System.Data.OleDb.OleDbConnection
+        Dim cn As New System.Data.OleDb.OleDbConnection
 
         Try
 
@@ -250,8 +250,8 @@ Partial Public Class Form2
             FontDialog1.Color = SR5d.ForeColor
             FontDialog1.ShowDialog()
 
-            DBO.ConnectionString = DB_CnStr()
-            DBO.Open()
+            cn.ConnectionString = DB_CnStr()
+            cn.Open()
             SR5d.Font = FontDialog1.Font
             SR5d.ForeColor = FontDialog1.Color
 
@@ -291,17 +291,17 @@ Partial Public Class Form2
                 临时2 = 临时2 & ",0"
             End If
 
-            Dim dbc As New System.Data.OleDb.OleDbCommand
-            Dim aaaa As String
-            aaaa = "update shuru set [q2]=? where [q0]=" & "5"
-            dbc = New OleDbCommand(aaaa, DBO)
-            dbc.Parameters.AddWithValue("@q2", 临时2)
-            dbc.ExecuteNonQuery()
-            DBO.Close()
-            DBO = Nothing
+            Dim Command As New System.Data.OleDb.OleDbCommand
+            Dim sql As String
+            sql = "update shuru set [q2]=? where [q0]=" & "5"
+            Command = New OleDbCommand(sql, cn)
+            Command.Parameters.AddWithValue("@q2", 临时2)
+            Command.ExecuteNonQuery()
+            cn.Close()
+            cn = Nothing
 
         Catch ex As Exception
-            DBO.Close()
+            cn.Close()
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
@@ -313,15 +313,15 @@ Partial Public Class Form2
         Dim 临时() As Object
         Dim 临时1() As Object
         Dim 临时2 As String
-        Dim DBO As New System.Data.OleDb.OleDbConnection
+        Dim cn As New System.Data.OleDb.OleDbConnection
 
         Try
 
             FontDialog1.Font = SR1e.Font
             FontDialog1.Color = SR1e.ForeColor
             FontDialog1.ShowDialog()
-            DBO.ConnectionString = DB_CnStr()
-            DBO.Open()
+            cn.ConnectionString = DB_CnStr()
+            cn.Open()
             SR1e.Font = FontDialog1.Font
             SR1e.ForeColor = FontDialog1.Color
 
@@ -361,20 +361,20 @@ Partial Public Class Form2
                 临时2 = 临时2 & ",0"
             End If
 
-            Dim dbc As New System.Data.OleDb.OleDbCommand
-            Dim aaaa As String
+            Dim Command As New System.Data.OleDb.OleDbCommand
+            Dim sql As String
             ' The e buttons use the same shuru rows as the d buttons and keep their style in
             ' column q3 beside q2. The field order is the same: colour, font values, four style
             ' flags.
-            aaaa = "update shuru set [q3]=? where [q0]=" & "1"
-            dbc = New OleDbCommand(aaaa, DBO)
-            dbc.Parameters.AddWithValue("@q3", 临时2)
-            dbc.ExecuteNonQuery()
-            DBO.Close()
-            DBO = Nothing
+            sql = "update shuru set [q3]=? where [q0]=" & "1"
+            Command = New OleDbCommand(sql, cn)
+            Command.Parameters.AddWithValue("@q3", 临时2)
+            Command.ExecuteNonQuery()
+            cn.Close()
+            cn = Nothing
 
         Catch ex As Exception
-            DBO.Close()
+            cn.Close()
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
@@ -386,15 +386,15 @@ Partial Public Class Form2
         Dim 临时() As Object
         Dim 临时1() As Object
         Dim 临时2 As String
-        Dim DBO As New System.Data.OleDb.OleDbConnection
+        Dim cn As New System.Data.OleDb.OleDbConnection
 
         Try
 
             FontDialog1.Font = SR2e.Font
             FontDialog1.Color = SR2e.ForeColor
             FontDialog1.ShowDialog()
-            DBO.ConnectionString = DB_CnStr()
-            DBO.Open()
+            cn.ConnectionString = DB_CnStr()
+            cn.Open()
             SR2e.Font = FontDialog1.Font
             SR2e.ForeColor = FontDialog1.Color
 
@@ -434,17 +434,17 @@ Partial Public Class Form2
                 临时2 = 临时2 & ",0"
             End If
 
-            Dim dbc As New System.Data.OleDb.OleDbCommand
-            Dim aaaa As String
-            aaaa = "update shuru set [q3]=? where [q0]=" & "2"
-            dbc = New OleDbCommand(aaaa, DBO)
-            dbc.Parameters.AddWithValue("@q3", 临时2)
-            dbc.ExecuteNonQuery()
-            DBO.Close()
-            DBO = Nothing
+            Dim Command As New System.Data.OleDb.OleDbCommand
+            Dim sql As String
+            sql = "update shuru set [q3]=? where [q0]=" & "2"
+            Command = New OleDbCommand(sql, cn)
+            Command.Parameters.AddWithValue("@q3", 临时2)
+            Command.ExecuteNonQuery()
+            cn.Close()
+            cn = Nothing
 
         Catch ex As Exception
-            DBO.Close()
+            cn.Close()
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
@@ -456,15 +456,15 @@ Partial Public Class Form2
         Dim 临时() As Object
         Dim 临时1() As Object
         Dim 临时2 As String
-        Dim DBO As New System.Data.OleDb.OleDbConnection
+        Dim cn As New System.Data.OleDb.OleDbConnection
 
         Try
 
             FontDialog1.Font = SR3e.Font
             FontDialog1.Color = SR3e.ForeColor
             FontDialog1.ShowDialog()
-            DBO.ConnectionString = DB_CnStr()
-            DBO.Open()
+            cn.ConnectionString = DB_CnStr()
+            cn.Open()
             SR3e.Font = FontDialog1.Font
             SR3e.ForeColor = FontDialog1.Color
 
@@ -504,17 +504,17 @@ Partial Public Class Form2
                 临时2 = 临时2 & ",0"
             End If
 
-            Dim dbc As New System.Data.OleDb.OleDbCommand
-            Dim aaaa As String
-            aaaa = "update shuru set [q3]=? where [q0]=" & "3"
-            dbc = New OleDbCommand(aaaa, DBO)
-            dbc.Parameters.AddWithValue("@q3", 临时2)
-            dbc.ExecuteNonQuery()
-            DBO.Close()
-            DBO = Nothing
+            Dim Command As New System.Data.OleDb.OleDbCommand
+            Dim sql As String
+            sql = "update shuru set [q3]=? where [q0]=" & "3"
+            Command = New OleDbCommand(sql, cn)
+            Command.Parameters.AddWithValue("@q3", 临时2)
+            Command.ExecuteNonQuery()
+            cn.Close()
+            cn = Nothing
 
         Catch ex As Exception
-            DBO.Close()
+            cn.Close()
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
@@ -526,15 +526,15 @@ Partial Public Class Form2
         Dim 临时() As Object
         Dim 临时1() As Object
         Dim 临时2 As String
-        Dim DBO As New System.Data.OleDb.OleDbConnection
+        Dim cn As New System.Data.OleDb.OleDbConnection
 
         Try
 
             FontDialog1.Font = SR4e.Font
             FontDialog1.Color = SR4e.ForeColor
             FontDialog1.ShowDialog()
-            DBO.ConnectionString = DB_CnStr()
-            DBO.Open()
+            cn.ConnectionString = DB_CnStr()
+            cn.Open()
             SR4e.Font = FontDialog1.Font
             SR4e.ForeColor = FontDialog1.Color
 
@@ -574,17 +574,17 @@ Partial Public Class Form2
                 临时2 = 临时2 & ",0"
             End If
 
-            Dim dbc As New System.Data.OleDb.OleDbCommand
-            Dim aaaa As String
-            aaaa = "update shuru set [q3]=? where [q0]=" & "4"
-            dbc = New OleDbCommand(aaaa, DBO)
-            dbc.Parameters.AddWithValue("@q3", 临时2)
-            dbc.ExecuteNonQuery()
-            DBO.Close()
-            DBO = Nothing
+            Dim Command As New System.Data.OleDb.OleDbCommand
+            Dim sql As String
+            sql = "update shuru set [q3]=? where [q0]=" & "4"
+            Command = New OleDbCommand(sql, cn)
+            Command.Parameters.AddWithValue("@q3", 临时2)
+            Command.ExecuteNonQuery()
+            cn.Close()
+            cn = Nothing
 
         Catch ex As Exception
-            DBO.Close()
+            cn.Close()
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
@@ -596,15 +596,15 @@ Partial Public Class Form2
         Dim 临时() As Object
         Dim 临时1() As Object
         Dim 临时2 As String
-        Dim DBO As New System.Data.OleDb.OleDbConnection
+        Dim cn As New System.Data.OleDb.OleDbConnection
 
         Try
 
             FontDialog1.Font = SR5e.Font
             FontDialog1.Color = SR5e.ForeColor
             FontDialog1.ShowDialog()
-            DBO.ConnectionString = DB_CnStr()
-            DBO.Open()
+            cn.ConnectionString = DB_CnStr()
+            cn.Open()
             SR5e.Font = FontDialog1.Font
             SR5e.ForeColor = FontDialog1.Color
 
@@ -644,17 +644,17 @@ Partial Public Class Form2
                 临时2 = 临时2 & ",0"
             End If
 
-            Dim dbc As New System.Data.OleDb.OleDbCommand
-            Dim aaaa As String
-            aaaa = "update shuru set [q3]=? where [q0]=" & "5"
-            dbc = New OleDbCommand(aaaa, DBO)
-            dbc.Parameters.AddWithValue("@q3", 临时2)
-            dbc.ExecuteNonQuery()
-            DBO.Close()
-            DBO = Nothing
+            Dim Command As New System.Data.OleDb.OleDbCommand
+            Dim sql As String
+            sql = "update shuru set [q3]=? where [q0]=" & "5"
+            Command = New OleDbCommand(sql, cn)
+            Command.Parameters.AddWithValue("@q3", 临时2)
+            Command.ExecuteNonQuery()
+            cn.Close()
+            cn = Nothing
 
         Catch ex As Exception
-            DBO.Close()
+            cn.Close()
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
         End Try
     End Sub
