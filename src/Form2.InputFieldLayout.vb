@@ -21,21 +21,21 @@ Partial Public Class Form2
             ' closed for every change event, which while typing means once per keystroke.
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR1f.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR1f.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
                 ' IsNumeric follows the current culture, so input with group separators such as
                 ' "1,000" can pass and reach CInt. Empty text fails this test and is saved as
                 ' blank.
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
                     ' CInt rounds half to even: "2.5" becomes 2, "3.5" becomes 4 and "1.7" becomes
                     ' 2. A value outside the Integer range, such as "3000000000", is saved as blank
                     ' like other non-numeric text. The Integer result is put back into a String only because Option Strict is Off.
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
             ' When the cleaned text differs, writing it back raises TextChanged again and this
@@ -44,7 +44,7 @@ Partial Public Class Form2
             ' "1." therefore becomes "1" at once, and a lone "-" or a letter empties the box.
             ' Decimals and minus signs cannot be built up key by key. Setting Text also moves the
             ' caret to the start of the box.
-            SR1f.Text = skv
+            SR1f.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q4]=? where [q0]=1"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -70,18 +70,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR2f.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR2f.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR2f.Text = skv
+            SR2f.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q4]=? where [q0]=2"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -102,18 +102,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR3f.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR3f.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR3f.Text = skv
+            SR3f.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q4]=? where [q0]=3"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -134,18 +134,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR4f.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR4f.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR4f.Text = skv
+            SR4f.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q4]=? where [q0]=4"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -166,18 +166,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR5f.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR5f.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR5f.Text = skv
+            SR5f.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q4]=? where [q0]=5"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -198,18 +198,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR1g.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR1g.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR1g.Text = skv
+            SR1g.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q5]=? where [q0]=1"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -230,18 +230,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR2g.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR2g.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR2g.Text = skv
+            SR2g.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q5]=? where [q0]=2"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -262,18 +262,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR3g.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR3g.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR3g.Text = skv
+            SR3g.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q5]=? where [q0]=3"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -294,18 +294,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR4g.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR4g.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR4g.Text = skv
+            SR4g.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q5]=? where [q0]=4"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -326,18 +326,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR5g.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR5g.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR5g.Text = skv
+            SR5g.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q5]=? where [q0]=5"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -358,18 +358,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR1h.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR1h.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR1h.Text = skv
+            SR1h.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q6]=? where [q0]=1"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -390,18 +390,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR2h.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR2h.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR2h.Text = skv
+            SR2h.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q6]=? where [q0]=2"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -422,18 +422,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR3h.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR3h.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR3h.Text = skv
+            SR3h.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q6]=? where [q0]=3"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -454,18 +454,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR4h.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR4h.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR4h.Text = skv
+            SR4h.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q6]=? where [q0]=4"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -486,18 +486,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR5h.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR5h.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR5h.Text = skv
+            SR5h.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q6]=? where [q0]=5"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -518,18 +518,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR1i.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR1i.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR1i.Text = skv
+            SR1i.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q7]=? where [q0]=1"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -550,18 +550,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR2i.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR2i.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR2i.Text = skv
+            SR2i.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q7]=? where [q0]=2"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -582,18 +582,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR3i.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR3i.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR3i.Text = skv
+            SR3i.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q7]=? where [q0]=3"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -614,18 +614,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR4i.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR4i.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR4i.Text = skv
+            SR4i.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q7]=? where [q0]=4"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -646,18 +646,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR5i.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR5i.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR5i.Text = skv
+            SR5i.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q7]=? where [q0]=5"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -678,18 +678,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR1j.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR1j.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR1j.Text = skv
+            SR1j.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q12]=? where [q0]=1"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -710,18 +710,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR2j.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR2j.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR2j.Text = skv
+            SR2j.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q12]=? where [q0]=2"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -742,18 +742,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR3j.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR3j.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR3j.Text = skv
+            SR3j.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q12]=? where [q0]=3"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -774,18 +774,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR4j.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR4j.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR4j.Text = skv
+            SR4j.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q12]=? where [q0]=4"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -806,18 +806,18 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = SR5j.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = SR5j.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
-            SR5j.Text = skv
+            SR5j.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q12]=? where [q0]=5"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -837,20 +837,20 @@ Partial Public Class Form2
             Dim Command1 As OleDbCommand
             Dim accessConnection As OleDbConnection = New OleDbConnection
             Dim SQL As String
-            Dim SKV As String
+            Dim kaiGuanZhi As String
             If T45.Checked = True Then
-                SKV = "0"
+                kaiGuanZhi = "0"
             Else
-                SKV = "1"
+                kaiGuanZhi = "1"
             End If
-            ' Here the connection is opened only after SKV is chosen, so no database work happens
+            ' Here the connection is opened only after kaiGuanZhi is chosen, so no database work happens
             ' before the value is known.
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Command1 = New OleDb.OleDbCommand
-            ' SKV is always one of the two literals set above. It is quoted into the statement as
+            ' kaiGuanZhi is always one of the two literals set above. It is quoted into the statement as
             ' text, so q45 receives the string "0" or "1".
-            SQL = "update qnbase set [q45]='" & SKV & "' where [q0]=1"
+            SQL = "update qnbase set [q45]='" & kaiGuanZhi & "' where [q0]=1"
             Command1 = New OleDbCommand(SQL, accessConnection)
             ' As with the SR handlers, a missing row with q0 = 1 makes this update change nothing,
             ' and no error is raised.
@@ -871,24 +871,24 @@ Partial Public Class Form2
             Dim Command1 As OleDbCommand
             Dim accessConnection As OleDbConnection = New OleDbConnection
             Dim SQL As String
-            Dim SKV As String
+            Dim kaiGuanZhi As String
             If T46.Checked = True Then
-                SKV = "0"
+                kaiGuanZhi = "0"
                 ' The boxes are switched before the database is opened, so their enabled state
                 ' changes even when the write that follows fails.
                 T47.Enabled = False
                 T48.Enabled = False
             Else
-                SKV = "1"
+                kaiGuanZhi = "1"
                 T47.Enabled = True
                 T48.Enabled = True
             End If
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Command1 = New OleDb.OleDbCommand
-            ' SKV is always "0" or "1" from the branch above and is written to q46 as a quoted
+            ' kaiGuanZhi is always "0" or "1" from the branch above and is written to q46 as a quoted
             ' text value.
-            SQL = "update qnbase set [q46]='" & SKV & "' where [q0]=1"
+            SQL = "update qnbase set [q46]='" & kaiGuanZhi & "' where [q0]=1"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.ExecuteNonQuery()
             accessConnection.Close()
@@ -909,20 +909,20 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = T47.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T47.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
             ' Writing back re-raises this handler when the text changed, exactly as in the SR
             ' handlers, so a cleaned edit is saved twice with the same value.
-            T47.Text = skv
+            T47.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update qnbase set [q47]=? where [q0]=1"
             Command1 = New OleDbCommand(SQL, accessConnection)
@@ -945,20 +945,20 @@ Partial Public Class Form2
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
             Dim SQL As String
-            Dim skv As String
-            skv = T48.Text
-            If IsDBNull(skv) = True Then
-                skv = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T48.Text
+            If IsDBNull(shuRuZhi) = True Then
+                shuRuZhi = ""
             Else
-                If IsNumeric(skv) = False OrElse Math.Abs(CDbl(skv)) >= Integer.MaxValue Then
-                    skv = ""
+                If IsNumeric(shuRuZhi) = False OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                    shuRuZhi = ""
                 Else
-                    skv = CInt(skv)
+                    shuRuZhi = CInt(shuRuZhi)
                 End If
             End If
             ' Writing back re-raises this handler when the text changed, so a cleaned edit is
             ' saved twice with the same value.
-            T48.Text = skv
+            T48.Text = shuRuZhi
             Command1 = New OleDb.OleDbCommand
             SQL = "update qnbase set [q48]=? where [q0]=1"
             Command1 = New OleDbCommand(SQL, accessConnection)
