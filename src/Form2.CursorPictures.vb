@@ -39,33 +39,33 @@ Partial Public Class Form2
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
             OpenFileDialog1.ShowDialog()
-            Dim cangDian的目录 As System.String
-            Dim cd As System.String
-            cangDian的目录 = Application.StartupPath
-            cd = OpenFileDialog1.FileName
-            If cd = "" Then Return
+            Dim chengXuMuLu As System.String
+            Dim tuPianLuJin As System.String
+            chengXuMuLu = Application.StartupPath
+            tuPianLuJin = OpenFileDialog1.FileName
+            If tuPianLuJin = "" Then Return
             ' Removes the program-folder prefix and the separator after it. With the folder C:\App
-            ' and the file C:\App\pics\a.png, cd becomes pics\a.png.
-            If Strings.Left(cd, Len(cangDian的目录) + 1) = cangDian的目录 & IO.Path.DirectorySeparatorChar Then
-                cd = Strings.Right(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary), Len(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary)) - 1)
+            ' and the file C:\App\pics\a.png, tuPianLuJin becomes pics\a.png.
+            If Strings.Left(tuPianLuJin, Len(chengXuMuLu) + 1) = chengXuMuLu & IO.Path.DirectorySeparatorChar Then
+                tuPianLuJin = Strings.Right(Replace(tuPianLuJin, chengXuMuLu, "", 1, , CompareMethod.Binary), Len(Replace(tuPianLuJin, chengXuMuLu, "", 1, , CompareMethod.Binary)) - 1)
             Else
                 ' The copy keeps only the file name, so pictures with the same name from different
                 ' folders go to the same file in images.
-                cd = Application.StartupPath & "/images/"
+                tuPianLuJin = Application.StartupPath & "/images/"
                 Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
                 Pzz = GetMinPic1(yuanTu)
-                Pzz.Save(cd & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                Pzz.Save(tuPianLuJin & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                 yuanTu.Dispose()
                 Pzz.Dispose()
                 Pzz = Nothing
-                cd = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                tuPianLuJin = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
 
             End If
-            Call EditTextSub(cd, "q8", 1)
+            Call EditTextSub(tuPianLuJin, "q8", 1)
             Try
                 ' Rebuilds the full path from the relative one. A failure here skips only the
                 ' thumbnail; the setting is already saved.
-                Dim img As Image = Image.FromFile(Application.StartupPath & "/" & cd)
+                Dim img As Image = Image.FromFile(Application.StartupPath & "/" & tuPianLuJin)
                 ' Two pixels smaller than the button in each direction. A 100x60 button gets a
                 ' 98x58 image.
                 Dim sm As Bitmap = New Bitmap(img, Button11.Width - 2, Button11.Height - 2)
@@ -88,26 +88,26 @@ Partial Public Class Form2
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
             OpenFileDialog1.ShowDialog()
-            Dim cangDian的目录 As System.String
-            Dim cd As System.String
-            cangDian的目录 = Application.StartupPath
-            cd = OpenFileDialog1.FileName
-            If cd = "" Then Return
-            If Strings.Left(cd, Len(cangDian的目录) + 1) = cangDian的目录 & IO.Path.DirectorySeparatorChar Then
-                cd = Strings.Right(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary), Len(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary)) - 1)
+            Dim chengXuMuLu As System.String
+            Dim tuPianLuJin As System.String
+            chengXuMuLu = Application.StartupPath
+            tuPianLuJin = OpenFileDialog1.FileName
+            If tuPianLuJin = "" Then Return
+            If Strings.Left(tuPianLuJin, Len(chengXuMuLu) + 1) = chengXuMuLu & IO.Path.DirectorySeparatorChar Then
+                tuPianLuJin = Strings.Right(Replace(tuPianLuJin, chengXuMuLu, "", 1, , CompareMethod.Binary), Len(Replace(tuPianLuJin, chengXuMuLu, "", 1, , CompareMethod.Binary)) - 1)
             Else
-                cd = Application.StartupPath & "/images/"
+                tuPianLuJin = Application.StartupPath & "/images/"
                 Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
                 Pzz = GetMinPic1(yuanTu)
-                Pzz.Save(cd & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                Pzz.Save(tuPianLuJin & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                 yuanTu.Dispose()
                 Pzz.Dispose()
                 Pzz = Nothing
-                cd = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                tuPianLuJin = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
             End If
-            Call EditTextSub(cd, "q9", 1)
+            Call EditTextSub(tuPianLuJin, "q9", 1)
             Try
-                Dim img As Image = Image.FromFile(Application.StartupPath & "/" & cd)
+                Dim img As Image = Image.FromFile(Application.StartupPath & "/" & tuPianLuJin)
                 Dim sm As Bitmap = New Bitmap(img, Button16.Width - 2, Button16.Height - 2)
                 img.Dispose()
                 Button16.Image = sm
@@ -126,26 +126,26 @@ Partial Public Class Form2
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
             OpenFileDialog1.ShowDialog()
-            Dim cangDian的目录 As System.String
-            Dim cd As System.String
-            cangDian的目录 = Application.StartupPath
-            cd = OpenFileDialog1.FileName
-            If cd = "" Then Return
-            If Strings.Left(cd, Len(cangDian的目录) + 1) = cangDian的目录 & IO.Path.DirectorySeparatorChar Then
-                cd = Strings.Right(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary), Len(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary)) - 1)
+            Dim chengXuMuLu As System.String
+            Dim tuPianLuJin As System.String
+            chengXuMuLu = Application.StartupPath
+            tuPianLuJin = OpenFileDialog1.FileName
+            If tuPianLuJin = "" Then Return
+            If Strings.Left(tuPianLuJin, Len(chengXuMuLu) + 1) = chengXuMuLu & IO.Path.DirectorySeparatorChar Then
+                tuPianLuJin = Strings.Right(Replace(tuPianLuJin, chengXuMuLu, "", 1, , CompareMethod.Binary), Len(Replace(tuPianLuJin, chengXuMuLu, "", 1, , CompareMethod.Binary)) - 1)
             Else
-                cd = Application.StartupPath & "/images/"
+                tuPianLuJin = Application.StartupPath & "/images/"
                 Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
                 Pzz = GetMinPic1(yuanTu)
-                Pzz.Save(cd & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                Pzz.Save(tuPianLuJin & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                 yuanTu.Dispose()
                 Pzz.Dispose()
                 Pzz = Nothing
-                cd = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                tuPianLuJin = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
             End If
-            Call EditTextSub(cd, "q10", 1)
+            Call EditTextSub(tuPianLuJin, "q10", 1)
             Try
-                Dim img As Image = Image.FromFile(Application.StartupPath & "/" & cd)
+                Dim img As Image = Image.FromFile(Application.StartupPath & "/" & tuPianLuJin)
                 Dim sm As Bitmap = New Bitmap(img, Button20.Width - 2, Button20.Height - 2)
                 img.Dispose()
                 Button20.Image = sm
@@ -164,26 +164,26 @@ Partial Public Class Form2
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
             OpenFileDialog1.ShowDialog()
-            Dim cangDian的目录 As System.String
-            Dim cd As System.String
-            cangDian的目录 = Application.StartupPath
-            cd = OpenFileDialog1.FileName
-            If cd = "" Then Return
-            If Strings.Left(cd, Len(cangDian的目录) + 1) = cangDian的目录 & IO.Path.DirectorySeparatorChar Then
-                cd = Strings.Right(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary), Len(Replace(cd, cangDian的目录, "", 1, , CompareMethod.Binary)) - 1)
+            Dim chengXuMuLu As System.String
+            Dim tuPianLuJin As System.String
+            chengXuMuLu = Application.StartupPath
+            tuPianLuJin = OpenFileDialog1.FileName
+            If tuPianLuJin = "" Then Return
+            If Strings.Left(tuPianLuJin, Len(chengXuMuLu) + 1) = chengXuMuLu & IO.Path.DirectorySeparatorChar Then
+                tuPianLuJin = Strings.Right(Replace(tuPianLuJin, chengXuMuLu, "", 1, , CompareMethod.Binary), Len(Replace(tuPianLuJin, chengXuMuLu, "", 1, , CompareMethod.Binary)) - 1)
             Else
-                cd = Application.StartupPath & "/images/"
+                tuPianLuJin = Application.StartupPath & "/images/"
                 Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
                 Pzz = GetMinPic1(yuanTu)
-                Pzz.Save(cd & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                Pzz.Save(tuPianLuJin & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                 yuanTu.Dispose()
                 Pzz.Dispose()
                 Pzz = Nothing
-                cd = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                tuPianLuJin = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
             End If
-            Call EditTextSub(cd, "q11", 1)
+            Call EditTextSub(tuPianLuJin, "q11", 1)
             Try
-                Dim img As Image = Image.FromFile(Application.StartupPath & "/" & cd)
+                Dim img As Image = Image.FromFile(Application.StartupPath & "/" & tuPianLuJin)
                 Dim sm As Bitmap = New Bitmap(img, Button22.Width - 2, Button22.Height - 2)
                 img.Dispose()
                 Button22.Image = sm
