@@ -72,7 +72,7 @@ Partial Public Class Form2
             End If
 
 
-            Dim Command As New System.Data.OleDb.OleDbCommand
+            Dim Command As System.Data.OleDb.OleDbCommand
             Dim sql As String
             ' The row key is a fixed literal for each button. Only the style text goes in as a
             ' parameter.
@@ -148,7 +148,7 @@ Partial Public Class Form2
             End If
 
 
-            Dim Command As New System.Data.OleDb.OleDbCommand
+            Dim Command As System.Data.OleDb.OleDbCommand
             Dim sql As String
             sql = "update shuru set [q2]=? where [q0]=" & "3"
             Command = New OleDbCommand(sql, cn)
@@ -220,7 +220,7 @@ Partial Public Class Form2
                 临时2 = 临时2 & ",0"
             End If
 
-            Dim Command As New System.Data.OleDb.OleDbCommand
+            Dim Command As System.Data.OleDb.OleDbCommand
             Dim sql As String
             sql = "update shuru set [q2]=? where [q0]=" & "4"
             Command = New OleDbCommand(sql, cn)
@@ -291,7 +291,7 @@ Partial Public Class Form2
                 临时2 = 临时2 & ",0"
             End If
 
-            Dim Command As New System.Data.OleDb.OleDbCommand
+            Dim Command As System.Data.OleDb.OleDbCommand
             Dim sql As String
             sql = "update shuru set [q2]=? where [q0]=" & "5"
             Command = New OleDbCommand(sql, cn)
@@ -361,7 +361,7 @@ Partial Public Class Form2
                 临时2 = 临时2 & ",0"
             End If
 
-            Dim Command As New System.Data.OleDb.OleDbCommand
+            Dim Command As System.Data.OleDb.OleDbCommand
             Dim sql As String
             ' The e buttons use the same shuru rows as the d buttons and keep their style in
             ' column q3 beside q2. The field order is the same: colour, font values, four style
@@ -434,7 +434,7 @@ Partial Public Class Form2
                 临时2 = 临时2 & ",0"
             End If
 
-            Dim Command As New System.Data.OleDb.OleDbCommand
+            Dim Command As System.Data.OleDb.OleDbCommand
             Dim sql As String
             sql = "update shuru set [q3]=? where [q0]=" & "2"
             Command = New OleDbCommand(sql, cn)
@@ -504,7 +504,7 @@ Partial Public Class Form2
                 临时2 = 临时2 & ",0"
             End If
 
-            Dim Command As New System.Data.OleDb.OleDbCommand
+            Dim Command As System.Data.OleDb.OleDbCommand
             Dim sql As String
             sql = "update shuru set [q3]=? where [q0]=" & "3"
             Command = New OleDbCommand(sql, cn)
@@ -574,7 +574,7 @@ Partial Public Class Form2
                 临时2 = 临时2 & ",0"
             End If
 
-            Dim Command As New System.Data.OleDb.OleDbCommand
+            Dim Command As System.Data.OleDb.OleDbCommand
             Dim sql As String
             sql = "update shuru set [q3]=? where [q0]=" & "4"
             Command = New OleDbCommand(sql, cn)
@@ -644,7 +644,7 @@ Partial Public Class Form2
                 临时2 = 临时2 & ",0"
             End If
 
-            Dim Command As New System.Data.OleDb.OleDbCommand
+            Dim Command As System.Data.OleDb.OleDbCommand
             Dim sql As String
             sql = "update shuru set [q3]=? where [q0]=" & "5"
             Command = New OleDbCommand(sql, cn)

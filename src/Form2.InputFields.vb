@@ -32,7 +32,7 @@ Partial Public Class Form2
         ' If the cleaned text differs from what was typed, this assignment raises TextChanged once
         ' more. The second pass finds a whole number, leaves the text unchanged, and so stops.
         SR1b.Text = shuRuZhi
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         ' By this point q9 only ever receives a non-negative whole number, stored as text.
         Command = New OleDb.OleDbCommand("update shuru set [q9]='" & SR1b.Text & "' where [q0]=1", cn)
         Command.ExecuteNonQuery()
@@ -59,7 +59,7 @@ Partial Public Class Form2
             shuRuZhi = CInt(shuRuZhi)
         End If
         SR2b.Text = shuRuZhi
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update shuru set [q9]='" & SR2b.Text & "' where [q0]=2", cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -85,7 +85,7 @@ Partial Public Class Form2
             shuRuZhi = CInt(shuRuZhi)
         End If
         SR3b.Text = shuRuZhi
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update shuru set [q9]='" & SR3b.Text & "' where [q0]=3", cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -111,7 +111,7 @@ Partial Public Class Form2
             shuRuZhi = CInt(shuRuZhi)
         End If
         SR4b.Text = shuRuZhi
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update shuru set [q9]='" & SR4b.Text & "' where [q0]=4", cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -127,7 +127,7 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         ' OleDb binds ? placeholders by position and ignores the "@q1" name. The order of
         ' Parameters.Add calls must match the order of the ? marks.
         Command = New OleDb.OleDbCommand("update shuru set [q1]=? where [q0]=1", cn)
@@ -142,7 +142,7 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update shuru set [q1]=? where [q0]=2", cn)
         Command.Parameters.AddWithValue("@q1", SR2a.Text)
         Command.ExecuteNonQuery()
@@ -155,7 +155,7 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update shuru set [q1]=? where [q0]=3", cn)
         Command.Parameters.AddWithValue("@q1", SR3a.Text)
         Command.ExecuteNonQuery()
@@ -168,7 +168,7 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update shuru set [q1]=? where [q0]=4", cn)
         Command.Parameters.AddWithValue("@q1", SR4a.Text)
         Command.ExecuteNonQuery()
@@ -184,7 +184,7 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update shuru set [q8]=? where [q0]=1", cn)
         Command.Parameters.AddWithValue("@q8", SR1c.Text)
         Command.ExecuteNonQuery()
@@ -197,7 +197,7 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update shuru set [q8]=? where [q0]=2", cn)
         Command.Parameters.AddWithValue("@q8", SR2c.Text)
         Command.ExecuteNonQuery()
@@ -210,7 +210,7 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update shuru set [q8]=? where [q0]=3", cn)
         Command.Parameters.AddWithValue("@q8", SR3c.Text)
         Command.ExecuteNonQuery()
@@ -223,7 +223,7 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update shuru set [q8]=? where [q0]=4", cn)
         Command.Parameters.AddWithValue("@q8", SR4c.Text)
         Command.ExecuteNonQuery()
@@ -246,7 +246,7 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Dim sql As String
         sql = "update qnbase set [q30]='" & kaiGuanZhi & "' where [q0]=1"
         Command = New OleDb.OleDbCommand(sql, cn)
@@ -266,7 +266,7 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Dim sql As String
         sql = "update qnbase set [q31]='" & kaiGuanZhi & "' where [q0]=1"
         Command = New OleDb.OleDbCommand(sql, cn)
@@ -283,7 +283,7 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Dim sql As String
         sql = "update qnbase set [q32]=? where [q0]=1"
         Command = New OleDb.OleDbCommand(sql, cn)
@@ -316,7 +316,7 @@ Partial Public Class Form2
             shuRuZhi = CInt(T33.Text)
             T33.Text = CInt(T33.Text)
         End If
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Dim sql As String
         sql = "update qnbase set [q33]='" & shuRuZhi & "' where [q0]=1"
         Command = New OleDb.OleDbCommand(sql, cn)
@@ -339,7 +339,7 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Dim sql As String
         sql = "update qnbase set [q34]='" & kaiGuanZhi & "' where [q0]=1"
         Command = New OleDb.OleDbCommand(sql, cn)
@@ -356,7 +356,7 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Dim sql As String
         sql = "update qnbase set [q35]=? where [q0]=1"
         Command = New OleDb.OleDbCommand(sql, cn)
@@ -383,7 +383,7 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Dim sql As String
         sql = "update qnbase set [q36]='" & kaiGuanZhi & "' where [q0]=1"
         Command = New OleDb.OleDbCommand(sql, cn)
@@ -414,7 +414,7 @@ Partial Public Class Form2
             shuRuZhi = CInt(T37.Text)
             T37.Text = CInt(T37.Text)
         End If
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Dim sql As String
         sql = "update qnbase set [q37]='" & shuRuZhi & "' where [q0]=1"
         Command = New OleDb.OleDbCommand(sql, cn)
@@ -444,7 +444,7 @@ Partial Public Class Form2
         ' When the box held non-numeric text it is cleared here. The cleared box re-raises this
         ' handler, which writes the empty string once more.
         T38.Text = shuRuZhi
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update qnbase set [q38]='" & T38.Text & "' where [q0]=1", cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -468,7 +468,7 @@ Partial Public Class Form2
             shuRuZhi = CInt(shuRuZhi)
         End If
         T39.Text = shuRuZhi
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update qnbase set [q39]='" & T39.Text & "' where [q0]=1", cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -492,7 +492,7 @@ Partial Public Class Form2
             shuRuZhi = CInt(shuRuZhi)
         End If
         T40.Text = shuRuZhi
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update qnbase set [q40]='" & T40.Text & "' where [q0]=1", cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -516,7 +516,7 @@ Partial Public Class Form2
             shuRuZhi = CInt(shuRuZhi)
         End If
         T41.Text = shuRuZhi
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update qnbase set [q41]='" & T41.Text & "' where [q0]=1", cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -540,7 +540,7 @@ Partial Public Class Form2
             shuRuZhi = CInt(shuRuZhi)
         End If
         T42.Text = shuRuZhi
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update qnbase set [q42]='" & T42.Text & "' where [q0]=1", cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -564,7 +564,7 @@ Partial Public Class Form2
             shuRuZhi = CInt(shuRuZhi)
         End If
         T43.Text = shuRuZhi
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update qnbase set [q43]='" & T43.Text & "' where [q0]=1", cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -585,7 +585,7 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Dim sql As String
         sql = "update shuru set [q11]='" & kaiGuanZhi & "' where [q0]=5"
         Command = New OleDb.OleDbCommand(sql, cn)
@@ -602,7 +602,7 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update shuru set [q1]=? where [q0]=5", cn)
         Command.Parameters.AddWithValue("@q1", SR5a.Text)
         Command.ExecuteNonQuery()
@@ -629,7 +629,7 @@ Partial Public Class Form2
             shuRuZhi = CInt(shuRuZhi)
         End If
         SR5b.Text = shuRuZhi
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update shuru set [q9]='" & SR5b.Text & "' where [q0]=5", cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -644,7 +644,7 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update shuru set [q8]=? where [q0]=5", cn)
         Command.Parameters.AddWithValue("@q8", SR5c.Text)
         Command.ExecuteNonQuery()
@@ -660,7 +660,7 @@ Partial Public Class Form2
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim Command As New OleDb.OleDbCommand
+        Dim Command As OleDb.OleDbCommand
         Command = New OleDb.OleDbCommand("update qnbase set [q44]=? where [q0]=1", cn)
         Command.Parameters.AddWithValue("@q44", T44.Text)
         Command.ExecuteNonQuery()
@@ -723,7 +723,7 @@ Partial Public Class Form2
             Else
                 ziTiStr = ziTiStr & ",0"
             End If
-            Dim Command As New OleDb.OleDbCommand
+            Dim Command As OleDb.OleDbCommand
             Command = New OleDb.OleDbCommand("update shuru set [q2]=? where [q0]=1", cn)
             Command.Parameters.AddWithValue("@q2", ziTiStr)
             Command.ExecuteNonQuery()
