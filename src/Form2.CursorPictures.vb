@@ -14,7 +14,6 @@ Partial Public Class Form2
             Dim Ole_Cmd As OleDbCommand
             Ole_Conn.ConnectionString = DB_CnStr()
             Ole_Conn.Open()
-            Ole_Cmd = New OleDbCommand
             ' OLE DB binds ? placeholders by position, not by name, so the parameter order must
             ' match. Only the row with q0 = 1 is updated.
             Dim sqlstr As String = "update qnbase set [q130]=? where [q0]=1"

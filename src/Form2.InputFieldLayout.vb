@@ -45,7 +45,6 @@ Partial Public Class Form2
             ' Decimals and minus signs cannot be built up key by key. Setting Text also moves the
             ' caret to the start of the box.
             SR1f.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q4]=? where [q0]=1"
             Command1 = New OleDbCommand(SQL, accessConnection)
             ' OleDb binds ? placeholders by position, so the name given here is not matched
@@ -82,7 +81,6 @@ Partial Public Class Form2
                 End If
             End If
             SR2f.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q4]=? where [q0]=2"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q4", SR2f.Text)
@@ -114,7 +112,6 @@ Partial Public Class Form2
                 End If
             End If
             SR3f.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q4]=? where [q0]=3"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q4", SR3f.Text)
@@ -146,7 +143,6 @@ Partial Public Class Form2
                 End If
             End If
             SR4f.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q4]=? where [q0]=4"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q4", SR4f.Text)
@@ -178,7 +174,6 @@ Partial Public Class Form2
                 End If
             End If
             SR5f.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q4]=? where [q0]=5"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q4", SR5f.Text)
@@ -210,7 +205,6 @@ Partial Public Class Form2
                 End If
             End If
             SR1g.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q5]=? where [q0]=1"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q5", SR1g.Text)
@@ -242,7 +236,6 @@ Partial Public Class Form2
                 End If
             End If
             SR2g.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q5]=? where [q0]=2"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q5", SR2g.Text)
@@ -274,7 +267,6 @@ Partial Public Class Form2
                 End If
             End If
             SR3g.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q5]=? where [q0]=3"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q5", SR3g.Text)
@@ -306,7 +298,6 @@ Partial Public Class Form2
                 End If
             End If
             SR4g.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q5]=? where [q0]=4"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q5", SR4g.Text)
@@ -338,7 +329,6 @@ Partial Public Class Form2
                 End If
             End If
             SR5g.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q5]=? where [q0]=5"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q5", SR5g.Text)
@@ -370,7 +360,6 @@ Partial Public Class Form2
                 End If
             End If
             SR1h.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q6]=? where [q0]=1"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q6", SR1h.Text)
@@ -402,7 +391,6 @@ Partial Public Class Form2
                 End If
             End If
             SR2h.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q6]=? where [q0]=2"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q6", SR2h.Text)
@@ -434,7 +422,6 @@ Partial Public Class Form2
                 End If
             End If
             SR3h.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q6]=? where [q0]=3"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q6", SR3h.Text)
@@ -466,7 +453,6 @@ Partial Public Class Form2
                 End If
             End If
             SR4h.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q6]=? where [q0]=4"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q6", SR4h.Text)
@@ -498,7 +484,6 @@ Partial Public Class Form2
                 End If
             End If
             SR5h.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q6]=? where [q0]=5"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q6", SR5h.Text)
@@ -530,7 +515,6 @@ Partial Public Class Form2
                 End If
             End If
             SR1i.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q7]=? where [q0]=1"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q7", SR1i.Text)
@@ -562,7 +546,6 @@ Partial Public Class Form2
                 End If
             End If
             SR2i.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q7]=? where [q0]=2"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q7", SR2i.Text)
@@ -594,7 +577,6 @@ Partial Public Class Form2
                 End If
             End If
             SR3i.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q7]=? where [q0]=3"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q7", SR3i.Text)
@@ -626,7 +608,6 @@ Partial Public Class Form2
                 End If
             End If
             SR4i.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q7]=? where [q0]=4"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q7", SR4i.Text)
@@ -658,7 +639,6 @@ Partial Public Class Form2
                 End If
             End If
             SR5i.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q7]=? where [q0]=5"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q7", SR5i.Text)
@@ -690,7 +670,6 @@ Partial Public Class Form2
                 End If
             End If
             SR1j.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q12]=? where [q0]=1"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q12", SR1j.Text)
@@ -722,7 +701,6 @@ Partial Public Class Form2
                 End If
             End If
             SR2j.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q12]=? where [q0]=2"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q12", SR2j.Text)
@@ -754,7 +732,6 @@ Partial Public Class Form2
                 End If
             End If
             SR3j.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q12]=? where [q0]=3"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q12", SR3j.Text)
@@ -786,7 +763,6 @@ Partial Public Class Form2
                 End If
             End If
             SR4j.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q12]=? where [q0]=4"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q12", SR4j.Text)
@@ -818,7 +794,6 @@ Partial Public Class Form2
                 End If
             End If
             SR5j.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update shuru set [q12]=? where [q0]=5"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q12", SR5j.Text)
@@ -847,7 +822,6 @@ Partial Public Class Form2
             ' before the value is known.
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
-            Command1 = New OleDb.OleDbCommand
             ' kaiGuanZhi is always one of the two literals set above. It is quoted into the statement as
             ' text, so q45 receives the string "0" or "1".
             SQL = "update qnbase set [q45]='" & kaiGuanZhi & "' where [q0]=1"
@@ -885,7 +859,6 @@ Partial Public Class Form2
             End If
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
-            Command1 = New OleDb.OleDbCommand
             ' kaiGuanZhi is always "0" or "1" from the branch above and is written to q46 as a quoted
             ' text value.
             SQL = "update qnbase set [q46]='" & kaiGuanZhi & "' where [q0]=1"
@@ -923,7 +896,6 @@ Partial Public Class Form2
             ' Writing back re-raises this handler when the text changed, exactly as in the SR
             ' handlers, so a cleaned edit is saved twice with the same value.
             T47.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update qnbase set [q47]=? where [q0]=1"
             Command1 = New OleDbCommand(SQL, accessConnection)
             ' Bound by position like the other parameters; an empty box sends an empty string.
@@ -959,7 +931,6 @@ Partial Public Class Form2
             ' Writing back re-raises this handler when the text changed, so a cleaned edit is
             ' saved twice with the same value.
             T48.Text = shuRuZhi
-            Command1 = New OleDb.OleDbCommand
             SQL = "update qnbase set [q48]=? where [q0]=1"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.Parameters.AddWithValue("@q48", T48.Text)
