@@ -13,7 +13,7 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         Dim Strr As String = T62.Text
 
         '参数非空
@@ -39,8 +39,8 @@ Partial Public Class Forma2
         cmd = New OleDbCommand
         ' Every setting lives in the row whose q0 is 1. If no such row exists, the update changes
         ' nothing and raises no error. The number is written as quoted text.
-        strmgc1 = "update qnbase set [q62]='" & T62.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q62]='" & T62.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -63,10 +63,10 @@ Partial Public Class Forma2
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q63]='" & AAA & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q63]='" & AAA & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
         cn = Nothing
@@ -130,10 +130,10 @@ Partial Public Class Forma2
         End If
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q64]=? where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q64]=? where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         ' OleDb binds "?" placeholders by position and ignores the name "@q64", so parameters must
         ' be added in placeholder order.
         cmd.Parameters.AddWithValue("@q64", AAA)
@@ -149,7 +149,7 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         Dim Strr As String = T65.Text
 
         '参数非空
@@ -165,8 +165,8 @@ Partial Public Class Forma2
         End If
         T65.Text = Strr
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q65]='" & T65.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q65]='" & T65.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -179,7 +179,7 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         Dim Strr As String = T66.Text
 
         '参数非空
@@ -195,8 +195,8 @@ Partial Public Class Forma2
         End If
         T66.Text = Strr
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q66]='" & T66.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q66]='" & T66.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -209,10 +209,10 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q67]=? where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q67]=? where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         ' The text is stored as typed, with no numeric check, through a positional parameter.
         cmd.Parameters.AddWithValue("@q67", T67.Text)
         cmd.ExecuteNonQuery()
@@ -274,7 +274,7 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         Dim Strr As String = T68.Text
 
         '参数非空
@@ -290,8 +290,8 @@ Partial Public Class Forma2
         End If
         T68.Text = Strr
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q68]='" & T68.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q68]='" & T68.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -304,7 +304,7 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         Dim Strr As String = T69.Text
 
         '参数非空
@@ -320,8 +320,8 @@ Partial Public Class Forma2
         End If
         T69.Text = Strr
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q69]='" & T69.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q69]='" & T69.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -334,7 +334,7 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         Dim Strr As String = T70.Text
 
         '参数非空
@@ -350,8 +350,8 @@ Partial Public Class Forma2
         End If
         T70.Text = Strr
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q70]='" & T70.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q70]='" & T70.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -364,7 +364,7 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         Dim Strr As String = T71.Text
 
         '参数非空
@@ -380,8 +380,8 @@ Partial Public Class Forma2
         End If
         T71.Text = Strr
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q71]='" & T71.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q71]='" & T71.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -400,10 +400,10 @@ Partial Public Class Forma2
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q72]='" & AAA & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q72]='" & AAA & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
         cn = Nothing
@@ -420,10 +420,10 @@ Partial Public Class Forma2
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q73]='" & AAA & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q73]='" & AAA & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
         cn = Nothing
@@ -448,10 +448,10 @@ Partial Public Class Forma2
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q74]='" & AAA & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q74]='" & AAA & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
         cn = Nothing
@@ -463,10 +463,10 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q75]=? where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q75]=? where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.Parameters.AddWithValue("@q75", T75.Text)
         cmd.ExecuteNonQuery()
 
@@ -522,10 +522,10 @@ Partial Public Class Forma2
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q76]='" & AAA & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q76]='" & AAA & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
         cn = Nothing
@@ -537,10 +537,10 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q77]=? where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q77]=? where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.Parameters.AddWithValue("@q77", T77.Text)
         cmd.ExecuteNonQuery()
 
@@ -557,7 +557,7 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         Dim Strr As String = T78.Text
 
         '参数非空
@@ -573,8 +573,8 @@ Partial Public Class Forma2
         End If
         T78.Text = Strr
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q78]='" & T78.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q78]='" & T78.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -587,7 +587,7 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         Dim Strr As String = T79.Text
 
         '参数非空
@@ -603,8 +603,8 @@ Partial Public Class Forma2
         End If
         T79.Text = Strr
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q79]='" & T79.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q79]='" & T79.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -617,7 +617,7 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         Dim Strr As String = T80.Text
 
         '参数非空
@@ -633,8 +633,8 @@ Partial Public Class Forma2
         End If
         T80.Text = Strr
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q80]='" & T80.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q80]='" & T80.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -647,7 +647,7 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         Dim Strr As String = T81.Text
 
         '参数非空
@@ -663,8 +663,8 @@ Partial Public Class Forma2
         End If
         T81.Text = Strr
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q81]='" & T81.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q81]='" & T81.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -682,10 +682,10 @@ Partial Public Class Forma2
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q82]='" & AAA & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q82]='" & AAA & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
         cn = Nothing
@@ -697,10 +697,10 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q83]=? where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q83]=? where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.Parameters.AddWithValue("@q83", T83.Text)
         cmd.ExecuteNonQuery()
 
@@ -788,7 +788,7 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         Dim Strr As String = T84.Text
 
         '参数非空
@@ -804,8 +804,8 @@ Partial Public Class Forma2
         End If
         T84.Text = Strr
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q84]='" & T84.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q84]='" & T84.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -818,7 +818,7 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         Dim Strr As String = T85.Text
 
         '参数非空
@@ -834,8 +834,8 @@ Partial Public Class Forma2
         End If
         T85.Text = Strr
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q85]='" & T85.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q85]='" & T85.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -848,7 +848,7 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         Dim Strr As String = T86.Text
 
         '参数非空
@@ -864,8 +864,8 @@ Partial Public Class Forma2
         End If
         T86.Text = Strr
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q86]='" & T86.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q86]='" & T86.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
