@@ -14,28 +14,28 @@ Partial Public Class Forma2
 
         Dim cmd As OleDbCommand
         Dim sqlStr As String
-        Dim Strr As String = T62.Text
+        Dim shuRuZhi As String = T62.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
                 ' Empty text and non-numeric text such as "abc" are stored as an empty string, and
                 ' the box is cleared.
-                Strr = ""
+                shuRuZhi = ""
             Else
                 ' CInt rounds to the nearest integer, and halves go to the even neighbour: "3.7"
                 ' gives 4, "2.5" gives 2. A number outside the Integer range became empty
                 ' above.
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
         ' When the normalised text differs, this assignment raises TextChanged again. The nested
         ' run sees text that is already a whole number, saves it and does not change Text, so it
         ' goes only one level deep. Typing "3.7" therefore stores "4" twice.
-        T62.Text = Strr
+        T62.Text = shuRuZhi
         cmd = New OleDbCommand
         ' Every setting lives in the row whose q0 is 1. If no such row exists, the update changes
         ' nothing and raises no error. The number is written as quoted text.
@@ -150,20 +150,20 @@ Partial Public Class Forma2
 
         Dim cmd As OleDbCommand
         Dim sqlStr As String
-        Dim Strr As String = T65.Text
+        Dim shuRuZhi As String = T65.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T65.Text = Strr
+        T65.Text = shuRuZhi
         cmd = New OleDbCommand
         sqlStr = "update qnbase set [q65]='" & T65.Text & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
@@ -180,20 +180,20 @@ Partial Public Class Forma2
 
         Dim cmd As OleDbCommand
         Dim sqlStr As String
-        Dim Strr As String = T66.Text
+        Dim shuRuZhi As String = T66.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T66.Text = Strr
+        T66.Text = shuRuZhi
         cmd = New OleDbCommand
         sqlStr = "update qnbase set [q66]='" & T66.Text & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
@@ -275,20 +275,20 @@ Partial Public Class Forma2
 
         Dim cmd As OleDbCommand
         Dim sqlStr As String
-        Dim Strr As String = T68.Text
+        Dim shuRuZhi As String = T68.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T68.Text = Strr
+        T68.Text = shuRuZhi
         cmd = New OleDbCommand
         sqlStr = "update qnbase set [q68]='" & T68.Text & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
@@ -305,20 +305,20 @@ Partial Public Class Forma2
 
         Dim cmd As OleDbCommand
         Dim sqlStr As String
-        Dim Strr As String = T69.Text
+        Dim shuRuZhi As String = T69.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T69.Text = Strr
+        T69.Text = shuRuZhi
         cmd = New OleDbCommand
         sqlStr = "update qnbase set [q69]='" & T69.Text & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
@@ -335,20 +335,20 @@ Partial Public Class Forma2
 
         Dim cmd As OleDbCommand
         Dim sqlStr As String
-        Dim Strr As String = T70.Text
+        Dim shuRuZhi As String = T70.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T70.Text = Strr
+        T70.Text = shuRuZhi
         cmd = New OleDbCommand
         sqlStr = "update qnbase set [q70]='" & T70.Text & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
@@ -365,20 +365,20 @@ Partial Public Class Forma2
 
         Dim cmd As OleDbCommand
         Dim sqlStr As String
-        Dim Strr As String = T71.Text
+        Dim shuRuZhi As String = T71.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T71.Text = Strr
+        T71.Text = shuRuZhi
         cmd = New OleDbCommand
         sqlStr = "update qnbase set [q71]='" & T71.Text & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
@@ -558,20 +558,20 @@ Partial Public Class Forma2
 
         Dim cmd As OleDbCommand
         Dim sqlStr As String
-        Dim Strr As String = T78.Text
+        Dim shuRuZhi As String = T78.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T78.Text = Strr
+        T78.Text = shuRuZhi
         cmd = New OleDbCommand
         sqlStr = "update qnbase set [q78]='" & T78.Text & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
@@ -588,20 +588,20 @@ Partial Public Class Forma2
 
         Dim cmd As OleDbCommand
         Dim sqlStr As String
-        Dim Strr As String = T79.Text
+        Dim shuRuZhi As String = T79.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T79.Text = Strr
+        T79.Text = shuRuZhi
         cmd = New OleDbCommand
         sqlStr = "update qnbase set [q79]='" & T79.Text & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
@@ -618,20 +618,20 @@ Partial Public Class Forma2
 
         Dim cmd As OleDbCommand
         Dim sqlStr As String
-        Dim Strr As String = T80.Text
+        Dim shuRuZhi As String = T80.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T80.Text = Strr
+        T80.Text = shuRuZhi
         cmd = New OleDbCommand
         sqlStr = "update qnbase set [q80]='" & T80.Text & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
@@ -648,20 +648,20 @@ Partial Public Class Forma2
 
         Dim cmd As OleDbCommand
         Dim sqlStr As String
-        Dim Strr As String = T81.Text
+        Dim shuRuZhi As String = T81.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T81.Text = Strr
+        T81.Text = shuRuZhi
         cmd = New OleDbCommand
         sqlStr = "update qnbase set [q81]='" & T81.Text & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
@@ -789,20 +789,20 @@ Partial Public Class Forma2
 
         Dim cmd As OleDbCommand
         Dim sqlStr As String
-        Dim Strr As String = T84.Text
+        Dim shuRuZhi As String = T84.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T84.Text = Strr
+        T84.Text = shuRuZhi
         cmd = New OleDbCommand
         sqlStr = "update qnbase set [q84]='" & T84.Text & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
@@ -819,20 +819,20 @@ Partial Public Class Forma2
 
         Dim cmd As OleDbCommand
         Dim sqlStr As String
-        Dim Strr As String = T85.Text
+        Dim shuRuZhi As String = T85.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T85.Text = Strr
+        T85.Text = shuRuZhi
         cmd = New OleDbCommand
         sqlStr = "update qnbase set [q85]='" & T85.Text & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
@@ -849,20 +849,20 @@ Partial Public Class Forma2
 
         Dim cmd As OleDbCommand
         Dim sqlStr As String
-        Dim Strr As String = T86.Text
+        Dim shuRuZhi As String = T86.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T86.Text = Strr
+        T86.Text = shuRuZhi
         cmd = New OleDbCommand
         sqlStr = "update qnbase set [q86]='" & T86.Text & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
