@@ -51,13 +51,13 @@ Partial Public Class Forma2
     ''' Saves the state of T63 to q63 each time it toggles.
     ''' </summary>
     Private Sub T63_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T63.CheckedChanged
-        Dim AAA As String
+        Dim zhuangTai As String
         ' Checked is stored as "0" and unchecked as "1". Code reading q63 must use this inverted
         ' mapping.
         If T63.Checked Then
-            AAA = "0"
+            zhuangTai = "0"
         Else
-            AAA = "1"
+            zhuangTai = "1"
         End If
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
@@ -65,7 +65,7 @@ Partial Public Class Forma2
         Dim cmd As OleDbCommand
         Dim sqlStr As String
         cmd = New OleDbCommand
-        sqlStr = "update qnbase set [q63]='" & AAA & "' where [q0]=1"
+        sqlStr = "update qnbase set [q63]='" & zhuangTai & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
@@ -92,41 +92,41 @@ Partial Public Class Forma2
         T64.ForeColor = FontDialog1.Color
 
         '强制更新字体颜色
-        Dim AAA As String = ColorTranslator.ToHtml(FontDialog1.Color)
+        Dim ziTiJiLu As String = ColorTranslator.ToHtml(FontDialog1.Color)
         ' Font.ToString gives "[Font: Name=Arial, Size=9, Units=3, GdiCharSet=134,
         ' GdiVerticalFont=False]". Mid drops the two brackets, and the comma split yields one
         ' "key=value" piece per property.
-        Dim Ffss() As Object = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
-        Dim Sszz() As Object
+        Dim shuXing() As Object = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+        Dim jianZhi() As Object
         Dim I As Object
-        For I = LBound(Ffss) To UBound(Ffss)
-            Sszz = Split(Ffss(I), "=")
+        For I = LBound(shuXing) To UBound(shuXing)
+            jianZhi = Split(shuXing(I), "=")
             ' Only the part after "=" is kept, with True/False turned into 1/0, so the example
             ' above appends ",Arial,9,3,134,0". A font name containing "," or "=" would shift
             ' every later field.
-            AAA = AAA & "," & Replace(Replace(Sszz(1), "True", "1"), "False", "0")
+            ziTiJiLu = ziTiJiLu & "," & Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
         Next
 
         '强制更新字体颜色
         If FontDialog1.Font.Bold = True Then
-            AAA = AAA & ",1"
+            ziTiJiLu = ziTiJiLu & ",1"
         Else
-            AAA = AAA & ",0"
+            ziTiJiLu = ziTiJiLu & ",0"
         End If
         If FontDialog1.Font.Italic = True Then
-            AAA = AAA & ",1"
+            ziTiJiLu = ziTiJiLu & ",1"
         Else
-            AAA = AAA & ",0"
+            ziTiJiLu = ziTiJiLu & ",0"
         End If
         If FontDialog1.Font.Underline = True Then
-            AAA = AAA & ",1"
+            ziTiJiLu = ziTiJiLu & ",1"
         Else
-            AAA = AAA & ",0"
+            ziTiJiLu = ziTiJiLu & ",0"
         End If
         If FontDialog1.Font.Strikeout = True Then
-            AAA = AAA & ",1"
+            ziTiJiLu = ziTiJiLu & ",1"
         Else
-            AAA = AAA & ",0"
+            ziTiJiLu = ziTiJiLu & ",0"
         End If
 
         Dim cmd As OleDbCommand
@@ -136,7 +136,7 @@ Partial Public Class Forma2
         cmd = New OleDbCommand(sqlStr, cn)
         ' OleDb binds "?" placeholders by position and ignores the name "@q64", so parameters must
         ' be added in placeholder order.
-        cmd.Parameters.AddWithValue("@q64", AAA)
+        cmd.Parameters.AddWithValue("@q64", ziTiJiLu)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -389,12 +389,12 @@ Partial Public Class Forma2
     End Sub
 
     Private Sub T72_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T72.CheckedChanged
-        Dim AAA As String
+        Dim zhuangTai As String
         ' Same inverted mapping as q63: checked gives "0".
         If T72.Checked Then
-            AAA = "0"
+            zhuangTai = "0"
         Else
-            AAA = "1"
+            zhuangTai = "1"
         End If
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
@@ -402,7 +402,7 @@ Partial Public Class Forma2
         Dim cmd As OleDbCommand
         Dim sqlStr As String
         cmd = New OleDbCommand
-        sqlStr = "update qnbase set [q72]='" & AAA & "' where [q0]=1"
+        sqlStr = "update qnbase set [q72]='" & zhuangTai & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
@@ -410,11 +410,11 @@ Partial Public Class Forma2
     End Sub
 
     Private Sub T73_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T73.CheckedChanged
-        Dim AAA As String
+        Dim zhuangTai As String
         If T73.Checked Then
-            AAA = "0"
+            zhuangTai = "0"
         Else
-            AAA = "1"
+            zhuangTai = "1"
         End If
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
@@ -422,7 +422,7 @@ Partial Public Class Forma2
         Dim cmd As OleDbCommand
         Dim sqlStr As String
         cmd = New OleDbCommand
-        sqlStr = "update qnbase set [q73]='" & AAA & "' where [q0]=1"
+        sqlStr = "update qnbase set [q73]='" & zhuangTai & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
@@ -433,14 +433,14 @@ Partial Public Class Forma2
     ''' Saves T74 to q74 and keeps T38 and T39 usable only while T74 is unchecked.
     ''' </summary>
     Private Sub T74_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T74.CheckedChanged
-        Dim AAA As String
+        Dim zhuangTai As String
         If T74.Checked Then
-            AAA = "0"
+            zhuangTai = "0"
             ' While T74 is checked, T38 and T39 cannot be edited. Unchecking enables them again.
             T38.Enabled = False
             T39.Enabled = False
         Else
-            AAA = "1"
+            zhuangTai = "1"
             T38.Enabled = True
             T39.Enabled = True
         End If
@@ -450,7 +450,7 @@ Partial Public Class Forma2
         Dim cmd As OleDbCommand
         Dim sqlStr As String
         cmd = New OleDbCommand
-        sqlStr = "update qnbase set [q74]='" & AAA & "' where [q0]=1"
+        sqlStr = "update qnbase set [q74]='" & zhuangTai & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
@@ -512,11 +512,11 @@ Partial Public Class Forma2
     End Sub
 
     Private Sub T76_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T76.CheckedChanged
-        Dim AAA As String
+        Dim zhuangTai As String
         If T76.Checked Then
-            AAA = "0"
+            zhuangTai = "0"
         Else
-            AAA = "1"
+            zhuangTai = "1"
         End If
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
@@ -524,7 +524,7 @@ Partial Public Class Forma2
         Dim cmd As OleDbCommand
         Dim sqlStr As String
         cmd = New OleDbCommand
-        sqlStr = "update qnbase set [q76]='" & AAA & "' where [q0]=1"
+        sqlStr = "update qnbase set [q76]='" & zhuangTai & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
@@ -672,11 +672,11 @@ Partial Public Class Forma2
     End Sub
 
     Private Sub T82_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T82.CheckedChanged
-        Dim AAA As String
+        Dim zhuangTai As String
         If T82.Checked Then
-            AAA = "0"
+            zhuangTai = "0"
         Else
-            AAA = "1"
+            zhuangTai = "1"
         End If
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
@@ -684,7 +684,7 @@ Partial Public Class Forma2
         Dim cmd As OleDbCommand
         Dim sqlStr As String
         cmd = New OleDbCommand
-        sqlStr = "update qnbase set [q82]='" & AAA & "' where [q0]=1"
+        sqlStr = "update qnbase set [q82]='" & zhuangTai & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
