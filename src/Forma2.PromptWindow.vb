@@ -231,35 +231,35 @@ Partial Public Class Forma2
             ' then skips the update, and the old path stays.
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
-            Dim SITE As String
+            Dim NowFilepath As String
             OpenFileDialog1.ShowDialog()
-            SITE = Application.StartupPath
+            NowFilepath = Application.StartupPath
 
-            Dim Pathcc As String = OpenFileDialog1.FileName
+            Dim SelectFilepath As String = OpenFileDialog1.FileName
 
-            If Not Pathcc = "" Then
+            If Not SelectFilepath = "" Then
                 ' The prefix test compares text exactly. A path under the program folder written
                 ' with different letter case is treated as outside and gets copied into images.
-                If Strings.Left(Pathcc, Len(SITE) + 1) = SITE & IO.Path.DirectorySeparatorChar Then
+                If Strings.Left(SelectFilepath, Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     '相对路径
-                    Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
+                    SelectFilepath = Strings.Right(Replace(SelectFilepath, NowFilepath, ""), Len(Replace(SelectFilepath, NowFilepath, "")) - 1)
                 Else
                     '绝对路径
-                    Pathcc = Application.StartupPath & "/images/"
+                    SelectFilepath = Application.StartupPath & "/images/"
                     '缩小图片
                     Dim yuanTu As System.Drawing.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
                     Pzz = GetMinPic1(yuanTu)
                     ' The shrunk copy keeps the source file name. Pictures with the same name from
                     ' different folders therefore target the same file in images.
-                    Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    Pzz.Save(SelectFilepath & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                     yuanTu.Dispose()
                     Pzz.Dispose()
                     Pzz = Nothing
                     ' Stored paths are always relative to the program folder, so the settings row
                     ' stays valid if the folder moves.
-                    Pathcc = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                    SelectFilepath = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
-                T67.Text = Pathcc
+                T67.Text = SelectFilepath
             End If
         Catch ex As Exception
             ' Any failure while loading, shrinking or saving the picture ends here, and T67 is
@@ -482,29 +482,29 @@ Partial Public Class Forma2
         Try
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
-            Dim SITE As String
+            Dim NowFilepath As String
             OpenFileDialog1.ShowDialog()
-            SITE = Application.StartupPath
+            NowFilepath = Application.StartupPath
 
-            Dim Pathcc As String = OpenFileDialog1.FileName
+            Dim SelectFilepath As String = OpenFileDialog1.FileName
 
-            If Not Pathcc = "" Then
-                If Strings.Left(Pathcc, Len(SITE) + 1) = SITE & IO.Path.DirectorySeparatorChar Then
+            If Not SelectFilepath = "" Then
+                If Strings.Left(SelectFilepath, Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     '相对路径
-                    Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
+                    SelectFilepath = Strings.Right(Replace(SelectFilepath, NowFilepath, ""), Len(Replace(SelectFilepath, NowFilepath, "")) - 1)
                 Else
                     '绝对路径
-                    Pathcc = Application.StartupPath & "/images/"
+                    SelectFilepath = Application.StartupPath & "/images/"
                     '缩小图片
                     Dim yuanTu As System.Drawing.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
                     Pzz = GetMinPic(yuanTu)
-                    Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    Pzz.Save(SelectFilepath & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                     yuanTu.Dispose()
                     Pzz.Dispose()
                     Pzz = Nothing
-                    Pathcc = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                    SelectFilepath = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
-                T75.Text = Pathcc
+                T75.Text = SelectFilepath
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
@@ -715,31 +715,31 @@ Partial Public Class Forma2
         Try
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
-            Dim SITE As String
+            Dim NowFilepath As String
             OpenFileDialog1.ShowDialog()
-            SITE = Application.StartupPath
+            NowFilepath = Application.StartupPath
 
-            Dim Pathcc As String = OpenFileDialog1.FileName
+            Dim SelectFilepath As String = OpenFileDialog1.FileName
 
-            If Not Pathcc = "" Then
-                If Strings.Left(Pathcc, Len(SITE) + 1) = SITE & IO.Path.DirectorySeparatorChar Then
+            If Not SelectFilepath = "" Then
+                If Strings.Left(SelectFilepath, Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     '相对路径
-                    Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
+                    SelectFilepath = Strings.Right(Replace(SelectFilepath, NowFilepath, ""), Len(Replace(SelectFilepath, NowFilepath, "")) - 1)
                 Else
                     '绝对路径
-                    Pathcc = Application.StartupPath & "/images/"
+                    SelectFilepath = Application.StartupPath & "/images/"
                     '缩小图片
                     Dim yuanTu As System.Drawing.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
                     Pzz = GetMinPic1(yuanTu)
-                    Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    Pzz.Save(SelectFilepath & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                     yuanTu.Dispose()
                     Pzz.Dispose()
                     Pzz = Nothing
-                    Pathcc = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                    SelectFilepath = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
                 ' T77_TextChanged handles T77.TextChanged, so assigning the path here also writes
                 ' it to q77.
-                T77.Text = Pathcc
+                T77.Text = SelectFilepath
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
@@ -753,29 +753,29 @@ Partial Public Class Forma2
         Try
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
-            Dim SITE As String
+            Dim NowFilepath As String
             OpenFileDialog1.ShowDialog()
-            SITE = Application.StartupPath
+            NowFilepath = Application.StartupPath
 
-            Dim Pathcc As String = OpenFileDialog1.FileName
+            Dim SelectFilepath As String = OpenFileDialog1.FileName
 
-            If Not Pathcc = "" Then
-                If Strings.Left(Pathcc, Len(SITE) + 1) = SITE & IO.Path.DirectorySeparatorChar Then
+            If Not SelectFilepath = "" Then
+                If Strings.Left(SelectFilepath, Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     '相对路径
-                    Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
+                    SelectFilepath = Strings.Right(Replace(SelectFilepath, NowFilepath, ""), Len(Replace(SelectFilepath, NowFilepath, "")) - 1)
                 Else
                     '绝对路径
-                    Pathcc = Application.StartupPath & "/images/"
+                    SelectFilepath = Application.StartupPath & "/images/"
                     '缩小图片
                     Dim yuanTu As System.Drawing.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
                     Pzz = GetMinPic1(yuanTu)
-                    Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    Pzz.Save(SelectFilepath & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                     yuanTu.Dispose()
                     Pzz.Dispose()
                     Pzz = Nothing
-                    Pathcc = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                    SelectFilepath = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
-                T83.Text = Pathcc
+                T83.Text = SelectFilepath
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
