@@ -21,7 +21,7 @@ Partial Public Class Forma2
         Dim SelectFilepath As String
         NowFilepath = Application.StartupPath
         SelectFilepath = OpenFileDialog1.FileName
-        Dim fpzz As Integer
+        Dim changDu As Integer
         If SelectFilepath <> "" Then
             ' This is a case-sensitive prefix test against the startup folder. A file already
             ' inside that folder is used where it is and is not copied.
@@ -29,8 +29,8 @@ Partial Public Class Forma2
                 ' Example: with startup path C:\Draw and file C:\Draw\sound\a.wav, the Replace
                 ' leaves "\sound\a.wav" (12 characters). Right(..., 11) then drops the leading
                 ' separator to give "sound\a.wav".
-                fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
-                SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
+                changDu = Len(Replace(SelectFilepath, NowFilepath, ""))
+                SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), changDu - 1)
             Else
                 ' This overwrites any file of the same name in the sound folder, and that folder
                 ' must already exist. This handler has no Try, so a failed copy escapes the click
@@ -223,11 +223,11 @@ Partial Public Class Forma2
             Dim SelectFilepath As String
             NowFilepath = Application.StartupPath
             SelectFilepath = OpenFileDialog1.FileName
-            Dim fpzz As Integer
+            Dim changDu As Integer
             If SelectFilepath <> "" Then
                 If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
-                    fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
-                    SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
+                    changDu = Len(Replace(SelectFilepath, NowFilepath, ""))
+                    SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), changDu - 1)
                 Else
                     SelectFilepath = Application.StartupPath & "/images/"
                     Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
@@ -258,11 +258,11 @@ Partial Public Class Forma2
             Dim SelectFilepath As String
             NowFilepath = Application.StartupPath
             SelectFilepath = OpenFileDialog1.FileName
-            Dim fpzz As Integer
+            Dim changDu As Integer
             If SelectFilepath <> "" Then
                 If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
-                    fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
-                    SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
+                    changDu = Len(Replace(SelectFilepath, NowFilepath, ""))
+                    SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), changDu - 1)
                 Else
                     SelectFilepath = Application.StartupPath & "/images/"
                     Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
@@ -289,11 +289,11 @@ Partial Public Class Forma2
             Dim SelectFilepath As String
             NowFilepath = Application.StartupPath
             SelectFilepath = OpenFileDialog1.FileName
-            Dim fpzz As Integer
+            Dim changDu As Integer
             If SelectFilepath <> "" Then
                 If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
-                    fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
-                    SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
+                    changDu = Len(Replace(SelectFilepath, NowFilepath, ""))
+                    SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), changDu - 1)
                 Else
                     SelectFilepath = Application.StartupPath & "/images/"
                     Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
@@ -379,11 +379,11 @@ Partial Public Class Forma2
             Dim SelectFilepath As String
             NowFilepath = Application.StartupPath
             SelectFilepath = OpenFileDialog1.FileName
-            Dim fpzz As Integer
+            Dim changDu As Integer
             If SelectFilepath <> "" Then
                 If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
-                    fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
-                    SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
+                    changDu = Len(Replace(SelectFilepath, NowFilepath, ""))
+                    SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), changDu - 1)
                 Else
                     SelectFilepath = Application.StartupPath & "/images/"
                     Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
@@ -409,11 +409,11 @@ Partial Public Class Forma2
             Dim SelectFilepath As String
             NowFilepath = Application.StartupPath
             SelectFilepath = OpenFileDialog1.FileName
-            Dim fpzz As Integer
+            Dim changDu As Integer
             If SelectFilepath <> "" Then
                 If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
-                    fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
-                    SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
+                    changDu = Len(Replace(SelectFilepath, NowFilepath, ""))
+                    SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), changDu - 1)
                 Else
                     SelectFilepath = Application.StartupPath & "/images/"
                     Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
@@ -441,11 +441,11 @@ Partial Public Class Forma2
         Dim SelectFilepath As String
         NowFilepath = Application.StartupPath
         SelectFilepath = OpenFileDialog1.FileName
-        Dim fpzz As Integer
+        Dim changDu As Integer
         If SelectFilepath <> "" Then
             If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
-                fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
-                SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
+                changDu = Len(Replace(SelectFilepath, NowFilepath, ""))
+                SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), changDu - 1)
             Else
                 ' Overwrites a same-named file in the sound folder. The folder must exist, and
                 ' there is no Try here.
@@ -478,11 +478,11 @@ Partial Public Class Forma2
             Dim SelectFilepath As String
             NowFilepath = Application.StartupPath
             SelectFilepath = OpenFileDialog1.FileName
-            Dim fpzz As Integer
+            Dim changDu As Integer
             If SelectFilepath <> "" Then
                 If Microsoft.VisualBasic.Left(SelectFilepath, Microsoft.VisualBasic.Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
-                    fpzz = Len(Replace(SelectFilepath, NowFilepath, ""))
-                    SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), fpzz - 1)
+                    changDu = Len(Replace(SelectFilepath, NowFilepath, ""))
+                    SelectFilepath = Microsoft.VisualBasic.Right(Replace(SelectFilepath, NowFilepath, ""), changDu - 1)
                 Else
                     SelectFilepath = Application.StartupPath & "/images/"
                     Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
