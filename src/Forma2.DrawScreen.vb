@@ -89,44 +89,44 @@ Partial Public Class Forma2
         T90.ForeColor = FontDialog1.Color
         ' ToHtml gives "Red" for a named colour and "#0A141E" for a colour without a name, so
         ' the colour is always one field before the font part.
-        Dim ColorA As String = ColorTranslator.ToHtml(FontDialog1.Color)
-        Dim str1(), str2() As Object
+        Dim ziTiJiLu As String = ColorTranslator.ToHtml(FontDialog1.Color)
+        Dim shuXing(), jianZhi() As Object
         ' Font.ToString reads "[Font: Name=…, Size=…, Units=…, GdiCharSet=…, GdiVerticalFont=…]";
         ' Mid drops the outer brackets before the split on commas.
-        str1 = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+        shuXing = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
         Dim i As Object
-        For i = LBound(str1) To UBound(str1) Step 1
+        For i = LBound(shuXing) To UBound(shuXing) Step 1
             ' Only the text after "=" is kept. The fields come in the order name, size, units,
             ' char set, vertical flag, with True/False turned into 1/0.
-            str2 = Split(str1(i), "=")
-            ColorA = ColorA & "," & Replace(Replace(str2(1), "True", "1"), "False", "0")
+            jianZhi = Split(shuXing(i), "=")
+            ziTiJiLu = ziTiJiLu & "," & Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
         Next
         ' Bold, italic, underline and strikeout follow as 1 or 0 in that order. A 12-point bold
         ' red font gives "Red,<name>,12,3,1,0,1,0,0,0", where 3 is the point unit.
         If FontDialog1.Font.Bold = True Then
-            ColorA = ColorA & ",1"
+            ziTiJiLu = ziTiJiLu & ",1"
         Else
-            ColorA = ColorA & ",0"
+            ziTiJiLu = ziTiJiLu & ",0"
         End If
         If FontDialog1.Font.Italic = True Then
-            ColorA = ColorA & ",1"
+            ziTiJiLu = ziTiJiLu & ",1"
         Else
-            ColorA = ColorA & ",0"
+            ziTiJiLu = ziTiJiLu & ",0"
         End If
         If FontDialog1.Font.Underline = True Then
-            ColorA = ColorA & ",1"
+            ziTiJiLu = ziTiJiLu & ",1"
         Else
-            ColorA = ColorA & ",0"
+            ziTiJiLu = ziTiJiLu & ",0"
         End If
         If FontDialog1.Font.Strikeout = True Then
-            ColorA = ColorA & ",1"
+            ziTiJiLu = ziTiJiLu & ",1"
         Else
-            ColorA = ColorA & ",0"
+            ziTiJiLu = ziTiJiLu & ",0"
         End If
         Dim cm As New System.Data.OleDb.OleDbCommand
         Dim sql As String = "update qnbase set [q90]=? where [q0]=1"
         cm = New System.Data.OleDb.OleDbCommand(sql, cn)
-        cm.Parameters.AddWithValue("@q90", ColorA)
+        cm.Parameters.AddWithValue("@q90", ziTiJiLu)
         cm.ExecuteNonQuery()
         cn.Close()
         cn = Nothing
@@ -142,38 +142,38 @@ Partial Public Class Forma2
         T94.Font = FontDialog1.Font
         T94.ForeColor = FontDialog1.Color
         ' Same field layout as Q90: colour, the five font fields, then the four style flags.
-        Dim ColorA As String = ColorTranslator.ToHtml(FontDialog1.Color)
-        Dim str1(), str2() As Object
-        str1 = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+        Dim ziTiJiLu As String = ColorTranslator.ToHtml(FontDialog1.Color)
+        Dim shuXing(), jianZhi() As Object
+        shuXing = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
         Dim i As Object
-        For i = LBound(str1) To UBound(str1) Step 1
-            str2 = Split(str1(i), "=")
-            ColorA = ColorA & "," & Replace(Replace(str2(1), "True", "1"), "False", "0")
+        For i = LBound(shuXing) To UBound(shuXing) Step 1
+            jianZhi = Split(shuXing(i), "=")
+            ziTiJiLu = ziTiJiLu & "," & Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
         Next
         If FontDialog1.Font.Bold = True Then
-            ColorA = ColorA & ",1"
+            ziTiJiLu = ziTiJiLu & ",1"
         Else
-            ColorA = ColorA & ",0"
+            ziTiJiLu = ziTiJiLu & ",0"
         End If
         If FontDialog1.Font.Italic = True Then
-            ColorA = ColorA & ",1"
+            ziTiJiLu = ziTiJiLu & ",1"
         Else
-            ColorA = ColorA & ",0"
+            ziTiJiLu = ziTiJiLu & ",0"
         End If
         If FontDialog1.Font.Underline = True Then
-            ColorA = ColorA & ",1"
+            ziTiJiLu = ziTiJiLu & ",1"
         Else
-            ColorA = ColorA & ",0"
+            ziTiJiLu = ziTiJiLu & ",0"
         End If
         If FontDialog1.Font.Strikeout = True Then
-            ColorA = ColorA & ",1"
+            ziTiJiLu = ziTiJiLu & ",1"
         Else
-            ColorA = ColorA & ",0"
+            ziTiJiLu = ziTiJiLu & ",0"
         End If
         Dim cm As New System.Data.OleDb.OleDbCommand
         Dim sql As String = "update qnbase set [q94]=? where [q0]=1"
         cm = New System.Data.OleDb.OleDbCommand(sql, cn)
-        cm.Parameters.AddWithValue("@q94", ColorA)
+        cm.Parameters.AddWithValue("@q94", ziTiJiLu)
         cm.ExecuteNonQuery()
         cn.Close()
         cn = Nothing
