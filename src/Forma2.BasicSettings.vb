@@ -404,17 +404,17 @@ Partial Public Class Forma2
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "Wav　文件(*.wav)|*.wav"
             OpenFileDialog1.ShowDialog()
-            Dim TmpDir As String = Application.StartupPath
-            Dim TmpPath As String = OpenFileDialog1.FileName
-            If TmpPath = "" Then Exit Sub
-            If Strings.Left(TmpPath, Len(TmpDir) + 1) = TmpDir & IO.Path.DirectorySeparatorChar Then
-                TmpPath = Mid(TmpPath, Len(TmpDir) + 2)
+            Dim NowFilepath As String = Application.StartupPath
+            Dim SelectFilepath As String = OpenFileDialog1.FileName
+            If SelectFilepath = "" Then Exit Sub
+            If Strings.Left(SelectFilepath, Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
+                SelectFilepath = Mid(SelectFilepath, Len(NowFilepath) + 2)
             Else
-                IO.File.Copy(TmpPath, TmpDir & "/sound/" & IO.Path.GetFileName(TmpPath), True)
-                TmpPath = "sound/" & IO.Path.GetFileName(TmpPath)
+                IO.File.Copy(SelectFilepath, NowFilepath & "/sound/" & IO.Path.GetFileName(SelectFilepath), True)
+                SelectFilepath = "sound/" & IO.Path.GetFileName(SelectFilepath)
             End If
-            T17.Text = TmpPath
-            PlayFile(TmpPath)
+            T17.Text = SelectFilepath
+            PlayFile(SelectFilepath)
         Catch ex As Exception
         End Try
     End Sub
