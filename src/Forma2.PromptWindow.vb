@@ -13,34 +13,34 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
-        Dim Strr As String = T62.Text
+        Dim sqlStr As String
+        Dim shuRuZhi As String = T62.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
                 ' Empty text and non-numeric text such as "abc" are stored as an empty string, and
                 ' the box is cleared.
-                Strr = ""
+                shuRuZhi = ""
             Else
                 ' CInt rounds to the nearest integer, and halves go to the even neighbour: "3.7"
                 ' gives 4, "2.5" gives 2. A number outside the Integer range became empty
                 ' above.
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
         ' When the normalised text differs, this assignment raises TextChanged again. The nested
         ' run sees text that is already a whole number, saves it and does not change Text, so it
         ' goes only one level deep. Typing "3.7" therefore stores "4" twice.
-        T62.Text = Strr
+        T62.Text = shuRuZhi
         cmd = New OleDbCommand
         ' Every setting lives in the row whose q0 is 1. If no such row exists, the update changes
         ' nothing and raises no error. The number is written as quoted text.
-        strmgc1 = "update qnbase set [q62]='" & T62.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q62]='" & T62.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -51,22 +51,22 @@ Partial Public Class Forma2
     ''' Saves the state of T63 to q63 each time it toggles.
     ''' </summary>
     Private Sub T63_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T63.CheckedChanged
-        Dim AAA As String
+        Dim zhuangTai As String
         ' Checked is stored as "0" and unchecked as "1". Code reading q63 must use this inverted
         ' mapping.
         If T63.Checked Then
-            AAA = "0"
+            zhuangTai = "0"
         Else
-            AAA = "1"
+            zhuangTai = "1"
         End If
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q63]='" & AAA & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q63]='" & zhuangTai & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
         cn = Nothing
@@ -92,51 +92,51 @@ Partial Public Class Forma2
         T64.ForeColor = FontDialog1.Color
 
         '强制更新字体颜色
-        Dim AAA As String = ColorTranslator.ToHtml(FontDialog1.Color)
+        Dim ziTiJiLu As String = ColorTranslator.ToHtml(FontDialog1.Color)
         ' Font.ToString gives "[Font: Name=Arial, Size=9, Units=3, GdiCharSet=134,
         ' GdiVerticalFont=False]". Mid drops the two brackets, and the comma split yields one
         ' "key=value" piece per property.
-        Dim Ffss() As Object = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
-        Dim Sszz() As Object
+        Dim shuXing() As Object = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+        Dim jianZhi() As Object
         Dim I As Object
-        For I = LBound(Ffss) To UBound(Ffss)
-            Sszz = Split(Ffss(I), "=")
+        For I = LBound(shuXing) To UBound(shuXing)
+            jianZhi = Split(shuXing(I), "=")
             ' Only the part after "=" is kept, with True/False turned into 1/0, so the example
             ' above appends ",Arial,9,3,134,0". A font name containing "," or "=" would shift
             ' every later field.
-            AAA = AAA & "," & Replace(Replace(Sszz(1), "True", "1"), "False", "0")
+            ziTiJiLu = ziTiJiLu & "," & Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
         Next
 
         '强制更新字体颜色
         If FontDialog1.Font.Bold = True Then
-            AAA = AAA & ",1"
+            ziTiJiLu = ziTiJiLu & ",1"
         Else
-            AAA = AAA & ",0"
+            ziTiJiLu = ziTiJiLu & ",0"
         End If
         If FontDialog1.Font.Italic = True Then
-            AAA = AAA & ",1"
+            ziTiJiLu = ziTiJiLu & ",1"
         Else
-            AAA = AAA & ",0"
+            ziTiJiLu = ziTiJiLu & ",0"
         End If
         If FontDialog1.Font.Underline = True Then
-            AAA = AAA & ",1"
+            ziTiJiLu = ziTiJiLu & ",1"
         Else
-            AAA = AAA & ",0"
+            ziTiJiLu = ziTiJiLu & ",0"
         End If
         If FontDialog1.Font.Strikeout = True Then
-            AAA = AAA & ",1"
+            ziTiJiLu = ziTiJiLu & ",1"
         Else
-            AAA = AAA & ",0"
+            ziTiJiLu = ziTiJiLu & ",0"
         End If
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q64]=? where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q64]=? where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         ' OleDb binds "?" placeholders by position and ignores the name "@q64", so parameters must
         ' be added in placeholder order.
-        cmd.Parameters.AddWithValue("@q64", AAA)
+        cmd.Parameters.AddWithValue("@q64", ziTiJiLu)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -149,24 +149,24 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
-        Dim Strr As String = T65.Text
+        Dim sqlStr As String
+        Dim shuRuZhi As String = T65.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T65.Text = Strr
+        T65.Text = shuRuZhi
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q65]='" & T65.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q65]='" & T65.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -179,24 +179,24 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
-        Dim Strr As String = T66.Text
+        Dim sqlStr As String
+        Dim shuRuZhi As String = T66.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T66.Text = Strr
+        T66.Text = shuRuZhi
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q66]='" & T66.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q66]='" & T66.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -209,10 +209,10 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q67]=? where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q67]=? where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         ' The text is stored as typed, with no numeric check, through a positional parameter.
         cmd.Parameters.AddWithValue("@q67", T67.Text)
         cmd.ExecuteNonQuery()
@@ -231,35 +231,35 @@ Partial Public Class Forma2
             ' then skips the update, and the old path stays.
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
-            Dim SITE As String
+            Dim NowFilepath As String
             OpenFileDialog1.ShowDialog()
-            SITE = Application.StartupPath
+            NowFilepath = Application.StartupPath
 
-            Dim Pathcc As String = OpenFileDialog1.FileName
+            Dim SelectFilepath As String = OpenFileDialog1.FileName
 
-            If Not Pathcc = "" Then
+            If Not SelectFilepath = "" Then
                 ' The prefix test compares text exactly. A path under the program folder written
                 ' with different letter case is treated as outside and gets copied into images.
-                If Strings.Left(Pathcc, Len(SITE) + 1) = SITE & IO.Path.DirectorySeparatorChar Then
+                If Strings.Left(SelectFilepath, Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     '相对路径
-                    Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
+                    SelectFilepath = Strings.Right(Replace(SelectFilepath, NowFilepath, ""), Len(Replace(SelectFilepath, NowFilepath, "")) - 1)
                 Else
                     '绝对路径
-                    Pathcc = Application.StartupPath & "/images/"
+                    SelectFilepath = Application.StartupPath & "/images/"
                     '缩小图片
                     Dim yuanTu As System.Drawing.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
                     Pzz = GetMinPic1(yuanTu)
                     ' The shrunk copy keeps the source file name. Pictures with the same name from
                     ' different folders therefore target the same file in images.
-                    Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    Pzz.Save(SelectFilepath & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                     yuanTu.Dispose()
                     Pzz.Dispose()
                     Pzz = Nothing
                     ' Stored paths are always relative to the program folder, so the settings row
                     ' stays valid if the folder moves.
-                    Pathcc = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                    SelectFilepath = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
-                T67.Text = Pathcc
+                T67.Text = SelectFilepath
             End If
         Catch ex As Exception
             ' Any failure while loading, shrinking or saving the picture ends here, and T67 is
@@ -274,24 +274,24 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
-        Dim Strr As String = T68.Text
+        Dim sqlStr As String
+        Dim shuRuZhi As String = T68.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T68.Text = Strr
+        T68.Text = shuRuZhi
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q68]='" & T68.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q68]='" & T68.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -304,24 +304,24 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
-        Dim Strr As String = T69.Text
+        Dim sqlStr As String
+        Dim shuRuZhi As String = T69.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T69.Text = Strr
+        T69.Text = shuRuZhi
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q69]='" & T69.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q69]='" & T69.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -334,24 +334,24 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
-        Dim Strr As String = T70.Text
+        Dim sqlStr As String
+        Dim shuRuZhi As String = T70.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T70.Text = Strr
+        T70.Text = shuRuZhi
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q70]='" & T70.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q70]='" & T70.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -364,24 +364,24 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
-        Dim Strr As String = T71.Text
+        Dim sqlStr As String
+        Dim shuRuZhi As String = T71.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T71.Text = Strr
+        T71.Text = shuRuZhi
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q71]='" & T71.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q71]='" & T71.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -389,41 +389,41 @@ Partial Public Class Forma2
     End Sub
 
     Private Sub T72_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T72.CheckedChanged
-        Dim AAA As String
+        Dim zhuangTai As String
         ' Same inverted mapping as q63: checked gives "0".
         If T72.Checked Then
-            AAA = "0"
+            zhuangTai = "0"
         Else
-            AAA = "1"
+            zhuangTai = "1"
         End If
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q72]='" & AAA & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q72]='" & zhuangTai & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
         cn = Nothing
     End Sub
 
     Private Sub T73_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T73.CheckedChanged
-        Dim AAA As String
+        Dim zhuangTai As String
         If T73.Checked Then
-            AAA = "0"
+            zhuangTai = "0"
         Else
-            AAA = "1"
+            zhuangTai = "1"
         End If
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q73]='" & AAA & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q73]='" & zhuangTai & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
         cn = Nothing
@@ -433,14 +433,14 @@ Partial Public Class Forma2
     ''' Saves T74 to q74 and keeps T38 and T39 usable only while T74 is unchecked.
     ''' </summary>
     Private Sub T74_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T74.CheckedChanged
-        Dim AAA As String
+        Dim zhuangTai As String
         If T74.Checked Then
-            AAA = "0"
+            zhuangTai = "0"
             ' While T74 is checked, T38 and T39 cannot be edited. Unchecking enables them again.
             T38.Enabled = False
             T39.Enabled = False
         Else
-            AAA = "1"
+            zhuangTai = "1"
             T38.Enabled = True
             T39.Enabled = True
         End If
@@ -448,10 +448,10 @@ Partial Public Class Forma2
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q74]='" & AAA & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q74]='" & zhuangTai & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
         cn = Nothing
@@ -463,10 +463,10 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q75]=? where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q75]=? where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.Parameters.AddWithValue("@q75", T75.Text)
         cmd.ExecuteNonQuery()
 
@@ -482,29 +482,29 @@ Partial Public Class Forma2
         Try
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
-            Dim SITE As String
+            Dim NowFilepath As String
             OpenFileDialog1.ShowDialog()
-            SITE = Application.StartupPath
+            NowFilepath = Application.StartupPath
 
-            Dim Pathcc As String = OpenFileDialog1.FileName
+            Dim SelectFilepath As String = OpenFileDialog1.FileName
 
-            If Not Pathcc = "" Then
-                If Strings.Left(Pathcc, Len(SITE) + 1) = SITE & IO.Path.DirectorySeparatorChar Then
+            If Not SelectFilepath = "" Then
+                If Strings.Left(SelectFilepath, Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     '相对路径
-                    Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
+                    SelectFilepath = Strings.Right(Replace(SelectFilepath, NowFilepath, ""), Len(Replace(SelectFilepath, NowFilepath, "")) - 1)
                 Else
                     '绝对路径
-                    Pathcc = Application.StartupPath & "/images/"
+                    SelectFilepath = Application.StartupPath & "/images/"
                     '缩小图片
                     Dim yuanTu As System.Drawing.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
                     Pzz = GetMinPic(yuanTu)
-                    Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    Pzz.Save(SelectFilepath & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                     yuanTu.Dispose()
                     Pzz.Dispose()
                     Pzz = Nothing
-                    Pathcc = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                    SelectFilepath = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
-                T75.Text = Pathcc
+                T75.Text = SelectFilepath
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
@@ -512,20 +512,20 @@ Partial Public Class Forma2
     End Sub
 
     Private Sub T76_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T76.CheckedChanged
-        Dim AAA As String
+        Dim zhuangTai As String
         If T76.Checked Then
-            AAA = "0"
+            zhuangTai = "0"
         Else
-            AAA = "1"
+            zhuangTai = "1"
         End If
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q76]='" & AAA & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q76]='" & zhuangTai & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
         cn = Nothing
@@ -537,10 +537,10 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q77]=? where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q77]=? where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.Parameters.AddWithValue("@q77", T77.Text)
         cmd.ExecuteNonQuery()
 
@@ -557,24 +557,24 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
-        Dim Strr As String = T78.Text
+        Dim sqlStr As String
+        Dim shuRuZhi As String = T78.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T78.Text = Strr
+        T78.Text = shuRuZhi
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q78]='" & T78.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q78]='" & T78.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -587,24 +587,24 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
-        Dim Strr As String = T79.Text
+        Dim sqlStr As String
+        Dim shuRuZhi As String = T79.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T79.Text = Strr
+        T79.Text = shuRuZhi
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q79]='" & T79.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q79]='" & T79.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -617,24 +617,24 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
-        Dim Strr As String = T80.Text
+        Dim sqlStr As String
+        Dim shuRuZhi As String = T80.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T80.Text = Strr
+        T80.Text = shuRuZhi
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q80]='" & T80.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q80]='" & T80.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -647,24 +647,24 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
-        Dim Strr As String = T81.Text
+        Dim sqlStr As String
+        Dim shuRuZhi As String = T81.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T81.Text = Strr
+        T81.Text = shuRuZhi
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q81]='" & T81.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q81]='" & T81.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -672,20 +672,20 @@ Partial Public Class Forma2
     End Sub
 
     Private Sub T82_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T82.CheckedChanged
-        Dim AAA As String
+        Dim zhuangTai As String
         If T82.Checked Then
-            AAA = "0"
+            zhuangTai = "0"
         Else
-            AAA = "1"
+            zhuangTai = "1"
         End If
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q82]='" & AAA & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q82]='" & zhuangTai & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
         cn = Nothing
@@ -697,10 +697,10 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
+        Dim sqlStr As String
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q83]=? where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q83]=? where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.Parameters.AddWithValue("@q83", T83.Text)
         cmd.ExecuteNonQuery()
 
@@ -715,31 +715,31 @@ Partial Public Class Forma2
         Try
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
-            Dim SITE As String
+            Dim NowFilepath As String
             OpenFileDialog1.ShowDialog()
-            SITE = Application.StartupPath
+            NowFilepath = Application.StartupPath
 
-            Dim Pathcc As String = OpenFileDialog1.FileName
+            Dim SelectFilepath As String = OpenFileDialog1.FileName
 
-            If Not Pathcc = "" Then
-                If Strings.Left(Pathcc, Len(SITE) + 1) = SITE & IO.Path.DirectorySeparatorChar Then
+            If Not SelectFilepath = "" Then
+                If Strings.Left(SelectFilepath, Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     '相对路径
-                    Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
+                    SelectFilepath = Strings.Right(Replace(SelectFilepath, NowFilepath, ""), Len(Replace(SelectFilepath, NowFilepath, "")) - 1)
                 Else
                     '绝对路径
-                    Pathcc = Application.StartupPath & "/images/"
+                    SelectFilepath = Application.StartupPath & "/images/"
                     '缩小图片
                     Dim yuanTu As System.Drawing.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
                     Pzz = GetMinPic1(yuanTu)
-                    Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    Pzz.Save(SelectFilepath & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                     yuanTu.Dispose()
                     Pzz.Dispose()
                     Pzz = Nothing
-                    Pathcc = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                    SelectFilepath = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
                 ' T77_TextChanged handles T77.TextChanged, so assigning the path here also writes
                 ' it to q77.
-                T77.Text = Pathcc
+                T77.Text = SelectFilepath
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
@@ -753,29 +753,29 @@ Partial Public Class Forma2
         Try
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
-            Dim SITE As String
+            Dim NowFilepath As String
             OpenFileDialog1.ShowDialog()
-            SITE = Application.StartupPath
+            NowFilepath = Application.StartupPath
 
-            Dim Pathcc As String = OpenFileDialog1.FileName
+            Dim SelectFilepath As String = OpenFileDialog1.FileName
 
-            If Not Pathcc = "" Then
-                If Strings.Left(Pathcc, Len(SITE) + 1) = SITE & IO.Path.DirectorySeparatorChar Then
+            If Not SelectFilepath = "" Then
+                If Strings.Left(SelectFilepath, Len(NowFilepath) + 1) = NowFilepath & IO.Path.DirectorySeparatorChar Then
                     '相对路径
-                    Pathcc = Strings.Right(Replace(Pathcc, SITE, ""), Len(Replace(Pathcc, SITE, "")) - 1)
+                    SelectFilepath = Strings.Right(Replace(SelectFilepath, NowFilepath, ""), Len(Replace(SelectFilepath, NowFilepath, "")) - 1)
                 Else
                     '绝对路径
-                    Pathcc = Application.StartupPath & "/images/"
+                    SelectFilepath = Application.StartupPath & "/images/"
                     '缩小图片
                     Dim yuanTu As System.Drawing.Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
                     Pzz = GetMinPic1(yuanTu)
-                    Pzz.Save(Pathcc & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    Pzz.Save(SelectFilepath & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                     yuanTu.Dispose()
                     Pzz.Dispose()
                     Pzz = Nothing
-                    Pathcc = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                    SelectFilepath = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
-                T83.Text = Pathcc
+                T83.Text = SelectFilepath
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
@@ -788,24 +788,24 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
-        Dim Strr As String = T84.Text
+        Dim sqlStr As String
+        Dim shuRuZhi As String = T84.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T84.Text = Strr
+        T84.Text = shuRuZhi
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q84]='" & T84.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q84]='" & T84.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -818,24 +818,24 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
-        Dim Strr As String = T85.Text
+        Dim sqlStr As String
+        Dim shuRuZhi As String = T85.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T85.Text = Strr
+        T85.Text = shuRuZhi
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q85]='" & T85.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q85]='" & T85.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
@@ -848,24 +848,24 @@ Partial Public Class Forma2
         cn.Open()
 
         Dim cmd As OleDbCommand
-        Dim strmgc1 As String
-        Dim Strr As String = T86.Text
+        Dim sqlStr As String
+        Dim shuRuZhi As String = T86.Text
 
         '参数非空
-        If IsDBNull(Strr) Then
-            Strr = ""
+        If IsDBNull(shuRuZhi) Then
+            shuRuZhi = ""
         Else
             '非数值型测试
-            If Not IsNumeric(Strr) OrElse Math.Abs(CDbl(Strr)) >= Integer.MaxValue Then
-                Strr = ""
+            If Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                Strr = CInt(Strr)
+                shuRuZhi = CInt(shuRuZhi)
             End If
         End If
-        T86.Text = Strr
+        T86.Text = shuRuZhi
         cmd = New OleDbCommand
-        strmgc1 = "update qnbase set [q86]='" & T86.Text & "' where [q0]=1"
-        cmd = New OleDbCommand(strmgc1, cn)
+        sqlStr = "update qnbase set [q86]='" & T86.Text & "' where [q0]=1"
+        cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
 
         cn.Close()
