@@ -252,7 +252,7 @@ Partial Public Class Forma2
                     ' character set, vertical flag, then bold, italic, underline and strikeout
                     ' flags. For example "#FF0000,宋体,36,3,134,False,1,0,0,0" gives red bold 36
                     ' with unit 3, which is GraphicsUnit.Point.
-                    Dim x As Object, Font As Font, COLOR As Color
+                    Dim COLOR As Color
                     Dim arr() As Object = Split(rd.Item("Q21"), ",")
                     Dim str1 As String = arr(0)
                     Dim str2 As String = arr(1)
@@ -336,7 +336,7 @@ Partial Public Class Forma2
                     Me.B26.ForeColor = Color.Black
                     Me.B26.Font = New Font("宋体", 42, FontStyle.Bold, GraphicsUnit.Point, 134)
                 Else
-                    Dim x As Object, Font As Font, COLOR As Color
+                    Dim COLOR As Color
                     ' This is the same ten-field colour and font format as Q21 and has the same
                     ' partial-failure behaviour. A bad family name still leaves the new colour on
                     ' B26.
@@ -652,7 +652,7 @@ Partial Public Class Forma2
                     Me.T64.ForeColor = Color.Black
                     Me.T64.Font = New Font("宋体", 42, FontStyle.Bold, GraphicsUnit.Point, 134)
                 Else
-                    Dim x As Object, Font As Font, COLOR As Color
+                    Dim COLOR As Color
                     ' This is the same ten-field format as Q21. Any failure inside is swallowed by
                     ' the empty Catch, and T64 keeps its earlier font.
                     Dim arr() As Object = Split(rd.Item("Q64"), ",")
@@ -864,7 +864,7 @@ Partial Public Class Forma2
                     Me.T90.ForeColor = Color.Black
                     Me.T90.Font = New Font("宋体", 42, FontStyle.Bold, GraphicsUnit.Point, 134)
                 Else
-                    Dim x As Object, Font As Font, COLOR As Color
+                    Dim COLOR As Color
                     ' This is the same ten-field format as Q21. The colour lands on T90 before the
                     ' font is built, so a bad font field still changes the colour.
                     Dim arr() As Object = Split(rd.Item("Q90"), ",")
@@ -936,7 +936,7 @@ Partial Public Class Forma2
                     Me.T94.ForeColor = Color.Black
                     Me.T94.Font = New Font("宋体", 42, FontStyle.Bold, GraphicsUnit.Point, 134)
                 Else
-                    Dim x As Object, Font As Font, COLOR As Color
+                    Dim COLOR As Color
                     ' This is the same ten-field format as Q21. Font errors are swallowed, so a
                     ' broken value shows no message and T94 keeps its previous look.
                     Dim arr() As Object = Split(rd.Item("Q94"), ",")
