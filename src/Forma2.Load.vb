@@ -252,7 +252,6 @@ Partial Public Class Forma2
                     ' character set, vertical flag, then bold, italic, underline and strikeout
                     ' flags. For example "#FF0000,宋体,36,3,134,False,1,0,0,0" gives red bold 36
                     ' with unit 3, which is GraphicsUnit.Point.
-                    Dim COLOR As Color
                     Dim arr() As Object = Split(rd.Item("Q21"), ",")
                     Dim str1 As String = arr(0)
                     Dim str2 As String = arr(1)
@@ -267,10 +266,9 @@ Partial Public Class Forma2
                     ' If there are fewer than ten fields, the indexing above throws before
                     ' anything changes. A colour FromHtml cannot read also throws here, so the
                     ' label keeps its old colour and font.
-                    COLOR = FromHtml(str1)
                     ' The colour is applied before the family, flags and Font are built. If any
                     ' later step throws, the new colour stays but the old font is kept.
-                    Me.B21.ForeColor = COLOR
+                    Me.B21.ForeColor = FromHtml(str1)
                     Dim FF As New FontFamily(str2)
                     Dim FS As FontStyle = FontStyle.Regular
                     ' A flag counts only if it converts to the number 1, so "1" or "1.0" match.
@@ -336,7 +334,6 @@ Partial Public Class Forma2
                     Me.B26.ForeColor = Color.Black
                     Me.B26.Font = New Font("宋体", 42, FontStyle.Bold, GraphicsUnit.Point, 134)
                 Else
-                    Dim COLOR As Color
                     ' This is the same ten-field colour and font format as Q21 and has the same
                     ' partial-failure behaviour. A bad family name still leaves the new colour on
                     ' B26.
@@ -351,8 +348,7 @@ Partial Public Class Forma2
                     Dim str8 As String = arr(7)
                     Dim str9 As String = arr(8)
                     Dim str10 As String = arr(9)
-                    COLOR = FromHtml(str1)
-                    Me.B26.ForeColor = COLOR
+                    Me.B26.ForeColor = FromHtml(str1)
                     Dim FF As New FontFamily(str2)
 
                     Dim FS As FontStyle = FontStyle.Regular
@@ -652,7 +648,6 @@ Partial Public Class Forma2
                     Me.T64.ForeColor = Color.Black
                     Me.T64.Font = New Font("宋体", 42, FontStyle.Bold, GraphicsUnit.Point, 134)
                 Else
-                    Dim COLOR As Color
                     ' This is the same ten-field format as Q21. Any failure inside is swallowed by
                     ' the empty Catch, and T64 keeps its earlier font.
                     Dim arr() As Object = Split(rd.Item("Q64"), ",")
@@ -666,8 +661,7 @@ Partial Public Class Forma2
                     Dim str8 As String = arr(7)
                     Dim str9 As String = arr(8)
                     Dim str10 As String = arr(9)
-                    COLOR = FromHtml(str1)
-                    Me.T64.ForeColor = COLOR
+                    Me.T64.ForeColor = FromHtml(str1)
                     Dim FF As New FontFamily(str2)
 
                     Dim FS As FontStyle = FontStyle.Regular
@@ -864,7 +858,6 @@ Partial Public Class Forma2
                     Me.T90.ForeColor = Color.Black
                     Me.T90.Font = New Font("宋体", 42, FontStyle.Bold, GraphicsUnit.Point, 134)
                 Else
-                    Dim COLOR As Color
                     ' This is the same ten-field format as Q21. The colour lands on T90 before the
                     ' font is built, so a bad font field still changes the colour.
                     Dim arr() As Object = Split(rd.Item("Q90"), ",")
@@ -878,8 +871,7 @@ Partial Public Class Forma2
                     Dim str8 As String = arr(7)
                     Dim str9 As String = arr(8)
                     Dim str10 As String = arr(9)
-                    COLOR = FromHtml(str1)
-                    Me.T90.ForeColor = COLOR
+                    Me.T90.ForeColor = FromHtml(str1)
                     Dim FF As New FontFamily(str2)
 
                     Dim FS As FontStyle = FontStyle.Regular
@@ -936,7 +928,6 @@ Partial Public Class Forma2
                     Me.T94.ForeColor = Color.Black
                     Me.T94.Font = New Font("宋体", 42, FontStyle.Bold, GraphicsUnit.Point, 134)
                 Else
-                    Dim COLOR As Color
                     ' This is the same ten-field format as Q21. Font errors are swallowed, so a
                     ' broken value shows no message and T94 keeps its previous look.
                     Dim arr() As Object = Split(rd.Item("Q94"), ",")
@@ -950,8 +941,7 @@ Partial Public Class Forma2
                     Dim str8 As String = arr(7)
                     Dim str9 As String = arr(8)
                     Dim str10 As String = arr(9)
-                    COLOR = FromHtml(str1)
-                    Me.T94.ForeColor = COLOR
+                    Me.T94.ForeColor = FromHtml(str1)
                     Dim FF As New FontFamily(str2)
 
                     Dim FS As FontStyle = FontStyle.Regular
