@@ -253,46 +253,46 @@ Partial Public Class Forma2
                     ' flags. For example "#FF0000,宋体,36,3,134,False,1,0,0,0" gives red bold 36
                     ' with unit 3, which is GraphicsUnit.Point.
                     Dim arr() As Object = Split(rd.Item("Q21"), ",")
-                    Dim str1 As String = arr(0)
-                    Dim str2 As String = arr(1)
-                    Dim str3 As String = arr(2)
-                    Dim str4 As String = arr(3)
-                    Dim str5 As String = arr(4)
-                    Dim str6 As String = arr(5)
-                    Dim str7 As String = arr(6)
-                    Dim str8 As String = arr(7)
-                    Dim str9 As String = arr(8)
-                    Dim str10 As String = arr(9)
+                    Dim yanSe As String = arr(0)
+                    Dim ziTiMing As String = arr(1)
+                    Dim ziHao As String = arr(2)
+                    Dim danWei As String = arr(3)
+                    Dim ziFuJi As String = arr(4)
+                    Dim shuPai As String = arr(5)
+                    Dim cuTi As String = arr(6)
+                    Dim xieTi As String = arr(7)
+                    Dim xiaHuaXian As String = arr(8)
+                    Dim shanChuXian As String = arr(9)
                     ' If there are fewer than ten fields, the indexing above throws before
                     ' anything changes. A colour FromHtml cannot read also throws here, so the
                     ' label keeps its old colour and font.
                     ' The colour is applied before the family, flags and Font are built. If any
                     ' later step throws, the new colour stays but the old font is kept.
-                    Me.B21.ForeColor = FromHtml(str1)
-                    Dim FF As New FontFamily(str2)
+                    Me.B21.ForeColor = FromHtml(yanSe)
+                    Dim FF As New FontFamily(ziTiMing)
                     Dim FS As FontStyle = FontStyle.Regular
                     ' A flag counts only if it converts to the number 1, so "1" or "1.0" match.
                     ' "0" or an empty field adds no style, and a non-numeric flag throws into the
                     ' Catch.
-                    If str7 = 1 Then
+                    If cuTi = 1 Then
                         FS = FS Or FontStyle.Bold
                     End If
-                    If str8 = 1 Then
+                    If xieTi = 1 Then
                         FS = FS Or FontStyle.Italic
                     End If
-                    If str9 = 1 Then
+                    If xiaHuaXian = 1 Then
                         FS = FS Or FontStyle.Underline
                     End If
-                    If str10 = 1 Then
+                    If shanChuXian = 1 Then
                         FS = FS Or FontStyle.Strikeout
                     End If
                     ' The unit must be stored as its number, not its name. GraphicsUnit.Display
                     ' makes the Font constructor throw, which leaves the old font.
-                    Dim GU As GraphicsUnit = str4
+                    Dim GU As GraphicsUnit = danWei
                     ' Size converts to Single and must be above zero. The character set converts
                     ' to Byte, so it must be 0 to 255. The vertical flag converts to Boolean, so
                     ' "True", "False" or a number work.
-                    Me.B21.Font = New Font(FF, str3, FS, GU, str5, str6)
+                    Me.B21.Font = New Font(FF, ziHao, FS, GU, ziFuJi, shuPai)
                 End If
 
 
@@ -338,34 +338,34 @@ Partial Public Class Forma2
                     ' partial-failure behaviour. A bad family name still leaves the new colour on
                     ' B26.
                     Dim arr() As Object = Split(rd.Item("Q26"), ",")
-                    Dim str1 As String = arr(0)
-                    Dim str2 As String = arr(1)
-                    Dim str3 As String = arr(2)
-                    Dim str4 As String = arr(3)
-                    Dim str5 As String = arr(4)
-                    Dim str6 As String = arr(5)
-                    Dim str7 As String = arr(6)
-                    Dim str8 As String = arr(7)
-                    Dim str9 As String = arr(8)
-                    Dim str10 As String = arr(9)
-                    Me.B26.ForeColor = FromHtml(str1)
-                    Dim FF As New FontFamily(str2)
+                    Dim yanSe As String = arr(0)
+                    Dim ziTiMing As String = arr(1)
+                    Dim ziHao As String = arr(2)
+                    Dim danWei As String = arr(3)
+                    Dim ziFuJi As String = arr(4)
+                    Dim shuPai As String = arr(5)
+                    Dim cuTi As String = arr(6)
+                    Dim xieTi As String = arr(7)
+                    Dim xiaHuaXian As String = arr(8)
+                    Dim shanChuXian As String = arr(9)
+                    Me.B26.ForeColor = FromHtml(yanSe)
+                    Dim FF As New FontFamily(ziTiMing)
 
                     Dim FS As FontStyle = FontStyle.Regular
-                    If str7 = 1 Then
+                    If cuTi = 1 Then
                         FS = FS Or FontStyle.Bold
                     End If
-                    If str8 = 1 Then
+                    If xieTi = 1 Then
                         FS = FS Or FontStyle.Italic
                     End If
-                    If str9 = 1 Then
+                    If xiaHuaXian = 1 Then
                         FS = FS Or FontStyle.Underline
                     End If
-                    If str10 = 1 Then
+                    If shanChuXian = 1 Then
                         FS = FS Or FontStyle.Strikeout
                     End If
-                    Dim GU As GraphicsUnit = str4
-                    Me.B26.Font = New Font(FF, str3, FS, GU, str5, str6)
+                    Dim GU As GraphicsUnit = danWei
+                    Me.B26.Font = New Font(FF, ziHao, FS, GU, ziFuJi, shuPai)
 
 
                 End If
@@ -651,34 +651,34 @@ Partial Public Class Forma2
                     ' This is the same ten-field format as Q21. Any failure inside is swallowed by
                     ' the empty Catch, and T64 keeps its earlier font.
                     Dim arr() As Object = Split(rd.Item("Q64"), ",")
-                    Dim str1 As String = arr(0)
-                    Dim str2 As String = arr(1)
-                    Dim str3 As String = arr(2)
-                    Dim str4 As String = arr(3)
-                    Dim str5 As String = arr(4)
-                    Dim str6 As String = arr(5)
-                    Dim str7 As String = arr(6)
-                    Dim str8 As String = arr(7)
-                    Dim str9 As String = arr(8)
-                    Dim str10 As String = arr(9)
-                    Me.T64.ForeColor = FromHtml(str1)
-                    Dim FF As New FontFamily(str2)
+                    Dim yanSe As String = arr(0)
+                    Dim ziTiMing As String = arr(1)
+                    Dim ziHao As String = arr(2)
+                    Dim danWei As String = arr(3)
+                    Dim ziFuJi As String = arr(4)
+                    Dim shuPai As String = arr(5)
+                    Dim cuTi As String = arr(6)
+                    Dim xieTi As String = arr(7)
+                    Dim xiaHuaXian As String = arr(8)
+                    Dim shanChuXian As String = arr(9)
+                    Me.T64.ForeColor = FromHtml(yanSe)
+                    Dim FF As New FontFamily(ziTiMing)
 
                     Dim FS As FontStyle = FontStyle.Regular
-                    If str7 = 1 Then
+                    If cuTi = 1 Then
                         FS = FS Or FontStyle.Bold
                     End If
-                    If str8 = 1 Then
+                    If xieTi = 1 Then
                         FS = FS Or FontStyle.Italic
                     End If
-                    If str9 = 1 Then
+                    If xiaHuaXian = 1 Then
                         FS = FS Or FontStyle.Underline
                     End If
-                    If str10 = 1 Then
+                    If shanChuXian = 1 Then
                         FS = FS Or FontStyle.Strikeout
                     End If
-                    Dim GU As GraphicsUnit = str4
-                    Me.T64.Font = New Font(FF, str3, FS, GU, str5, str6)
+                    Dim GU As GraphicsUnit = danWei
+                    Me.T64.Font = New Font(FF, ziHao, FS, GU, ziFuJi, shuPai)
 
 
 
@@ -861,34 +861,34 @@ Partial Public Class Forma2
                     ' This is the same ten-field format as Q21. The colour lands on T90 before the
                     ' font is built, so a bad font field still changes the colour.
                     Dim arr() As Object = Split(rd.Item("Q90"), ",")
-                    Dim str1 As String = arr(0)
-                    Dim str2 As String = arr(1)
-                    Dim str3 As String = arr(2)
-                    Dim str4 As String = arr(3)
-                    Dim str5 As String = arr(4)
-                    Dim str6 As String = arr(5)
-                    Dim str7 As String = arr(6)
-                    Dim str8 As String = arr(7)
-                    Dim str9 As String = arr(8)
-                    Dim str10 As String = arr(9)
-                    Me.T90.ForeColor = FromHtml(str1)
-                    Dim FF As New FontFamily(str2)
+                    Dim yanSe As String = arr(0)
+                    Dim ziTiMing As String = arr(1)
+                    Dim ziHao As String = arr(2)
+                    Dim danWei As String = arr(3)
+                    Dim ziFuJi As String = arr(4)
+                    Dim shuPai As String = arr(5)
+                    Dim cuTi As String = arr(6)
+                    Dim xieTi As String = arr(7)
+                    Dim xiaHuaXian As String = arr(8)
+                    Dim shanChuXian As String = arr(9)
+                    Me.T90.ForeColor = FromHtml(yanSe)
+                    Dim FF As New FontFamily(ziTiMing)
 
                     Dim FS As FontStyle = FontStyle.Regular
-                    If str7 = 1 Then
+                    If cuTi = 1 Then
                         FS = FS Or FontStyle.Bold
                     End If
-                    If str8 = 1 Then
+                    If xieTi = 1 Then
                         FS = FS Or FontStyle.Italic
                     End If
-                    If str9 = 1 Then
+                    If xiaHuaXian = 1 Then
                         FS = FS Or FontStyle.Underline
                     End If
-                    If str10 = 1 Then
+                    If shanChuXian = 1 Then
                         FS = FS Or FontStyle.Strikeout
                     End If
-                    Dim GU As GraphicsUnit = str4
-                    Me.T90.Font = New Font(FF, str3, FS, GU, str5, str6)
+                    Dim GU As GraphicsUnit = danWei
+                    Me.T90.Font = New Font(FF, ziHao, FS, GU, ziFuJi, shuPai)
 
 
 
@@ -931,34 +931,34 @@ Partial Public Class Forma2
                     ' This is the same ten-field format as Q21. Font errors are swallowed, so a
                     ' broken value shows no message and T94 keeps its previous look.
                     Dim arr() As Object = Split(rd.Item("Q94"), ",")
-                    Dim str1 As String = arr(0)
-                    Dim str2 As String = arr(1)
-                    Dim str3 As String = arr(2)
-                    Dim str4 As String = arr(3)
-                    Dim str5 As String = arr(4)
-                    Dim str6 As String = arr(5)
-                    Dim str7 As String = arr(6)
-                    Dim str8 As String = arr(7)
-                    Dim str9 As String = arr(8)
-                    Dim str10 As String = arr(9)
-                    Me.T94.ForeColor = FromHtml(str1)
-                    Dim FF As New FontFamily(str2)
+                    Dim yanSe As String = arr(0)
+                    Dim ziTiMing As String = arr(1)
+                    Dim ziHao As String = arr(2)
+                    Dim danWei As String = arr(3)
+                    Dim ziFuJi As String = arr(4)
+                    Dim shuPai As String = arr(5)
+                    Dim cuTi As String = arr(6)
+                    Dim xieTi As String = arr(7)
+                    Dim xiaHuaXian As String = arr(8)
+                    Dim shanChuXian As String = arr(9)
+                    Me.T94.ForeColor = FromHtml(yanSe)
+                    Dim FF As New FontFamily(ziTiMing)
 
                     Dim FS As FontStyle = FontStyle.Regular
-                    If str7 = 1 Then
+                    If cuTi = 1 Then
                         FS = FS Or FontStyle.Bold
                     End If
-                    If str8 = 1 Then
+                    If xieTi = 1 Then
                         FS = FS Or FontStyle.Italic
                     End If
-                    If str9 = 1 Then
+                    If xiaHuaXian = 1 Then
                         FS = FS Or FontStyle.Underline
                     End If
-                    If str10 = 1 Then
+                    If shanChuXian = 1 Then
                         FS = FS Or FontStyle.Strikeout
                     End If
-                    Dim GU As GraphicsUnit = str4
-                    Me.T94.Font = New Font(FF, str3, FS, GU, str5, str6)
+                    Dim GU As GraphicsUnit = danWei
+                    Me.T94.Font = New Font(FF, ziHao, FS, GU, ziFuJi, shuPai)
 
 
                 End If
