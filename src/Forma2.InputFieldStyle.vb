@@ -59,7 +59,6 @@ Partial Public Class Forma2
         Else
             Str = Str & ",0"
         End If
-        DBComm = New OleDbCommand
         ' The row key is part of the SQL text, and the stored string goes in through the ?
         ' placeholder. OLE DB binds parameters by position, so the name "@q3" is not matched
         ' against anything.
@@ -109,7 +108,6 @@ Partial Public Class Forma2
         Else
             Str = Str & ",0"
         End If
-        DBComm = New OleDbCommand
         ' Row 2's record, key q0 = 2.
         Dim sql = "update shuru set [q3]=? where [q0]=" & 2
         DBComm = New OleDbCommand(sql, DBConn)
@@ -157,7 +155,6 @@ Partial Public Class Forma2
         Else
             Str = Str & ",0"
         End If
-        DBComm = New OleDbCommand
         ' Row 3's record, key q0 = 3.
         Dim sql = "update shuru set [q3]=? where [q0]=" & 3
         DBComm = New OleDbCommand(sql, DBConn)
@@ -205,7 +202,6 @@ Partial Public Class Forma2
         Else
             Str = Str & ",0"
         End If
-        DBComm = New OleDbCommand
         ' Row 4's record, key q0 = 4.
         Dim sql = "update shuru set [q3]=? where [q0]=" & 4
         DBComm = New OleDbCommand(sql, DBConn)
@@ -253,7 +249,6 @@ Partial Public Class Forma2
         Else
             Str = Str & ",0"
         End If
-        DBComm = New OleDbCommand
         ' Row 5's record, key q0 = 5.
         Dim sql = "update shuru set [q3]=? where [q0]=" & 5
         DBComm = New OleDbCommand(sql, DBConn)
@@ -287,7 +282,6 @@ Partial Public Class Forma2
         ' handler runs a second time. That pass finds the text already whole, leaves it as it is,
         ' and writes the same value.
         SR1f.Text = Str
-        DBComm = New OleDbCommand
         Dim sql = "update shuru set [q4]=? where [q0]=" & 1
         DBComm = New OleDbCommand(sql, DBConn)
         ' The box text, not Str, is saved, so q4 matches what is shown.
@@ -311,7 +305,6 @@ Partial Public Class Forma2
             Str = CInt(Str)
         End If
         SR2f.Text = Str
-        DBComm = New OleDbCommand
         Dim sql = "update shuru set [q4]=? where [q0]=" & 2
         DBComm = New OleDbCommand(sql, DBConn)
         DBComm.Parameters.AddWithValue("@q4", SR2f.Text)
@@ -334,7 +327,6 @@ Partial Public Class Forma2
             Str = CInt(Str)
         End If
         SR3f.Text = Str
-        DBComm = New OleDbCommand
         Dim sql = "update shuru set [q4]=? where [q0]=" & 3
         DBComm = New OleDbCommand(sql, DBConn)
         DBComm.Parameters.AddWithValue("@q4", SR3f.Text)
@@ -357,7 +349,6 @@ Partial Public Class Forma2
             Str = CInt(Str)
         End If
         SR4f.Text = Str
-        DBComm = New OleDbCommand
         Dim sql = "update shuru set [q4]=? where [q0]=" & 4
         DBComm = New OleDbCommand(sql, DBConn)
         DBComm.Parameters.AddWithValue("@q4", SR4f.Text)
@@ -380,7 +371,6 @@ Partial Public Class Forma2
             Str = CInt(Str)
         End If
         SR5f.Text = Str
-        DBComm = New OleDbCommand
         Dim sql = "update shuru set [q4]=? where [q0]=" & 5
         DBComm = New OleDbCommand(sql, DBConn)
         DBComm.Parameters.AddWithValue("@q4", SR5f.Text)
@@ -406,7 +396,6 @@ Partial Public Class Forma2
             Str = CInt(Str)
         End If
         SR1g.Text = Str
-        DBComm = New OleDbCommand
         Dim sql = "update shuru set [q5]=? where [q0]=" & 1
         DBComm = New OleDbCommand(sql, DBConn)
         DBComm.Parameters.AddWithValue("@q5", SR1g.Text)
@@ -429,7 +418,6 @@ Partial Public Class Forma2
             Str = CInt(Str)
         End If
         SR2g.Text = Str
-        DBComm = New OleDbCommand
         Dim sql = "update shuru set [q5]=? where [q0]=" & 2
         DBComm = New OleDbCommand(sql, DBConn)
         DBComm.Parameters.AddWithValue("@q5", SR2g.Text)
@@ -452,7 +440,6 @@ Partial Public Class Forma2
             Str = CInt(Str)
         End If
         SR3g.Text = Str
-        DBComm = New OleDbCommand
         Dim sql = "update shuru set [q5]=? where [q0]=" & 3
         DBComm = New OleDbCommand(sql, DBConn)
         DBComm.Parameters.AddWithValue("@q5", SR3g.Text)
@@ -475,7 +462,6 @@ Partial Public Class Forma2
             Str = CInt(Str)
         End If
         SR4g.Text = Str
-        DBComm = New OleDbCommand
         Dim sql = "update shuru set [q5]=? where [q0]=" & 4
         DBComm = New OleDbCommand(sql, DBConn)
         DBComm.Parameters.AddWithValue("@q5", SR4g.Text)
@@ -498,7 +484,6 @@ Partial Public Class Forma2
             Str = CInt(Str)
         End If
         SR5g.Text = Str
-        DBComm = New OleDbCommand
         Dim sql = "update shuru set [q5]=? where [q0]=" & 5
         DBComm = New OleDbCommand(sql, DBConn)
         DBComm.Parameters.AddWithValue("@q5", SR5g.Text)
@@ -524,7 +509,6 @@ Partial Public Class Forma2
             Str = CInt(Str)
         End If
         SR1h.Text = Str
-        DBComm = New OleDbCommand
         Dim sql = "update shuru set [q6]=? where [q0]=" & 1
         DBComm = New OleDbCommand(sql, DBConn)
         DBComm.Parameters.AddWithValue("@q6", SR1h.Text)
@@ -550,7 +534,6 @@ Partial Public Class Forma2
             Str = CInt(Str)
         End If
         SR2h.Text = Str
-        DBComm = New OleDbCommand
         Dim sql = "update shuru set [q6]=? where [q0]=" & 2
         DBComm = New OleDbCommand(sql, DBConn)
         DBComm.Parameters.AddWithValue("@q6", SR2h.Text)
@@ -573,7 +556,6 @@ Partial Public Class Forma2
             Str = CInt(Str)
         End If
         SR3h.Text = Str
-        DBComm = New OleDbCommand
         Dim sql = "update shuru set [q6]=? where [q0]=" & 3
         DBComm = New OleDbCommand(sql, DBConn)
         DBComm.Parameters.AddWithValue("@q6", SR3h.Text)
@@ -596,7 +578,6 @@ Partial Public Class Forma2
             Str = CInt(Str)
         End If
         SR4h.Text = Str
-        DBComm = New OleDbCommand
         Dim sql = "update shuru set [q6]=? where [q0]=" & 4
         DBComm = New OleDbCommand(sql, DBConn)
         DBComm.Parameters.AddWithValue("@q6", SR4h.Text)
@@ -619,7 +600,6 @@ Partial Public Class Forma2
             Str = CInt(Str)
         End If
         SR5h.Text = Str
-        DBComm = New OleDbCommand
         Dim sql = "update shuru set [q6]=? where [q0]=" & 5
         DBComm = New OleDbCommand(sql, DBConn)
         DBComm.Parameters.AddWithValue("@q6", SR5h.Text)
