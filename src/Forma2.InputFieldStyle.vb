@@ -24,16 +24,16 @@ Partial Public Class Forma2
         ' A named colour is stored as "Red" and a colour with no name as "#0A141E", one comma
         ' field either way.
         Str = ColorTranslator.ToHtml(FontDialog1.Color)
-        Dim Ar1(), Ar2() As Object
+        Dim shuXing(), jianZhi() As Object
         ' Font.ToString gives text such as "[Font: Name=Arial, Size=9, Units=3, GdiCharSet=134,
         ' GdiVerticalFont=False]". Mid drops the outer brackets. Splitting on commas then gives
         ' one "key=value" piece per property.
-        Ar1 = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
-        For i = LBound(Ar1) To UBound(Ar1)
+        shuXing = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+        For i = LBound(shuXing) To UBound(shuXing)
             ' Only the text after the first "=" is kept, and True/False become 1/0. For the
             ' example, the pieces add "Arial,9,3,134,0".
-            Ar2 = Split(Ar1(i), "=")
-            Str = Str & "," & Replace(Replace(Ar2(1), "True", "1"), "False", "0")
+            jianZhi = Split(shuXing(i), "=")
+            Str = Str & "," & Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
         Next
         ' Font.ToString does not include the style, so bold, italic, underline and strikeout are
         ' appended as four more 1/0 flags in this fixed order. For the example in red bold, the
@@ -82,11 +82,11 @@ Partial Public Class Forma2
         Dim Str As String
         Dim i As Object
         Str = ColorTranslator.ToHtml(FontDialog1.Color)
-        Dim Ar1(), Ar2() As Object
-        Ar1 = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
-        For i = LBound(Ar1) To UBound(Ar1)
-            Ar2 = Split(Ar1(i), "=")
-            Str = Str & "," & Replace(Replace(Ar2(1), "True", "1"), "False", "0")
+        Dim shuXing(), jianZhi() As Object
+        shuXing = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+        For i = LBound(shuXing) To UBound(shuXing)
+            jianZhi = Split(shuXing(i), "=")
+            Str = Str & "," & Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
         Next
         If FontDialog1.Font.Bold Then
             Str = Str & ",1"
@@ -129,11 +129,11 @@ Partial Public Class Forma2
         Dim Str As String
         Dim i As Object
         Str = ColorTranslator.ToHtml(FontDialog1.Color)
-        Dim Ar1(), Ar2() As Object
-        Ar1 = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
-        For i = LBound(Ar1) To UBound(Ar1)
-            Ar2 = Split(Ar1(i), "=")
-            Str = Str & "," & Replace(Replace(Ar2(1), "True", "1"), "False", "0")
+        Dim shuXing(), jianZhi() As Object
+        shuXing = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+        For i = LBound(shuXing) To UBound(shuXing)
+            jianZhi = Split(shuXing(i), "=")
+            Str = Str & "," & Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
         Next
         If FontDialog1.Font.Bold Then
             Str = Str & ",1"
@@ -176,11 +176,11 @@ Partial Public Class Forma2
         Dim Str As String
         Dim i As Object
         Str = ColorTranslator.ToHtml(FontDialog1.Color)
-        Dim Ar1(), Ar2() As Object
-        Ar1 = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
-        For i = LBound(Ar1) To UBound(Ar1)
-            Ar2 = Split(Ar1(i), "=")
-            Str = Str & "," & Replace(Replace(Ar2(1), "True", "1"), "False", "0")
+        Dim shuXing(), jianZhi() As Object
+        shuXing = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+        For i = LBound(shuXing) To UBound(shuXing)
+            jianZhi = Split(shuXing(i), "=")
+            Str = Str & "," & Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
         Next
         If FontDialog1.Font.Bold Then
             Str = Str & ",1"
@@ -223,11 +223,11 @@ Partial Public Class Forma2
         Dim Str As String
         Dim i As Object
         Str = ColorTranslator.ToHtml(FontDialog1.Color)
-        Dim Ar1(), Ar2() As Object
-        Ar1 = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
-        For i = LBound(Ar1) To UBound(Ar1)
-            Ar2 = Split(Ar1(i), "=")
-            Str = Str & "," & Replace(Replace(Ar2(1), "True", "1"), "False", "0")
+        Dim shuXing(), jianZhi() As Object
+        shuXing = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+        For i = LBound(shuXing) To UBound(shuXing)
+            jianZhi = Split(shuXing(i), "=")
+            Str = Str & "," & Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
         Next
         If FontDialog1.Font.Bold Then
             Str = Str & ",1"
