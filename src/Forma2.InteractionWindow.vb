@@ -32,7 +32,7 @@ Partial Public Class Forma2
         ' that is already normalized, so it does not change the text again and stops. The row ends
         ' up updated twice with the same value.
         SR1i.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update shuru set [q7]=? where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         ' OleDb binds parameters by position, not by name, so this "?" only has to line up with
@@ -61,7 +61,7 @@ Partial Public Class Forma2
             End If
         End If
         SR2i.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update shuru set [q7]=? where [q0]=2"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", SR2i.Text)
@@ -88,7 +88,7 @@ Partial Public Class Forma2
             End If
         End If
         SR3i.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update shuru set [q7]=? where [q0]=3"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", SR3i.Text)
@@ -115,7 +115,7 @@ Partial Public Class Forma2
             End If
         End If
         SR4i.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update shuru set [q7]=? where [q0]=4"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", SR4i.Text)
@@ -142,7 +142,7 @@ Partial Public Class Forma2
             End If
         End If
         SR5i.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update shuru set [q7]=? where [q0]=5"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", SR5i.Text)
@@ -170,7 +170,7 @@ Partial Public Class Forma2
             End If
         End If
         SR1j.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update shuru set [q12]=? where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", SR1j.Text)
@@ -197,7 +197,7 @@ Partial Public Class Forma2
             End If
         End If
         SR2j.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update shuru set [q12]=? where [q0]=2"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", SR2j.Text)
@@ -224,7 +224,7 @@ Partial Public Class Forma2
             End If
         End If
         SR3j.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update shuru set [q12]=? where [q0]=3"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", SR3j.Text)
@@ -251,7 +251,7 @@ Partial Public Class Forma2
             End If
         End If
         SR4j.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update shuru set [q12]=? where [q0]=4"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", SR4j.Text)
@@ -278,7 +278,7 @@ Partial Public Class Forma2
             End If
         End If
         SR5j.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update shuru set [q12]=? where [q0]=5"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", SR5j.Text)
@@ -300,7 +300,7 @@ Partial Public Class Forma2
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         ' xt is only ever "0" or "1" from the branch above, and it goes into q45 as quoted text.
         Dim mystr As String = "update qnbase set [q45]='" & xt & "'" & " where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
@@ -327,7 +327,7 @@ Partial Public Class Forma2
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update qnbase set [q46]='" & xt & "'" & " where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.ExecuteNonQuery()
@@ -353,7 +353,7 @@ Partial Public Class Forma2
             End If
         End If
         T47.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update qnbase set [q47]=? where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", T47.Text)
@@ -380,7 +380,7 @@ Partial Public Class Forma2
             End If
         End If
         T48.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update qnbase set [q48]=? where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", T48.Text)
@@ -397,7 +397,7 @@ Partial Public Class Forma2
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update qnbase set [q49]=? where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", T49.Text)
@@ -469,7 +469,7 @@ Partial Public Class Forma2
             End If
         End If
         T50.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update qnbase set [q50]=? where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", T50.Text)
@@ -496,7 +496,7 @@ Partial Public Class Forma2
             End If
         End If
         T51.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update qnbase set [q51]=? where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", T51.Text)
@@ -512,7 +512,7 @@ Partial Public Class Forma2
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update qnbase set [q52]=? where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", T52.Text)
@@ -539,7 +539,7 @@ Partial Public Class Forma2
             End If
         End If
         T53.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update qnbase set [q53]=? where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", T53.Text)
@@ -566,7 +566,7 @@ Partial Public Class Forma2
             End If
         End If
         T54.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update qnbase set [q54]=? where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", T54.Text)
@@ -593,7 +593,7 @@ Partial Public Class Forma2
             End If
         End If
         T55.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update qnbase set [q55]=? where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", T55.Text)
@@ -620,7 +620,7 @@ Partial Public Class Forma2
             End If
         End If
         T56.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update qnbase set [q56]=? where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", T56.Text)
@@ -676,7 +676,7 @@ Partial Public Class Forma2
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update qnbase set [q57]='" & xt & "'" & " where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.ExecuteNonQuery()
@@ -691,7 +691,7 @@ Partial Public Class Forma2
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update qnbase set [q58]=? where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", T58.Text)
@@ -751,7 +751,7 @@ Partial Public Class Forma2
             End If
         End If
         T59.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update qnbase set [q59]=? where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", T59.Text)
@@ -778,7 +778,7 @@ Partial Public Class Forma2
             End If
         End If
         T60.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update qnbase set [q60]=? where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", T60.Text)
@@ -805,7 +805,7 @@ Partial Public Class Forma2
             End If
         End If
         T61.Text = TXT_Content
-        Dim myinsert As New OleDb.OleDbCommand
+        Dim myinsert As OleDb.OleDbCommand
         Dim mystr As String = "update qnbase set [q61]=? where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.Parameters.AddWithValue("?", T61.Text)
