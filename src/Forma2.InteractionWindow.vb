@@ -291,18 +291,18 @@ Partial Public Class Forma2
     ''' The flag is stored inverted: checked writes "0" and unchecked writes "1".
     ''' </summary>
     Private Sub T45_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T45.CheckedChanged
-        Dim xt As String
+        Dim biaoZhi As String
         If T45.Checked Then
-            xt = "0"
+            biaoZhi = "0"
         Else
-            xt = "1"
+            biaoZhi = "1"
         End If
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
         Dim myinsert As OleDb.OleDbCommand
-        ' xt is only ever "0" or "1" from the branch above, and it goes into q45 as quoted text.
-        Dim mystr As String = "update qnbase set [q45]='" & xt & "'" & " where [q0]=1"
+        ' biaoZhi is only ever "0" or "1" from the branch above, and it goes into q45 as quoted text.
+        Dim mystr As String = "update qnbase set [q45]='" & biaoZhi & "'" & " where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.ExecuteNonQuery()
         dbconn.Close()
@@ -314,13 +314,13 @@ Partial Public Class Forma2
     ''' turns editing back on. Either way, the two boxes keep their stored values.
     ''' </summary>
     Private Sub T46_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T46.CheckedChanged
-        Dim xt As String
+        Dim biaoZhi As String
         If T46.Checked Then
-            xt = "0"
+            biaoZhi = "0"
             T47.Enabled = False
             T48.Enabled = False
         Else
-            xt = "1"
+            biaoZhi = "1"
             T47.Enabled = True
             T48.Enabled = True
         End If
@@ -328,7 +328,7 @@ Partial Public Class Forma2
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
         Dim myinsert As OleDb.OleDbCommand
-        Dim mystr As String = "update qnbase set [q46]='" & xt & "'" & " where [q0]=1"
+        Dim mystr As String = "update qnbase set [q46]='" & biaoZhi & "'" & " where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.ExecuteNonQuery()
         dbconn.Close()
@@ -418,30 +418,30 @@ Partial Public Class Forma2
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
             OpenFileDialog1.ShowDialog()
             Dim AppPath As String = Application.StartupPath
-            Dim xt_path As String = OpenFileDialog1.FileName
-            If xt_path <> "" Then
+            Dim LuJin As String = OpenFileDialog1.FileName
+            If LuJin <> "" Then
                 ' A picture already under the program folder stays where it is and is stored
                 ' relative to that folder. With StartupPath "C:\App" and file
                 ' "C:\App\images\a.png", Replace leaves "\images\a.png", and Right drops the
                 ' leading separator, giving "images\a.png".
-                If Strings.Left(xt_path, Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
-                    xt_path = Strings.Right(Replace(xt_path, AppPath, ""), Len(Replace(xt_path, AppPath, "")) - 1)
+                If Strings.Left(LuJin, Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
+                    LuJin = Strings.Right(Replace(LuJin, AppPath, ""), Len(Replace(LuJin, AppPath, "")) - 1)
                 Else
                     ' Any other picture is resized by GetMinPic and saved under its own file name
                     ' in the images folder beneath the program folder. If that folder does not
                     ' exist, the save throws and the catch below reports it.
-                    xt_path = Application.StartupPath & "/images/"
+                    LuJin = Application.StartupPath & "/images/"
                     Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
                     Pzz = GetMinPic(yuanTu)
-                    Pzz.Save(xt_path & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    Pzz.Save(LuJin & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                     yuanTu.Dispose()
                     Pzz.Dispose()
                     Pzz = Nothing
                     ' The stored path uses a forward slash here, while paths kept in place use the
                     ' separators of the picked file.
-                    xt_path = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                    LuJin = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
-                T49.Text = xt_path
+                T49.Text = LuJin
             End If
         Catch ex As Exception
             ' Any failure while loading, resizing or saving shows the exception text, a prompt to
@@ -635,27 +635,27 @@ Partial Public Class Forma2
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim AppPath As String = Nothing
-        Dim xt_path As String = Nothing
+        Dim LuJin As String = Nothing
         Try
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
             OpenFileDialog1.ShowDialog()
             AppPath = Application.StartupPath
-            xt_path = OpenFileDialog1.FileName
-            If xt_path <> "" Then
-                If Strings.Left(xt_path, Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
-                    xt_path = Strings.Right(Replace(xt_path, AppPath, ""), Len(Replace(xt_path, AppPath, "")) - 1)
+            LuJin = OpenFileDialog1.FileName
+            If LuJin <> "" Then
+                If Strings.Left(LuJin, Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
+                    LuJin = Strings.Right(Replace(LuJin, AppPath, ""), Len(Replace(LuJin, AppPath, "")) - 1)
                 Else
-                    xt_path = Application.StartupPath & "/images/"
+                    LuJin = Application.StartupPath & "/images/"
                     Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
                     Pzz = GetMinPic1(yuanTu)
-                    Pzz.Save(xt_path & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    Pzz.Save(LuJin & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                     yuanTu.Dispose()
                     Pzz.Dispose()
                     Pzz = Nothing
-                    xt_path = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                    LuJin = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
-                T52.Text = xt_path
+                T52.Text = LuJin
             End If
         Catch ex As Exception
             MsgBox((ex.Message) & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
@@ -667,17 +667,17 @@ Partial Public Class Forma2
     ''' Stored inverted like T45: checked writes "0" to q57 and unchecked writes "1".
     ''' </summary>
     Private Sub T57_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T57.CheckedChanged
-        Dim xt As String
+        Dim biaoZhi As String
         If T57.Checked Then
-            xt = "0"
+            biaoZhi = "0"
         Else
-            xt = "1"
+            biaoZhi = "1"
         End If
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
         Dim myinsert As OleDb.OleDbCommand
-        Dim mystr As String = "update qnbase set [q57]='" & xt & "'" & " where [q0]=1"
+        Dim mystr As String = "update qnbase set [q57]='" & biaoZhi & "'" & " where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.ExecuteNonQuery()
         dbconn.Close()
@@ -705,27 +705,27 @@ Partial Public Class Forma2
     ''' </summary>
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim AppPath As String = Nothing
-        Dim xt_path As String = Nothing
+        Dim LuJin As String = Nothing
         Try
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
             OpenFileDialog1.ShowDialog()
             AppPath = Application.StartupPath
-            xt_path = OpenFileDialog1.FileName
-            If xt_path <> "" Then
-                If Strings.Left(xt_path, Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
-                    xt_path = Strings.Right(Replace(xt_path, AppPath, ""), Len(Replace(xt_path, AppPath, "")) - 1)
+            LuJin = OpenFileDialog1.FileName
+            If LuJin <> "" Then
+                If Strings.Left(LuJin, Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
+                    LuJin = Strings.Right(Replace(LuJin, AppPath, ""), Len(Replace(LuJin, AppPath, "")) - 1)
                 Else
-                    xt_path = Application.StartupPath & "/images/"
+                    LuJin = Application.StartupPath & "/images/"
                     Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
                     Pzz = GetMinPic1(yuanTu)
-                    Pzz.Save(xt_path & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    Pzz.Save(LuJin & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                     yuanTu.Dispose()
                     Pzz.Dispose()
                     Pzz = Nothing
-                    xt_path = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                    LuJin = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
-                T58.Text = xt_path
+                T58.Text = LuJin
             End If
         Catch ex As Exception
             MsgBox((ex.Message) & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
