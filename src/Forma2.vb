@@ -2,7 +2,6 @@ Imports Microsoft.Win32.RegistryKey
 Imports Microsoft.Win32.Registry
 Imports System
 Imports System.Threading
-Imports INIfile_LH
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class Forma2
