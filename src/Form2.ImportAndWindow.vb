@@ -146,7 +146,6 @@ Partial Public Class Form2
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.Filter = "TextDocument(*.txt)|*.txt"
         OpenFileDialog1.ShowDialog()
-        Dim sAPP As String = Application.StartupPath
         Dim sAccess As String = OpenFileDialog1.FileName
         If sAccess <> "" Then
             HM7.Text = sAccess
@@ -168,7 +167,6 @@ Partial Public Class Form2
             Dim samArray() As Object
             Dim iLoop As Integer
             Dim iLoop2 As Integer
-            Dim sSQL As String
             Try
                 iLoop = 0
                 iLoop2 = 0
@@ -200,7 +198,6 @@ Partial Public Class Form2
                 Exit Sub
             End Try
             ProgressBar1.Maximum = ChouJiangHaoMaArr.Length
-            sSQL = ""
             For iLoop = 0 To UBound(ChouJiangHaoMaArr)
                 FuZhiShuJi(ChouJiangHaoMaArr(iLoop), "sound\zhong.wav", "images\sys\tww.png")
                 ' DoEvents lets the bar and label repaint between inserts, and it also lets other
@@ -435,11 +432,9 @@ Partial Public Class Form2
         End Try
     End Sub
     Sub ImgChuShiHua()
-        Dim myFile() As String
         Dim myDirs() As String = New String(0) {}
         Dim x As Integer = 1
         Dim i As Integer = 0
-        Dim d As Integer = 0
         Dim myImgNum As Integer = 0
         myDirs(0) = HM9.Text
 ' Breadth-first walk: myDirs grows as subfolders are found, and i moves along it until every entry
@@ -460,7 +455,6 @@ DoAgain:
                 Try
                     Dim fi As New System.IO.FileInfo(fl)
                     If fi.Exists Then
-                        ReDim Preserve myFile(d)
                         Dim ff As String = LCase(fi.Name)
                         ' Matches on the last 3 or 4 characters of the lower-cased name, so ".JPG"
                         ' counts and no dot is required. This pass only counts files to set the
@@ -481,7 +475,6 @@ DoAgain:
                 Try
                     Dim fi As New System.IO.FileInfo(fl)
                     If fi.Exists Then
-                        ReDim Preserve myFile(d)
                         Dim ff As String = LCase(fi.Name)
                         If Microsoft.VisualBasic.Right(ff, 3) = "jpg" Or Microsoft.VisualBasic.Right(ff, 3) = "gif" Or Microsoft.VisualBasic.Right(ff, 3) = "bmp" Or Microsoft.VisualBasic.Right(ff, 3) = "png" Or Microsoft.VisualBasic.Right(ff, 4) = "jpeg" Then
                             Try
@@ -518,7 +511,6 @@ DoAgain:
                             Label10.Text = "已导入" & ProgressBar1.Value & "张/共" & ProgressBar1.Maximum & "张"
                             Application.DoEvents()
                         End If
-                        d = d + 1
                     End If
                 Catch ex As Exception
                     MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)

@@ -204,7 +204,7 @@ Partial Public Class Form2
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q57]='" + str + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -230,7 +230,7 @@ Partial Public Class Form2
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q63]='" + str + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -303,7 +303,7 @@ Partial Public Class Form2
             Dim szSQL As String = ("update qnbase set [q64]=? where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
             selectCmd.Parameters.AddWithValue("?", str)
-            Dim i_c As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         Catch error_str As Exception
@@ -345,7 +345,7 @@ Partial Public Class Form2
             ' is written as ''.
             Dim szSQL As String = ("update qnbase set [q50]='" + T50.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -375,7 +375,7 @@ Partial Public Class Form2
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q51]='" + T51.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -405,7 +405,7 @@ Partial Public Class Form2
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q53]='" + T53.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -435,7 +435,7 @@ Partial Public Class Form2
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q54]='" + T54.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -465,7 +465,7 @@ Partial Public Class Form2
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q55]='" + T55.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -495,7 +495,7 @@ Partial Public Class Form2
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q56]='" + T56.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -525,7 +525,7 @@ Partial Public Class Form2
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q59]='" + T59.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -555,7 +555,7 @@ Partial Public Class Form2
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q60]='" + T60.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -585,7 +585,7 @@ Partial Public Class Form2
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q61]='" + T61.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -615,7 +615,7 @@ Partial Public Class Form2
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q62]='" + T62.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -645,7 +645,7 @@ Partial Public Class Form2
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q65]='" + T65.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -675,7 +675,7 @@ Partial Public Class Form2
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q66]='" + T66.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -705,7 +705,7 @@ Partial Public Class Form2
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q68]='" + T68.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -735,7 +735,7 @@ Partial Public Class Form2
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q69]='" + T69.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -765,7 +765,7 @@ Partial Public Class Form2
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q70]='" + T70.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
