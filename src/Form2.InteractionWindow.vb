@@ -325,21 +325,21 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T50.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T50.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
                 ' CInt rounds half to even, so "3.6" becomes "4" and "2.5" becomes "2". Text
                 ' beyond the Integer range, such as "3000000000", is saved empty like non-numeric
                 ' text.
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
             ' Writing the normalised text back raises TextChanged again whenever it differs, so
             ' "3.6" is saved a second time as "4". Once the text stops changing, no further event
             ' is raised.
-            T50.Text = T
+            T50.Text = shuRuZhi
             selectCmd = New OleDbCommand
             ' The value goes into the single settings row (q0=1) as quoted text, so an empty box
             ' is written as ''.
@@ -363,15 +363,15 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T51.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T51.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T51.Text = T
+            T51.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q51]='" + T51.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
@@ -393,15 +393,15 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T53.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T53.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T53.Text = T
+            T53.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q53]='" + T53.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
@@ -423,15 +423,15 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T54.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T54.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T54.Text = T
+            T54.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q54]='" + T54.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
@@ -453,15 +453,15 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T55.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T55.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T55.Text = T
+            T55.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q55]='" + T55.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
@@ -483,15 +483,15 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T56.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T56.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T56.Text = T
+            T56.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q56]='" + T56.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
@@ -513,15 +513,15 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T59.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T59.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T59.Text = T
+            T59.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q59]='" + T59.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
@@ -543,15 +543,15 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T60.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T60.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T60.Text = T
+            T60.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q60]='" + T60.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
@@ -573,15 +573,15 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T61.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T61.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T61.Text = T
+            T61.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q61]='" + T61.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
@@ -603,15 +603,15 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T62.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T62.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T62.Text = T
+            T62.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q62]='" + T62.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
@@ -633,15 +633,15 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T65.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T65.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T65.Text = T
+            T65.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q65]='" + T65.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
@@ -663,15 +663,15 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T66.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T66.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T66.Text = T
+            T66.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q66]='" + T66.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
@@ -693,15 +693,15 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T68.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T68.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T68.Text = T
+            T68.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q68]='" + T68.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
@@ -723,15 +723,15 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T69.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T69.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T69.Text = T
+            T69.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q69]='" + T69.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
@@ -753,15 +753,15 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T70.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T70.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T70.Text = T
+            T70.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q70]='" + T70.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)

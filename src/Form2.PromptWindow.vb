@@ -21,21 +21,21 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
+            Dim shuRuZhi As String
             ' Text that is not numeric, or is outside the Integer range, is stored as an empty
             ' string. Numeric text is rounded to a whole number by CInt, so "3.6" becomes "4" and
             ' "2.5" becomes "2".
-            ts = T71.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            shuRuZhi = T71.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
             ' Writing the cleaned text back raises TextChanged again. That pass sees a whole
             ' number or empty text, so it writes the same value.
-            T71.Text = ts
+            T71.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q71]='" & T71.Text & "' where [q0]=1"
@@ -254,16 +254,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T78.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T78.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T78.Text = ts
+            T78.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q78]='" & T78.Text & "' where [q0]=1"
@@ -283,16 +283,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T79.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T79.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T79.Text = ts
+            T79.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q79]='" & T79.Text & "' where [q0]=1"
@@ -312,16 +312,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T80.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T80.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T80.Text = ts
+            T80.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q80]='" & T80.Text & "' where [q0]=1"
@@ -341,16 +341,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T81.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T81.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T81.Text = ts
+            T81.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q81]='" & T81.Text & "' where [q0]=1"
@@ -480,16 +480,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T84.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T84.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T84.Text = ts
+            T84.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q84]='" & T84.Text & "' where [q0]=1"
@@ -509,16 +509,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T85.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T85.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T85.Text = ts
+            T85.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q85]='" & T85.Text & "' where [q0]=1"
@@ -538,16 +538,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T86.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T86.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T86.Text = ts
+            T86.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q86]='" & T86.Text & "' where [q0]=1"
@@ -567,16 +567,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T87.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T87.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T87.Text = ts
+            T87.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q87]='" & T87.Text & "' where [q0]=1"
@@ -790,16 +790,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T91.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T91.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T91.Text = ts
+            T91.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q91]='" & T91.Text & "' where [q0]=1"
@@ -819,16 +819,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T92.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T92.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T92.Text = ts
+            T92.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q92]='" & T92.Text & "' where [q0]=1"
