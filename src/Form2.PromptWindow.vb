@@ -53,25 +53,25 @@ Partial Public Class Form2
     Private Sub T72_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T72.CheckedChanged
         If isFirstPostBack = True Then
             If T72.Checked = True Then
-                Dim ts As String = "0"
+                Dim tf As String = "0"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q72]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q72]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
                 Cn = Nothing
             Else
-                Dim ts As String = "1"
+                Dim tf As String = "1"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q72]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q72]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
@@ -87,25 +87,25 @@ Partial Public Class Form2
         If isFirstPostBack = True Then
 
             If T73.Checked = True Then
-                Dim ts As String = "0"
+                Dim tf As String = "0"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q73]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q73]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
                 Cn = Nothing
             Else
-                Dim ts As String = "1"
+                Dim tf As String = "1"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q73]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q73]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
@@ -124,7 +124,7 @@ Partial Public Class Form2
         If isFirstPostBack = True Then
 
             If T74.Checked = True Then
-                Dim ts As String = "0"
+                Dim tf As String = "0"
                 T38.Enabled = False
                 T39.Enabled = False
                 Dim Cn As New OleDb.OleDbConnection
@@ -132,13 +132,13 @@ Partial Public Class Form2
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q74]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q74]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
                 Cn = Nothing
             Else
-                Dim ts As String = "1"
+                Dim tf As String = "1"
                 T38.Enabled = True
                 T39.Enabled = True
                 Dim Cn As New OleDb.OleDbConnection
@@ -146,7 +146,7 @@ Partial Public Class Form2
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q74]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q74]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
@@ -216,25 +216,25 @@ Partial Public Class Form2
         If isFirstPostBack = True Then
 
             If T76.Checked = True Then
-                Dim ts As String = "0"
+                Dim tf As String = "0"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q76]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q76]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
                 Cn = Nothing
             Else
-                Dim ts As String = "1"
+                Dim tf As String = "1"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q76]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q76]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
@@ -368,25 +368,25 @@ Partial Public Class Form2
         If isFirstPostBack = True Then
 
             If T82.Checked = True Then
-                Dim ts As String = "0"
+                Dim tf As String = "0"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q82]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q82]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
                 Cn = Nothing
             Else
-                Dim ts As String = "1"
+                Dim tf As String = "1"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q82]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q82]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
@@ -593,25 +593,25 @@ Partial Public Class Form2
     Private Sub T88_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T88.CheckedChanged
         If isFirstPostBack = True Then
             If T88.Checked = True Then
-                Dim ts As String = "0"
+                Dim tf As String = "0"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q88]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q88]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
                 Cn = Nothing
             Else
-                Dim ts As String = "1"
+                Dim tf As String = "1"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q88]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q88]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
