@@ -261,40 +261,40 @@ Partial Public Class Form2
             T64.ForeColor = FontDialog1.Color
             ' ToHtml gives "Gray" for a named colour and "#0A141E" for any other, with no commas
             ' to shift the fields after it.
-            Dim str As String = ColorTranslator.ToHtml(FontDialog1.Color)
+            Dim ziTiStr As String = ColorTranslator.ToHtml(FontDialog1.Color)
 
             ' Font.ToString has the form "[Font: Name=Arial, Size=9, Units=3, GdiCharSet=1,
             ' GdiVerticalFont=False]". Mid drops the brackets, and each comma-separated part keeps
             ' only the text after "=". With True/False turned into 1/0, that appends
             ' ",Arial,9,3,1,0" after the colour.
-            Dim temp1 As String() = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
-            For i As Object = LBound(temp1) To UBound(temp1)
-                Dim temp2 As String() = Split(temp1(i), "=")
-                str = str + "," + Replace(Replace(temp2(1), "True", "1"), "False", "0")
+            Dim ziTiXiang As String() = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+            For i As Object = LBound(ziTiXiang) To UBound(ziTiXiang)
+                Dim jianZhi As String() = Split(ziTiXiang(i), "=")
+                ziTiStr = ziTiStr + "," + Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
             Next
 
             ' Style flags follow in a fixed order: bold, italic, underline, strikeout. A full
             ' value reads like "Gray,Arial,9,3,1,0,1,0,0,0", and whatever reads q64 depends on
             ' this field order.
             If FontDialog1.Font.Bold = True Then
-                str = str + ",1"
+                ziTiStr = ziTiStr + ",1"
             Else
-                str = str + ",0"
+                ziTiStr = ziTiStr + ",0"
             End If
             If FontDialog1.Font.Italic = True Then
-                str = str + ",1"
+                ziTiStr = ziTiStr + ",1"
             Else
-                str = str + ",0"
+                ziTiStr = ziTiStr + ",0"
             End If
             If FontDialog1.Font.Underline = True Then
-                str = str + ",1"
+                ziTiStr = ziTiStr + ",1"
             Else
-                str = str + ",0"
+                ziTiStr = ziTiStr + ",0"
             End If
             If FontDialog1.Font.Strikeout = True Then
-                str = str + ",1"
+                ziTiStr = ziTiStr + ",1"
             Else
-                str = str + ",0"
+                ziTiStr = ziTiStr + ",0"
             End If
 
             selectCmd = New OleDbCommand
@@ -302,7 +302,7 @@ Partial Public Class Form2
             ' matching.
             Dim szSQL As String = ("update qnbase set [q64]=? where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            selectCmd.Parameters.AddWithValue("?", str)
+            selectCmd.Parameters.AddWithValue("?", ziTiStr)
             selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
