@@ -168,14 +168,14 @@ Partial Public Class Form2
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
             OpenFileDialog1.ShowDialog()
-            Dim sstr As String = Application.StartupPath
+            Dim AppPath As String = Application.StartupPath
             Dim str As String = OpenFileDialog1.FileName
             If str = "" Then Exit Sub
             ' A file already inside the program folder stays where it is and is stored by its path
             ' relative to that folder, with the leading separator removed. StartupPath C:\App and
             ' file C:\App\images\a.png give images\a.png.
-            If Strings.Left(str, Strings.Len(sstr) + 1) = sstr & IO.Path.DirectorySeparatorChar Then
-                str = Strings.Right(Strings.Replace(str, sstr, ""), Strings.Len(Strings.Replace(str, sstr, "")) - 1)
+            If Strings.Left(str, Strings.Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
+                str = Strings.Right(Strings.Replace(str, AppPath, ""), Strings.Len(Strings.Replace(str, AppPath, "")) - 1)
             Else
                 ' Any other file is passed through GetMinPic and saved into the images folder
                 ' under its own file name. The stored path becomes "images/" plus that name.
@@ -406,11 +406,11 @@ Partial Public Class Form2
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
             OpenFileDialog1.ShowDialog()
-            Dim sstr As String = Application.StartupPath
+            Dim AppPath As String = Application.StartupPath
             Dim str As String = OpenFileDialog1.FileName
             If str = "" Then Exit Sub
-            If Strings.Left(str, Strings.Len(sstr) + 1) = sstr & IO.Path.DirectorySeparatorChar Then
-                str = Strings.Right(Strings.Replace(str, sstr, ""), Strings.Len(Strings.Replace(str, sstr, "")) - 1)
+            If Strings.Left(str, Strings.Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
+                str = Strings.Right(Strings.Replace(str, AppPath, ""), Strings.Len(Strings.Replace(str, AppPath, "")) - 1)
             Else
                 str = Application.StartupPath & "/images/"
                 Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
@@ -443,11 +443,11 @@ Partial Public Class Form2
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
             OpenFileDialog1.ShowDialog()
-            Dim sstr As String = Application.StartupPath
+            Dim AppPath As String = Application.StartupPath
             Dim str As String = OpenFileDialog1.FileName
             If str = "" Then Exit Sub
-            If Strings.Left(str, Strings.Len(sstr) + 1) = sstr & IO.Path.DirectorySeparatorChar Then
-                str = Strings.Right(Strings.Replace(str, sstr, ""), Strings.Len(Strings.Replace(str, sstr, "")) - 1)
+            If Strings.Left(str, Strings.Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
+                str = Strings.Right(Strings.Replace(str, AppPath, ""), Strings.Len(Strings.Replace(str, AppPath, "")) - 1)
             Else
                 str = Application.StartupPath & "/images/"
                 Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
