@@ -375,7 +375,7 @@ Partial Public Class Form2
             OpenFileDialog1.ShowDialog()
             If Not OpenFileDialog1.FileName = "" Then
                 Dim di As String
-                Dim ii As Image
+                Dim xiaoTu As Image
                 Dim result As String
                 ' After the startup path is removed, character 1 is the separator, so characters 2
                 ' to 7 are compared with "images". With startup path C:\App, the file
@@ -388,11 +388,11 @@ Partial Public Class Form2
                     ' under its own file name. It is then stored as images/ plus that name.
                     di = Application.StartupPath & "/images/"
                     Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
-                    ii = GetMinPic1(yuanTu)
-                    ii.Save(di & Path.GetFileName(OpenFileDialog1.FileName))
+                    xiaoTu = GetMinPic1(yuanTu)
+                    xiaoTu.Save(di & Path.GetFileName(OpenFileDialog1.FileName))
                     yuanTu.Dispose()
-                    ii.Dispose()
-                    ii = Nothing
+                    xiaoTu.Dispose()
+                    xiaoTu = Nothing
                     result = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If
 
