@@ -146,9 +146,9 @@ Partial Public Class Form2
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.Filter = "TextDocument(*.txt)|*.txt"
         OpenFileDialog1.ShowDialog()
-        Dim sAccess As String = OpenFileDialog1.FileName
-        If sAccess <> "" Then
-            HM7.Text = sAccess
+        Dim LuJin As String = OpenFileDialog1.FileName
+        If LuJin <> "" Then
+            HM7.Text = LuJin
             Panel1.Visible = True
             ProgressBar1.Value = 0
             ' DaoRu reads the path from HM7.Text, so HM7.Text must be set first.
@@ -405,17 +405,17 @@ Partial Public Class Form2
         Try
             FolderBrowserDialog1.ShowDialog()
             Dim sAPP As String = Application.StartupPath
-            Dim sAccess As String = FolderBrowserDialog1.SelectedPath
+            Dim LuJin As String = FolderBrowserDialog1.SelectedPath
             ' Paths under the program folder are stored relative to it, without the leading
             ' separator. Picking the program folder itself gives a length of -1, so Right throws
             ' and the Catch ends the click silently.
-            If Microsoft.VisualBasic.Left(sAccess, Len(sAPP)) = sAPP Then
-                sAccess = Microsoft.VisualBasic.Right(Replace(sAccess, sAPP, ""), Len(Replace(sAccess, sAPP, "")) - 1)
+            If Microsoft.VisualBasic.Left(LuJin, Len(sAPP)) = sAPP Then
+                LuJin = Microsoft.VisualBasic.Right(Replace(LuJin, sAPP, ""), Len(Replace(LuJin, sAPP, "")) - 1)
             End If
             ' Refuses the images\tu folder itself, since that is where ImgChuShiHua writes the
             ' copies.
-            If sAccess <> "" And sAccess <> "/images/tu/" And sAccess <> "images/tu/" And sAccess <> "images/tu" And sAccess <> "images\tu" Then
-                HM9.Text = sAccess
+            If LuJin <> "" And LuJin <> "/images/tu/" And LuJin <> "images/tu/" And LuJin <> "images/tu" And LuJin <> "images\tu" Then
+                HM9.Text = LuJin
                 Panel7.Visible = True
                 ProgressBar1.Value = 0
                 Label10.Visible = True
