@@ -204,7 +204,7 @@ Partial Public Class Form2
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q57]='" + str + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -230,7 +230,7 @@ Partial Public Class Form2
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q63]='" + str + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -261,40 +261,40 @@ Partial Public Class Form2
             T64.ForeColor = FontDialog1.Color
             ' ToHtml gives "Gray" for a named colour and "#0A141E" for any other, with no commas
             ' to shift the fields after it.
-            Dim str As String = ColorTranslator.ToHtml(FontDialog1.Color)
+            Dim ziTiStr As String = ColorTranslator.ToHtml(FontDialog1.Color)
 
             ' Font.ToString has the form "[Font: Name=Arial, Size=9, Units=3, GdiCharSet=1,
             ' GdiVerticalFont=False]". Mid drops the brackets, and each comma-separated part keeps
             ' only the text after "=". With True/False turned into 1/0, that appends
             ' ",Arial,9,3,1,0" after the colour.
-            Dim temp1 As String() = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
-            For i As Object = LBound(temp1) To UBound(temp1)
-                Dim temp2 As String() = Split(temp1(i), "=")
-                str = str + "," + Replace(Replace(temp2(1), "True", "1"), "False", "0")
+            Dim ziTiXiang As String() = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+            For i As Object = LBound(ziTiXiang) To UBound(ziTiXiang)
+                Dim jianZhi As String() = Split(ziTiXiang(i), "=")
+                ziTiStr = ziTiStr + "," + Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
             Next
 
             ' Style flags follow in a fixed order: bold, italic, underline, strikeout. A full
             ' value reads like "Gray,Arial,9,3,1,0,1,0,0,0", and whatever reads q64 depends on
             ' this field order.
             If FontDialog1.Font.Bold = True Then
-                str = str + ",1"
+                ziTiStr = ziTiStr + ",1"
             Else
-                str = str + ",0"
+                ziTiStr = ziTiStr + ",0"
             End If
             If FontDialog1.Font.Italic = True Then
-                str = str + ",1"
+                ziTiStr = ziTiStr + ",1"
             Else
-                str = str + ",0"
+                ziTiStr = ziTiStr + ",0"
             End If
             If FontDialog1.Font.Underline = True Then
-                str = str + ",1"
+                ziTiStr = ziTiStr + ",1"
             Else
-                str = str + ",0"
+                ziTiStr = ziTiStr + ",0"
             End If
             If FontDialog1.Font.Strikeout = True Then
-                str = str + ",1"
+                ziTiStr = ziTiStr + ",1"
             Else
-                str = str + ",0"
+                ziTiStr = ziTiStr + ",0"
             End If
 
             selectCmd = New OleDbCommand
@@ -302,8 +302,8 @@ Partial Public Class Form2
             ' matching.
             Dim szSQL As String = ("update qnbase set [q64]=? where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            selectCmd.Parameters.AddWithValue("?", str)
-            Dim i_c As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.Parameters.AddWithValue("?", ziTiStr)
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         Catch error_str As Exception
@@ -325,27 +325,27 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T50.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T50.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
                 ' CInt rounds half to even, so "3.6" becomes "4" and "2.5" becomes "2". Text
                 ' beyond the Integer range, such as "3000000000", is saved empty like non-numeric
                 ' text.
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
             ' Writing the normalised text back raises TextChanged again whenever it differs, so
             ' "3.6" is saved a second time as "4". Once the text stops changing, no further event
             ' is raised.
-            T50.Text = T
+            T50.Text = shuRuZhi
             selectCmd = New OleDbCommand
             ' The value goes into the single settings row (q0=1) as quoted text, so an empty box
             ' is written as ''.
             Dim szSQL As String = ("update qnbase set [q50]='" + T50.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -363,19 +363,19 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T51.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T51.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T51.Text = T
+            T51.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q51]='" + T51.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -393,19 +393,19 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T53.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T53.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T53.Text = T
+            T53.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q53]='" + T53.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -423,19 +423,19 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T54.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T54.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T54.Text = T
+            T54.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q54]='" + T54.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -453,19 +453,19 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T55.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T55.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T55.Text = T
+            T55.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q55]='" + T55.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -483,19 +483,19 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T56.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T56.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T56.Text = T
+            T56.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q56]='" + T56.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -513,19 +513,19 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T59.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T59.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T59.Text = T
+            T59.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q59]='" + T59.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -543,19 +543,19 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T60.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T60.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T60.Text = T
+            T60.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q60]='" + T60.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -573,19 +573,19 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T61.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T61.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T61.Text = T
+            T61.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q61]='" + T61.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -603,19 +603,19 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T62.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T62.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T62.Text = T
+            T62.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q62]='" + T62.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -633,19 +633,19 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T65.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T65.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T65.Text = T
+            T65.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q65]='" + T65.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -663,19 +663,19 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T66.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T66.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T66.Text = T
+            T66.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q66]='" + T66.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -693,19 +693,19 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T68.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T68.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T68.Text = T
+            T68.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q68]='" + T68.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -723,19 +723,19 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T69.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T69.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T69.Text = T
+            T69.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q69]='" + T69.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If
@@ -753,19 +753,19 @@ Partial Public Class Form2
             strCon = DB_CnStr()
             cn.ConnectionString = strCon
             cn.Open()
-            Dim T As String = T70.Text
-            If IsDBNull(T) Then
-                T = ""
-            ElseIf Not IsNumeric(T) OrElse Math.Abs(CDbl(T)) >= Integer.MaxValue Then
-                T = ""
+            Dim shuRuZhi As String = T70.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                T = CInt(T)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T70.Text = T
+            T70.Text = shuRuZhi
             selectCmd = New OleDbCommand
             Dim szSQL As String = ("update qnbase set [q70]='" + T70.Text + "' where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            Dim i As Integer = selectCmd.ExecuteNonQuery
+            selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
         End If

@@ -21,21 +21,21 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
+            Dim shuRuZhi As String
             ' Text that is not numeric, or is outside the Integer range, is stored as an empty
             ' string. Numeric text is rounded to a whole number by CInt, so "3.6" becomes "4" and
             ' "2.5" becomes "2".
-            ts = T71.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            shuRuZhi = T71.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
             ' Writing the cleaned text back raises TextChanged again. That pass sees a whole
             ' number or empty text, so it writes the same value.
-            T71.Text = ts
+            T71.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q71]='" & T71.Text & "' where [q0]=1"
@@ -53,25 +53,25 @@ Partial Public Class Form2
     Private Sub T72_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T72.CheckedChanged
         If isFirstPostBack = True Then
             If T72.Checked = True Then
-                Dim ts As String = "0"
+                Dim tf As String = "0"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q72]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q72]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
                 Cn = Nothing
             Else
-                Dim ts As String = "1"
+                Dim tf As String = "1"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q72]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q72]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
@@ -87,25 +87,25 @@ Partial Public Class Form2
         If isFirstPostBack = True Then
 
             If T73.Checked = True Then
-                Dim ts As String = "0"
+                Dim tf As String = "0"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q73]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q73]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
                 Cn = Nothing
             Else
-                Dim ts As String = "1"
+                Dim tf As String = "1"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q73]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q73]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
@@ -124,7 +124,7 @@ Partial Public Class Form2
         If isFirstPostBack = True Then
 
             If T74.Checked = True Then
-                Dim ts As String = "0"
+                Dim tf As String = "0"
                 T38.Enabled = False
                 T39.Enabled = False
                 Dim Cn As New OleDb.OleDbConnection
@@ -132,13 +132,13 @@ Partial Public Class Form2
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q74]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q74]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
                 Cn = Nothing
             Else
-                Dim ts As String = "1"
+                Dim tf As String = "1"
                 T38.Enabled = True
                 T39.Enabled = True
                 Dim Cn As New OleDb.OleDbConnection
@@ -146,7 +146,7 @@ Partial Public Class Form2
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q74]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q74]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
@@ -168,14 +168,14 @@ Partial Public Class Form2
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
             OpenFileDialog1.ShowDialog()
-            Dim sstr As String = Application.StartupPath
+            Dim AppPath As String = Application.StartupPath
             Dim str As String = OpenFileDialog1.FileName
             If str = "" Then Exit Sub
             ' A file already inside the program folder stays where it is and is stored by its path
             ' relative to that folder, with the leading separator removed. StartupPath C:\App and
             ' file C:\App\images\a.png give images\a.png.
-            If Strings.Left(str, Strings.Len(sstr) + 1) = sstr & IO.Path.DirectorySeparatorChar Then
-                str = Strings.Right(Strings.Replace(str, sstr, ""), Strings.Len(Strings.Replace(str, sstr, "")) - 1)
+            If Strings.Left(str, Strings.Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
+                str = Strings.Right(Strings.Replace(str, AppPath, ""), Strings.Len(Strings.Replace(str, AppPath, "")) - 1)
             Else
                 ' Any other file is passed through GetMinPic and saved into the images folder
                 ' under its own file name. The stored path becomes "images/" plus that name.
@@ -216,25 +216,25 @@ Partial Public Class Form2
         If isFirstPostBack = True Then
 
             If T76.Checked = True Then
-                Dim ts As String = "0"
+                Dim tf As String = "0"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q76]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q76]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
                 Cn = Nothing
             Else
-                Dim ts As String = "1"
+                Dim tf As String = "1"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q76]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q76]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
@@ -254,16 +254,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T78.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T78.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T78.Text = ts
+            T78.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q78]='" & T78.Text & "' where [q0]=1"
@@ -283,16 +283,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T79.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T79.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T79.Text = ts
+            T79.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q79]='" & T79.Text & "' where [q0]=1"
@@ -312,16 +312,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T80.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T80.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T80.Text = ts
+            T80.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q80]='" & T80.Text & "' where [q0]=1"
@@ -341,16 +341,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T81.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T81.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T81.Text = ts
+            T81.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q81]='" & T81.Text & "' where [q0]=1"
@@ -368,25 +368,25 @@ Partial Public Class Form2
         If isFirstPostBack = True Then
 
             If T82.Checked = True Then
-                Dim ts As String = "0"
+                Dim tf As String = "0"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q82]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q82]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
                 Cn = Nothing
             Else
-                Dim ts As String = "1"
+                Dim tf As String = "1"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q82]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q82]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
@@ -406,11 +406,11 @@ Partial Public Class Form2
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
             OpenFileDialog1.ShowDialog()
-            Dim sstr As String = Application.StartupPath
+            Dim AppPath As String = Application.StartupPath
             Dim str As String = OpenFileDialog1.FileName
             If str = "" Then Exit Sub
-            If Strings.Left(str, Strings.Len(sstr) + 1) = sstr & IO.Path.DirectorySeparatorChar Then
-                str = Strings.Right(Strings.Replace(str, sstr, ""), Strings.Len(Strings.Replace(str, sstr, "")) - 1)
+            If Strings.Left(str, Strings.Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
+                str = Strings.Right(Strings.Replace(str, AppPath, ""), Strings.Len(Strings.Replace(str, AppPath, "")) - 1)
             Else
                 str = Application.StartupPath & "/images/"
                 Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
@@ -443,11 +443,11 @@ Partial Public Class Form2
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
             OpenFileDialog1.ShowDialog()
-            Dim sstr As String = Application.StartupPath
+            Dim AppPath As String = Application.StartupPath
             Dim str As String = OpenFileDialog1.FileName
             If str = "" Then Exit Sub
-            If Strings.Left(str, Strings.Len(sstr) + 1) = sstr & IO.Path.DirectorySeparatorChar Then
-                str = Strings.Right(Strings.Replace(str, sstr, ""), Strings.Len(Strings.Replace(str, sstr, "")) - 1)
+            If Strings.Left(str, Strings.Len(AppPath) + 1) = AppPath & IO.Path.DirectorySeparatorChar Then
+                str = Strings.Right(Strings.Replace(str, AppPath, ""), Strings.Len(Strings.Replace(str, AppPath, "")) - 1)
             Else
                 str = Application.StartupPath & "/images/"
                 Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
@@ -480,16 +480,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T84.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T84.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T84.Text = ts
+            T84.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q84]='" & T84.Text & "' where [q0]=1"
@@ -509,16 +509,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T85.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T85.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T85.Text = ts
+            T85.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q85]='" & T85.Text & "' where [q0]=1"
@@ -538,16 +538,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T86.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T86.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T86.Text = ts
+            T86.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q86]='" & T86.Text & "' where [q0]=1"
@@ -567,16 +567,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T87.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T87.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T87.Text = ts
+            T87.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q87]='" & T87.Text & "' where [q0]=1"
@@ -593,25 +593,25 @@ Partial Public Class Form2
     Private Sub T88_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T88.CheckedChanged
         If isFirstPostBack = True Then
             If T88.Checked = True Then
-                Dim ts As String = "0"
+                Dim tf As String = "0"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q88]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q88]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
                 Cn = Nothing
             Else
-                Dim ts As String = "1"
+                Dim tf As String = "1"
                 Dim Cn As New OleDb.OleDbConnection
                 Cn.ConnectionString = DB_CnStr()
                 Cn.Open()
                 Dim Cmd As New OleDbCommand
                 Dim sql As String
-                sql = "update qnbase set [q88]='" & ts & "' where [q0]=1"
+                sql = "update qnbase set [q88]='" & tf & "' where [q0]=1"
                 Cmd = New OleDbCommand(sql, Cn)
                 Cmd.ExecuteNonQuery()
                 Cn.Close()
@@ -662,53 +662,53 @@ Partial Public Class Form2
             T90.Font = FontDialog1.Font
             T90.ForeColor = FontDialog1.Color
 
-            Dim ts As String
-            Dim ss() As String
+            Dim ziTiStr As String
+            Dim ziTiXiang() As String
             ' Named colors are stored as "Red", others as "#0A141E", with no commas of their own.
-            ts = ColorTranslator.ToHtml(FontDialog1.Color)
+            ziTiStr = ColorTranslator.ToHtml(FontDialog1.Color)
 
             ' Font.ToString gives "[Font: Name=Arial, Size=9, Units=3, GdiCharSet=134,
             ' GdiVerticalFont=False]". Dropping the brackets and splitting on commas leaves one
             ' "key=value" item per field.
-            ss = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+            ziTiXiang = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
             Dim i As Object
 
             ' Only the part after "=" is kept, in the order Font.ToString lists the fields. Bold
             ' Arial 9 in red gives "Red,Arial,9,3,134,0" before the style flags below.
-            For Each i In ss
-                Dim tss As Object = Split(i, "=")
+            For Each i In ziTiXiang
+                Dim jianZhi As Object = Split(i, "=")
                 ' True and False become 1 and 0, so the vertical-font flag uses the same form as
                 ' the style flags.
-                ts = ts & "," & Replace(Replace(tss(1), "True", "1"), "False", "0")
+                ziTiStr = ziTiStr & "," & Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
             Next
             ' Four style flags follow in fixed order: bold, italic, underline, strikeout. Bold
             ' only adds "1,0,0,0".
             If FontDialog1.Font.Bold = True Then
-                ts = ts & ",1"
+                ziTiStr = ziTiStr & ",1"
             Else
-                ts = ts & ",0"
+                ziTiStr = ziTiStr & ",0"
             End If
             If FontDialog1.Font.Italic = True Then
-                ts = ts & ",1"
+                ziTiStr = ziTiStr & ",1"
             Else
-                ts = ts & ",0"
+                ziTiStr = ziTiStr & ",0"
             End If
             If FontDialog1.Font.Underline = True Then
-                ts = ts & ",1"
+                ziTiStr = ziTiStr & ",1"
             Else
-                ts = ts & ",0"
+                ziTiStr = ziTiStr & ",0"
             End If
             If FontDialog1.Font.Strikeout = True Then
-                ts = ts & ",1"
+                ziTiStr = ziTiStr & ",1"
             Else
-                ts = ts & ",0"
+                ziTiStr = ziTiStr & ",0"
             End If
 
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q90]=? where [q0]=1"
             Cmd = New OleDbCommand(sql, Cn)
-            Cmd.Parameters.AddWithValue("?", ts)
+            Cmd.Parameters.AddWithValue("?", ziTiStr)
             Cmd.ExecuteNonQuery()
             Cn.Close()
             Cn = Nothing
@@ -735,43 +735,43 @@ Partial Public Class Form2
             T94.Font = FontDialog1.Font
             T94.ForeColor = FontDialog1.Color
 
-            Dim ts As String
-            Dim ss() As String
-            ts = ColorTranslator.ToHtml(FontDialog1.Color)
+            Dim ziTiStr As String
+            Dim ziTiXiang() As String
+            ziTiStr = ColorTranslator.ToHtml(FontDialog1.Color)
 
-            ss = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+            ziTiXiang = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
             Dim i As Object
 
-            For Each i In ss
-                Dim tss As Object = Split(i, "=")
-                ts = ts & "," & Replace(Replace(tss(1), "True", "1"), "False", "0")
+            For Each i In ziTiXiang
+                Dim jianZhi As Object = Split(i, "=")
+                ziTiStr = ziTiStr & "," & Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
             Next
             If FontDialog1.Font.Bold = True Then
-                ts = ts & ",1"
+                ziTiStr = ziTiStr & ",1"
             Else
-                ts = ts & ",0"
+                ziTiStr = ziTiStr & ",0"
             End If
             If FontDialog1.Font.Italic = True Then
-                ts = ts & ",1"
+                ziTiStr = ziTiStr & ",1"
             Else
-                ts = ts & ",0"
+                ziTiStr = ziTiStr & ",0"
             End If
             If FontDialog1.Font.Underline = True Then
-                ts = ts & ",1"
+                ziTiStr = ziTiStr & ",1"
             Else
-                ts = ts & ",0"
+                ziTiStr = ziTiStr & ",0"
             End If
             If FontDialog1.Font.Strikeout = True Then
-                ts = ts & ",1"
+                ziTiStr = ziTiStr & ",1"
             Else
-                ts = ts & ",0"
+                ziTiStr = ziTiStr & ",0"
             End If
 
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q94]=? where [q0]=1"
             Cmd = New OleDbCommand(sql, Cn)
-            Cmd.Parameters.AddWithValue("?", ts)
+            Cmd.Parameters.AddWithValue("?", ziTiStr)
             Cmd.ExecuteNonQuery()
             Cn.Close()
             Cn = Nothing
@@ -790,16 +790,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T91.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T91.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T91.Text = ts
+            T91.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q91]='" & T91.Text & "' where [q0]=1"
@@ -819,16 +819,16 @@ Partial Public Class Form2
             Dim Cn As New OleDb.OleDbConnection
             Cn.ConnectionString = DB_CnStr()
             Cn.Open()
-            Dim ts As String
-            ts = T92.Text
-            If IsDBNull(ts) Then
-                ts = ""
-            ElseIf Not IsNumeric(ts) OrElse Math.Abs(CDbl(ts)) >= Integer.MaxValue Then
-                ts = ""
+            Dim shuRuZhi As String
+            shuRuZhi = T92.Text
+            If IsDBNull(shuRuZhi) Then
+                shuRuZhi = ""
+            ElseIf Not IsNumeric(shuRuZhi) OrElse Math.Abs(CDbl(shuRuZhi)) >= Integer.MaxValue Then
+                shuRuZhi = ""
             Else
-                ts = CInt(ts)
+                shuRuZhi = CInt(shuRuZhi)
             End If
-            T92.Text = ts
+            T92.Text = shuRuZhi
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q92]='" & T92.Text & "' where [q0]=1"
