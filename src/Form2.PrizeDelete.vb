@@ -47,20 +47,20 @@ Partial Public Class Form2
             Conn.Open()
 
             Dim query As String
-            Dim sl As Integer
+            Dim shuZhi As Integer
 
 
             ' Empty or non-numeric text, or a number beyond the Integer range, is saved as 0 and
             ' the box is reset to "0". Numeric text is rounded to an Integer. For example, "12.7"
             ' saves 13 and shows "13".
             If IsDBNull(sender.text) Then
-                sl = 0
+                shuZhi = 0
                 sender.text = 0
             ElseIf Not IsNumeric(sender.text) OrElse Math.Abs(CDbl(sender.text)) >= Integer.MaxValue Then
-                sl = 0
+                shuZhi = 0
                 sender.text = 0
             Else
-                sl = sender.text
+                shuZhi = sender.text
                 ' Assigning the text fires TextChanged again. This stops once the text is already
                 ' a whole number.
                 sender.text = CInt(sender.text)
@@ -68,7 +68,7 @@ Partial Public Class Form2
 
             cmd = New System.Data.OleDb.OleDbCommand
 
-            query = "update jiangxiang set [q8]=" & sl & " where [q0]=" & words(1) & ""
+            query = "update jiangxiang set [q8]=" & shuZhi & " where [q0]=" & words(1) & ""
             cmd = New System.Data.OleDb.OleDbCommand(query, Conn)
             cmd.ExecuteNonQuery()
             Conn.Close()

@@ -27,20 +27,20 @@ Partial Public Class Form2
     Public Sub ShowJX()
         isFirstPostBack = False
         ShowJXGLbool = False
-        Dim SAB, RS, xeli As Integer
+        Dim SAB, zongShu, xuHao As Integer
         SAB = (SAB = T130.Value * 2 + (T129.Value - 2) * 2)
         Dim conn As New OleDbConnection
         Dim cmd As OleDbCommand
         Dim reader As OleDbDataReader
-        RS = ZJS()
+        zongShu = ZJS()
         conn.ConnectionString = DB_CnStr()
         conn.Open()
         cmd = New OleDbCommand("select * from jiangxiang order by Q8 asc,Q0 asc", conn)
         reader = cmd.ExecuteReader
         While reader.Read = True
-            ' xeli is the 1-based row number. Each row sits 30 pixels lower than the last, so row
+            ' xuHao is the 1-based row number. Each row sits 30 pixels lower than the last, so row
             ' 3 is at y = 90.
-            xeli += 1
+            xuHao += 1
 
             Dim txt1 As New TextBox
             ' The text after "_" is the prize key Q0. The handlers split the name on "_" and read
@@ -51,23 +51,23 @@ Partial Public Class Form2
             Else : txt1.Text = reader("Q1")
             End If
             txt1.Width = "120"
-            txt1.Location = New System.Drawing.Point(70, 30 * xeli)
+            txt1.Location = New System.Drawing.Point(70, 30 * xuHao)
             AddHandler txt1.TextChanged, New System.EventHandler(AddressOf JX1_TextChanged)
             AddHandler txt1.KeyUp, New System.Windows.Forms.KeyEventHandler(AddressOf JX1_KeyUp)
 
             Dim txt2 As New TextBox
             txt2.Name = "JX2_" & reader("Q0")
-            ' Both branches use xeli, so the order is always renumbered 1..n from the Q8, Q0 sort.
+            ' Both branches use xuHao, so the order is always renumbered 1..n from the Q8, Q0 sort.
             ' With Q8 values 2, 2, 7 you get 1, 2, 3, and ties keep Q0 order.
             If IsDBNull(reader("Q2")) Then
-                txt2.Text = xeli
+                txt2.Text = xuHao
             Else
-                txt2.Text = xeli
+                txt2.Text = xuHao
             End If
             '将奖项的顺序存回去
-            JiangXiangSX(reader("Q0"), xeli)
+            JiangXiangSX(reader("Q0"), xuHao)
             txt2.Width = "40"
-            txt2.Location = New System.Drawing.Point(15, 30 * xeli)
+            txt2.Location = New System.Drawing.Point(15, 30 * xuHao)
             AddHandler txt2.LostFocus, New System.EventHandler(AddressOf JX2_LostFocus)
             AddHandler txt2.GotFocus, New System.EventHandler(AddressOf JX2_GotFocus)
 
@@ -78,7 +78,7 @@ Partial Public Class Form2
             btn1.Width = "25"
             btn1.Height = "25"
             ToolTip1.SetToolTip(btn1, reader("Q3").ToString)
-            btn1.Location = New System.Drawing.Point(205, 30 * xeli)
+            btn1.Location = New System.Drawing.Point(205, 30 * xuHao)
             AddHandler btn1.Click, New System.EventHandler(AddressOf JX3_click)
 
             Dim txt4 As New TextBox
@@ -88,7 +88,7 @@ Partial Public Class Form2
             Else : txt4.Text = reader("Q4")
             End If
             txt4.Width = "40"
-            txt4.Location = New System.Drawing.Point(245, 30 * xeli)
+            txt4.Location = New System.Drawing.Point(245, 30 * xuHao)
             AddHandler txt4.TextChanged, New System.EventHandler(AddressOf JX4_TextChanged)
 
             Dim txt5 As New TextBox '库存
@@ -109,17 +109,17 @@ Partial Public Class Form2
                 txt4.Text = txt5.Text
                 txt5.BackColor = Color.PaleTurquoise
             End If
-            txt5.Location = New System.Drawing.Point(355, 30 * xeli)
+            txt5.Location = New System.Drawing.Point(355, 30 * xuHao)
             AddHandler txt5.TextChanged, New System.EventHandler(AddressOf JX5_TextChanged)
 
             Dim txt6 As New TextBox '中奖率
             txt6.Name = "JX6_" & reader("Q0")
-            ' Win rate is Q4 / RS * 100, rounded to 2 places. For example, 5 of RS = 40 gives
+            ' Win rate is Q4 / zongShu * 100, rounded to 2 places. For example, 5 of zongShu = 40 gives
             ' "12.5%". With no total, as in ShowJXGL, it is "0%".
-            txt6.Text = If(RS > 0, Math.Round(Val(txt4.Text) / RS * 100, 2) & "%", "0%")
+            txt6.Text = If(zongShu > 0, Math.Round(Val(txt4.Text) / zongShu * 100, 2) & "%", "0%")
             txt6.Enabled = False
             txt6.Width = "42"
-            txt6.Location = New System.Drawing.Point(298, 30 * xeli)
+            txt6.Location = New System.Drawing.Point(298, 30 * xuHao)
             AddHandler txt6.TextChanged, New System.EventHandler(AddressOf JX6_TextChanged)
 
             Dim pic As New Panel    '图片
@@ -147,7 +147,7 @@ Partial Public Class Form2
             pic.Height = 25
             pic.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
 
-            pic.Location = New System.Drawing.Point(410, 30 * xeli)
+            pic.Location = New System.Drawing.Point(410, 30 * xuHao)
             AddHandler pic.Click, New System.EventHandler(AddressOf JX11_click)
 
 
@@ -158,7 +158,7 @@ Partial Public Class Form2
             Else : txt10.Text = reader("Q10")
             End If
             txt10.Width = "40"
-            txt10.Location = New System.Drawing.Point(505, 30 * xeli)
+            txt10.Location = New System.Drawing.Point(505, 30 * xuHao)
             AddHandler txt10.TextChanged, New System.EventHandler(AddressOf JX10_TextChanged)
 
             Dim btndel As New Button '删除
@@ -166,7 +166,7 @@ Partial Public Class Form2
             btndel.Text = "删"
             btndel.Width = "25"
             btndel.Height = "25"
-            btndel.Location = New System.Drawing.Point(450, 30 * xeli)
+            btndel.Location = New System.Drawing.Point(450, 30 * xuHao)
             AddHandler btndel.Click, New System.EventHandler(AddressOf JXDel_click)
 
             Panel1.Controls.Add(txt1)
@@ -189,11 +189,11 @@ Partial Public Class Form2
     End Sub
 
     Private Sub JX10_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim STR12() As Object
-        STR12 = Split(sender.name, "_")
+        Dim words() As Object
+        words = Split(sender.name, "_")
         Dim conn As New OleDbConnection
         Dim cmd As OleDbCommand
-        Dim STR1 As String
+        Dim strSQL As String
         Dim ShXuanze As Integer
         conn.ConnectionString = DB_CnStr()
         conn.Open()
@@ -217,10 +217,10 @@ Partial Public Class Form2
         cmd = New OleDbCommand
         ' OleDb placeholders are positional. The parameters must be added in the same order as the
         ' "?" marks, and their names are ignored.
-        STR1 = "update jiangxiang set [q10]=? where [q0]=?"
-        cmd = New OleDbCommand(STR1, conn)
+        strSQL = "update jiangxiang set [q10]=? where [q0]=?"
+        cmd = New OleDbCommand(strSQL, conn)
         cmd.Parameters.AddWithValue("@q10", CStr(sender.text))
-        cmd.Parameters.AddWithValue("@q0", CInt(STR12(1)))
+        cmd.Parameters.AddWithValue("@q0", CInt(words(1)))
         cmd.ExecuteNonQuery()
         conn.Close()
         conn = Nothing
@@ -231,8 +231,8 @@ Partial Public Class Form2
         ' This only refreshes rows that ShowJX built. It changes values and colours and adds no
         ' controls.
         If ShowJXGLbool = False Then Exit Sub
-        Dim RS As Integer
-        Dim xeli As Integer
+        Dim zongShu As Integer
+        Dim xuHao As Integer
         Dim conn As New OleDbConnection
         Dim cmd As OleDbCommand
         Dim reader As OleDbDataReader
@@ -241,7 +241,7 @@ Partial Public Class Form2
         cmd = New OleDbCommand("select * from jiangxiang order by Q8 asc,Q0 asc", conn)
         reader = cmd.ExecuteReader
         While reader.Read = True
-            xeli += 1
+            xuHao += 1
             Panel1.Controls.Item("JX4_" & reader("Q0")).text = reader("Q4").ToString '概率
             Panel1.Controls.Item("JX5_" & reader("Q0")).text = reader("Q5").ToString '库存
             If T16.Text = "按概率出奖" Then
@@ -257,9 +257,9 @@ Partial Public Class Form2
                 Panel1.Controls.Item("JX5_" & reader("Q0")).BackColor = Color.PaleTurquoise
             End If
             ' With no total from ZJS, every rate shows "0%".
-            RS = ZJS()
-            If RS > 0 Then
-                Panel1.Controls.Item("JX6_" & reader("Q0")).text = Math.Round(Val(Panel1.Controls.Item("JX4_" & reader("Q0")).Text) / RS * 100, 2) & "%"
+            zongShu = ZJS()
+            If zongShu > 0 Then
+                Panel1.Controls.Item("JX6_" & reader("Q0")).text = Math.Round(Val(Panel1.Controls.Item("JX4_" & reader("Q0")).Text) / zongShu * 100, 2) & "%"
             Else
                 Panel1.Controls.Item("JX6_" & reader("Q0")).text = "0%"
             End If
@@ -309,18 +309,18 @@ Partial Public Class Form2
             Dim bmpp As New Bitmap(bmp)
             bmp.Dispose()
             sender.BackgroundImage = bmpp
-            Dim STR12() As Object
-            STR12 = Split(sender.name, "_")
+            Dim words() As Object
+            words = Split(sender.name, "_")
             Dim cmd As OleDbCommand
-            Dim STR1 As String
+            Dim strSQL As String
             conn.ConnectionString = DB_CnStr()
             conn.Open()
 
             cmd = New OleDbCommand
-            STR1 = "update jiangxiang set [q11]=? where [q0]=?"
-            cmd = New OleDbCommand(STR1, conn)
+            strSQL = "update jiangxiang set [q11]=? where [q0]=?"
+            cmd = New OleDbCommand(strSQL, conn)
             cmd.Parameters.AddWithValue("@q11", LPMC)
-            cmd.Parameters.AddWithValue("@q0", CInt(STR12(1)))
+            cmd.Parameters.AddWithValue("@q0", CInt(words(1)))
             cmd.ExecuteNonQuery()
             conn.Close()
             conn = Nothing

@@ -114,7 +114,7 @@ Partial Public Class Form2
     Private Sub JX1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Prize controls are named "<kind>_<id>"; the part after the underscore is the q0 key
         ' of the jiangxiang row.
-        Dim JX1S() = Split(sender.name, "_")
+        Dim words() = Split(sender.name, "_")
         Dim OleCn As New System.Data.OleDb.OleDbConnection
         OleCn.ConnectionString = DB_CnStr()
         OleCn.Open()
@@ -122,7 +122,7 @@ Partial Public Class Form2
 
 
         ' Saves the prize name on every text change, not only when focus leaves.
-        YSCm = New System.Data.OleDb.OleDbCommand("update jiangxiang set [q1]=? where [q0]=" & JX1S(1) & "", OleCn)
+        YSCm = New System.Data.OleDb.OleDbCommand("update jiangxiang set [q1]=? where [q0]=" & words(1) & "", OleCn)
         YSCm.Parameters.AddWithValue("@q1", If(CStr(sender.text), ""))
         YSCm.ExecuteNonQuery()
 
@@ -204,29 +204,29 @@ Partial Public Class Form2
         ' JX2Str holds the text from when focus arrived, so an unchanged value writes nothing
         ' and the panel is not rebuilt.
         If JX2Str <> sender.text Then
-            Dim JX1S() = Split(sender.name, "_")
+            Dim words() = Split(sender.name, "_")
             Dim OleCn As New System.Data.OleDb.OleDbConnection
             OleCn.ConnectionString = DB_CnStr()
             OleCn.Open()
             Dim YSCm As New System.Data.OleDb.OleDbCommand
-            Dim JX7 As Integer
+            Dim shuZhi As Integer
             ' Empty, non-numeric or negative input is stored as 1; zero is kept.
             If IsDBNull(sender.text) Then
-                JX7 = 1
+                shuZhi = 1
                 sender.text = 1
             ElseIf IsNumeric(sender.text) = False OrElse Math.Abs(CDbl(sender.text)) >= Integer.MaxValue Then
-                JX7 = 1
+                shuZhi = 1
                 sender.text = 1
             ElseIf sender.text < 0 Then
-                JX7 = 1
+                shuZhi = 1
                 sender.text = 1
             Else
-                JX7 = sender.text
+                shuZhi = sender.text
             End If
 
 
             ' q8 is written as a quoted text value.
-            YSCm = New System.Data.OleDb.OleDbCommand("update jiangxiang set [q8]='" & JX7 & "' where [q0]=" & JX1S(1) & "", OleCn)
+            YSCm = New System.Data.OleDb.OleDbCommand("update jiangxiang set [q8]='" & shuZhi & "' where [q0]=" & words(1) & "", OleCn)
             YSCm.ExecuteNonQuery()
 
 
@@ -244,7 +244,7 @@ Partial Public Class Form2
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.Filter = "Wav　文件(*.wav)|*.wav"
         OpenFileDialog1.ShowDialog()
-        Dim JX1S() = Split(sender.name, "_")
+        Dim words() = Split(sender.name, "_")
         Dim OleCn As New System.Data.OleDb.OleDbConnection
         OleCn.ConnectionString = DB_CnStr()
         OleCn.Open()
@@ -257,7 +257,7 @@ Partial Public Class Form2
         End If
         If PathStr <> "" Then
             Dim YSCm As New System.Data.OleDb.OleDbCommand
-            YSCm = New System.Data.OleDb.OleDbCommand("update jiangxiang set [q3]=? where [q0]=" & JX1S(1) & "", OleCn)
+            YSCm = New System.Data.OleDb.OleDbCommand("update jiangxiang set [q3]=? where [q0]=" & words(1) & "", OleCn)
             YSCm.Parameters.AddWithValue("@q3", PathStr)
             YSCm.ExecuteNonQuery()
             ' Plays the chosen sound once it has been saved.
@@ -272,28 +272,28 @@ Partial Public Class Form2
     Private Sub JX4_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If isFirstPostBack = False Then Exit Sub
 
-        Dim JX1S() = Split(sender.name, "_")
+        Dim words() = Split(sender.name, "_")
         Dim OleCn As New System.Data.OleDb.OleDbConnection
         OleCn.ConnectionString = DB_CnStr()
         OleCn.Open()
         Dim YSCm As New System.Data.OleDb.OleDbCommand
-        Dim JX7 As Integer
+        Dim shuZhi As Integer
         ' Empty, non-numeric or negative counts become 0. Decimals are rounded to Integer, and
         ' the box is rewritten to the rounded value, e.g. "2.6" becomes "3".
         If IsDBNull(sender.text) Then
-            JX7 = 0
+            shuZhi = 0
             sender.text = 0
         ElseIf IsNumeric(sender.text) = False OrElse Math.Abs(CDbl(sender.text)) >= Integer.MaxValue Then
-            JX7 = 0
+            shuZhi = 0
             sender.text = 0
         ElseIf sender.text < 0 Then
-            JX7 = 0
+            shuZhi = 0
             sender.text = 0
         Else
-            JX7 = sender.text
+            shuZhi = sender.text
             sender.text = CInt(sender.text)
         End If
-        YSCm = New System.Data.OleDb.OleDbCommand("update jiangxiang set [q4]=" & JX7 & " where [q0]=" & JX1S(1) & "", OleCn)
+        YSCm = New System.Data.OleDb.OleDbCommand("update jiangxiang set [q4]=" & shuZhi & " where [q0]=" & words(1) & "", OleCn)
 
         YSCm.ExecuteNonQuery()
 
@@ -308,35 +308,35 @@ Partial Public Class Form2
     End Sub
     Private Sub JX5_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If isFirstPostBack = False Then Exit Sub
-        Dim JX1S() = Split(sender.name, "_")
+        Dim words() = Split(sender.name, "_")
         Dim OleCn As New System.Data.OleDb.OleDbConnection
         OleCn.ConnectionString = DB_CnStr()
         OleCn.Open()
         Dim YSCm As New System.Data.OleDb.OleDbCommand
-        Dim JX7 As Integer
+        Dim shuZhi As Integer
         ' Unlike q4, a negative value is saved in q5 as it is; only empty or non-numeric input
         ' becomes 0.
         If IsDBNull(sender.text) Then
-            JX7 = 0
+            shuZhi = 0
             sender.text = 0
         ElseIf IsNumeric(sender.text) = False OrElse Math.Abs(CDbl(sender.text)) >= Integer.MaxValue Then
-            JX7 = 0
+            shuZhi = 0
             sender.text = 0
         Else
-            JX7 = sender.text
+            shuZhi = sender.text
             sender.text = CInt(sender.text)
         End If
-        YSCm = New System.Data.OleDb.OleDbCommand("update jiangxiang set [q5]=" & JX7 & " where [q0]=" & JX1S(1) & "", OleCn)
+        YSCm = New System.Data.OleDb.OleDbCommand("update jiangxiang set [q5]=" & shuZhi & " where [q0]=" & words(1) & "", OleCn)
         YSCm.ExecuteNonQuery()
         OleCn.Close()
         OleCn = Nothing
         ' In "按概率出奖" mode the count box is left alone. Otherwise the count mirrors this value,
         ' with a negative value shown as 0.
         If T16.Text = "按概率出奖" Then Exit Sub
-        If JX7 < 0 Then
-            Panel1.Controls.Item("JX4_" & JX1S(1)).text = "0"
+        If shuZhi < 0 Then
+            Panel1.Controls.Item("JX4_" & words(1)).text = "0"
         Else
-            Panel1.Controls.Item("JX4_" & JX1S(1)).text = JX7
+            Panel1.Controls.Item("JX4_" & words(1)).text = shuZhi
         End If
     End Sub
 End Class

@@ -139,49 +139,49 @@ Partial Public Class Forma2
     Public Sub ShowJX()
         isFirstPostBack = False
         ShowJXGLbool = False
-        Dim RS, xeli As Integer
-        RS = ZJS()
+        Dim zongShu, xuHao As Integer
+        zongShu = ZJS()
         Dim conn As New OleDb.OleDbConnection
         conn.ConnectionString = DB_CnStr()
         conn.Open()
         Dim reader As OleDb.OleDbDataReader = New OleDb.OleDbCommand("select * from jiangxiang order by Q8 asc,Q0 asc", conn).ExecuteReader
         While reader.Read = True
-            xeli += 1
+            xuHao += 1
             Dim id As String = reader("Q0")
 
             Dim txt1 As New TextBox
             txt1.Name = "JX1_" & id
             txt1.Text = reader("Q1").ToString
-            txt1.SetBounds(15, 30 * xeli, 120, 20)
+            txt1.SetBounds(15, 30 * xuHao, 120, 20)
             AddHandler txt1.TextChanged, AddressOf JX1_TextChanged
             AddHandler txt1.KeyUp, AddressOf JX1_KeyUp
 
             ' The place is renumbered 1..n in the Q8, Q0 order and saved back.
             Dim txt2 As New TextBox
             txt2.Name = "JX2_" & id
-            txt2.Text = xeli
-            txt2.SetBounds(150, 30 * xeli, 40, 20)
-            JiangXiangSX(id, xeli)
+            txt2.Text = xuHao
+            txt2.SetBounds(150, 30 * xuHao, 40, 20)
+            JiangXiangSX(id, xuHao)
             AddHandler txt2.LostFocus, AddressOf JX2_LostFocus
             AddHandler txt2.GotFocus, AddressOf JX2_GotFocus
 
             Dim btn1 As New Button
             btn1.Name = "JX3_" & id
             btn1.Text = "声"
-            btn1.SetBounds(205, 30 * xeli, 25, 25)
+            btn1.SetBounds(205, 30 * xuHao, 25, 25)
             ToolTip1.SetToolTip(btn1, reader("Q3").ToString)
             AddHandler btn1.Click, AddressOf JX3_click
 
             Dim txt4 As New TextBox
             txt4.Name = "JX4_" & id
             txt4.Text = If(IsDBNull(reader("Q4")), 0, reader("Q4"))
-            txt4.SetBounds(245, 30 * xeli, 40, 20)
+            txt4.SetBounds(245, 30 * xuHao, 40, 20)
             AddHandler txt4.TextChanged, AddressOf JX4_TextChanged
 
             Dim txt5 As New TextBox
             txt5.Name = "JX5_" & id
             txt5.Text = If(IsDBNull(reader("Q5")), 0, reader("Q5"))
-            txt5.SetBounds(355, 30 * xeli, 40, 20)
+            txt5.SetBounds(355, 30 * xuHao, 40, 20)
             ' By probability the count is edited; otherwise the stock is, and the count follows it.
             If T16.Text = "按概率出奖" Then
                 txt4.BackColor = Color.PaleTurquoise
@@ -195,8 +195,8 @@ Partial Public Class Forma2
             Dim txt6 As New TextBox
             txt6.Name = "JX6_" & id
             txt6.Enabled = False
-            txt6.SetBounds(298, 30 * xeli, 42, 20)
-            txt6.Text = If(RS > 0, Math.Round(Val(txt4.Text) / RS * 100, 2) & "%", "0%")
+            txt6.SetBounds(298, 30 * xuHao, 42, 20)
+            txt6.Text = If(zongShu > 0, Math.Round(Val(txt4.Text) / zongShu * 100, 2) & "%", "0%")
             AddHandler txt6.TextChanged, AddressOf JX6_TextChanged
 
             Dim pic As New Panel
@@ -204,7 +204,7 @@ Partial Public Class Forma2
             pic.BackColor = Color.Transparent
             pic.BackgroundImageLayout = ImageLayout.Stretch
             pic.BorderStyle = BorderStyle.Fixed3D
-            pic.SetBounds(455, 30 * xeli, 25, 25)
+            pic.SetBounds(455, 30 * xuHao, 25, 25)
             ' A copy, so the file is not held open; no picture or a missing file leaves it blank.
             Try
                 Dim bmpj As Image = Image.FromFile(Application.StartupPath & "/" & reader("Q11"))
@@ -217,13 +217,13 @@ Partial Public Class Forma2
             Dim txt10 As New TextBox
             txt10.Name = "JX10_" & id
             txt10.Text = If(IsDBNull(reader("Q10")), "0", reader("Q10"))
-            txt10.SetBounds(505, 30 * xeli, 40, 20)
+            txt10.SetBounds(505, 30 * xuHao, 40, 20)
             AddHandler txt10.TextChanged, AddressOf JX10_TextChanged
 
             Dim btndel As New Button
             btndel.Name = "JXDel_" & id
             btndel.Text = "删"
-            btndel.SetBounds(560, 30 * xeli, 25, 25)
+            btndel.SetBounds(560, 30 * xuHao, 25, 25)
             AddHandler btndel.Click, AddressOf JXDel_click
 
             Panel1.Controls.AddRange(New Control() {txt1, txt2, btn1, txt4, txt5, txt6, txt10, pic, btndel})
@@ -239,7 +239,7 @@ Partial Public Class Forma2
     ' Refreshes the counts, stocks, colours and rates of the rows ShowJX built.
     Public Sub ShowJXGL()
         If ShowJXGLbool = False Then Exit Sub
-        Dim RS As Integer = ZJS()
+        Dim zongShu As Integer = ZJS()
         Dim conn As New OleDb.OleDbConnection
         conn.ConnectionString = DB_CnStr()
         conn.Open()
@@ -259,7 +259,7 @@ Partial Public Class Forma2
                 If Val(reader("Q5").ToString) > 0 Then JX4.Text = JX5.Text
                 JX5.BackColor = Color.PaleTurquoise
             End If
-            Panel1.Controls.Item("JX6_" & reader("Q0")).Text = If(RS > 0, Math.Round(Val(JX4.Text) / RS * 100, 2) & "%", "0%")
+            Panel1.Controls.Item("JX6_" & reader("Q0")).Text = If(zongShu > 0, Math.Round(Val(JX4.Text) / zongShu * 100, 2) & "%", "0%")
         End While
         reader.Close()
         conn.Close()
@@ -328,10 +328,10 @@ Partial Public Class Forma2
     Private Sub JX5_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If isFirstPostBack = False Then Exit Sub
         If Not IsNumeric(sender.text) OrElse Math.Abs(CDbl(sender.text)) >= Integer.MaxValue Then sender.text = 0 Else sender.text = CInt(sender.text)
-        Dim JX7 As Integer = sender.text
-        JXSave(sender, "q5", JX7)
+        Dim shuZhi As Integer = sender.text
+        JXSave(sender, "q5", shuZhi)
         If T16.Text = "按概率出奖" Then Exit Sub
-        Panel1.Controls.Item("JX4_" & Split(sender.name, "_")(1)).Text = If(JX7 < 0, 0, JX7)
+        Panel1.Controls.Item("JX4_" & Split(sender.name, "_")(1)).Text = If(shuZhi < 0, 0, shuZhi)
     End Sub
 
     Private Sub JX6_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
