@@ -337,21 +337,21 @@ Partial Public Class Form2
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "Wav　文件(*.wav)|*.wav"
             OpenFileDialog1.ShowDialog()
-            Dim TmpDir As String = Application.StartupPath
-            Dim TmpPath As String = OpenFileDialog1.FileName
-            If TmpPath <> "" Then
+            Dim StartPath As String = Application.StartupPath
+            Dim PathStr As String = OpenFileDialog1.FileName
+            If PathStr <> "" Then
                 ' A file already under the program folder is stored relative to it. After the
                 ' prefix and its separator are cut, "C:\App\sound\a.wav" becomes "sound\a.wav".
-                If Strings.Left(TmpPath, Len(TmpDir) + 1) = TmpDir & IO.Path.DirectorySeparatorChar Then
-                    TmpPath = Strings.Right(Replace(TmpPath, TmpDir, ""), Len(Replace(TmpPath, TmpDir, "")) - 1)
+                If Strings.Left(PathStr, Len(StartPath) + 1) = StartPath & IO.Path.DirectorySeparatorChar Then
+                    PathStr = Strings.Right(Replace(PathStr, StartPath, ""), Len(Replace(PathStr, StartPath, "")) - 1)
                 Else
                     ' Any other file is copied into the sound folder, replacing a file of the same
                     ' name there, and stored as "sound/<name>".
-                    File.Copy(TmpPath, Application.StartupPath & "/sound/" & Path.GetFileName(OpenFileDialog1.FileName), True)
-                    TmpPath = "sound/" & Path.GetFileName(OpenFileDialog1.FileName)
+                    File.Copy(PathStr, Application.StartupPath & "/sound/" & Path.GetFileName(OpenFileDialog1.FileName), True)
+                    PathStr = "sound/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If
-                Call EditTextSub(TmpPath, "q17", 1)
-                Call PlayFile(TmpPath)
+                Call EditTextSub(PathStr, "q17", 1)
+                Call PlayFile(PathStr)
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)

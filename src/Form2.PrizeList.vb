@@ -273,39 +273,39 @@ Partial Public Class Form2
     Private Sub JX11_click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim conn As New OleDbConnection
         Try
-            Dim lpath As String
-            Dim LPMC As String
+            Dim StartPath As String
+            Dim PathStr As String
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
             OpenFileDialog1.ShowDialog()
-            lpath = Application.StartupPath
-            LPMC = OpenFileDialog1.FileName
+            StartPath = Application.StartupPath
+            PathStr = OpenFileDialog1.FileName
             ' Cancelling the dialog leaves FileName empty, and the method exits at the check
             ' below.
-            If LPMC <> "" Then
-                If Strings.Left(LPMC, Len(lpath) + 1) = lpath & IO.Path.DirectorySeparatorChar Then
+            If PathStr <> "" Then
+                If Strings.Left(PathStr, Len(StartPath) + 1) = StartPath & IO.Path.DirectorySeparatorChar Then
                     ' A file under StartupPath is stored relative to it, with the leading
                     ' separator removed. C:\App\images\a.png becomes "images\a.png".
-                    LPMC = Strings.Right(Replace(LPMC, lpath, ""), Len(Replace(LPMC, lpath, "")) - 1)
+                    PathStr = Strings.Right(Replace(PathStr, StartPath, ""), Len(Replace(PathStr, StartPath, "")) - 1)
                 Else
                     ' A file outside StartupPath is shrunk with GetMinPic and saved into the
                     ' images folder under its own name. Only that relative path is stored.
-                    LPMC = Application.StartupPath & "/images/"
+                    PathStr = Application.StartupPath & "/images/"
                     Dim yuanTu As Image = Image.FromFile(OpenFileDialog1.FileName)
                     Pzz = GetMinPic(yuanTu)
-                    Pzz.Save(LPMC & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    Pzz.Save(PathStr & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                     yuanTu.Dispose()
                     Pzz.Dispose()
                     Pzz = Nothing
-                    LPMC = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
+                    PathStr = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
             End If
 
 
-            If IsDBNull(LPMC) Then Exit Sub
-            If LPMC = "" Then Exit Sub
+            If IsDBNull(PathStr) Then Exit Sub
+            If PathStr = "" Then Exit Sub
             ' Q11 always holds a path relative to StartupPath, the same form ShowJX loads.
-            Dim bmp As Image = Image.FromFile(Application.StartupPath & "/" & LPMC)
+            Dim bmp As Image = Image.FromFile(Application.StartupPath & "/" & PathStr)
             Dim bmpp As New Bitmap(bmp)
             bmp.Dispose()
             sender.BackgroundImage = bmpp
@@ -319,7 +319,7 @@ Partial Public Class Form2
             cmd = New OleDbCommand
             strSQL = "update jiangxiang set [q11]=? where [q0]=?"
             cmd = New OleDbCommand(strSQL, conn)
-            cmd.Parameters.AddWithValue("@q11", LPMC)
+            cmd.Parameters.AddWithValue("@q11", PathStr)
             cmd.Parameters.AddWithValue("@q0", CInt(words(1)))
             cmd.ExecuteNonQuery()
             conn.Close()

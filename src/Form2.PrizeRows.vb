@@ -78,11 +78,11 @@ Partial Public Class Form2
             Try
                 ' The picture is copied and the loaded image disposed so the file is not kept
                 ' open; the copy is 2 pixels smaller than the button on each axis.
-                Dim PZ As Image = Image.FromFile(Application.StartupPath & "/" & PathStr)
-                Dim PZ2 As Image = New Bitmap(PZ, Button1.Width - 2, Button1.Height - 2)
-                PZ.Dispose()
+                Dim img As Image = Image.FromFile(Application.StartupPath & "/" & PathStr)
+                Dim copyimage As Image = New Bitmap(img, Button1.Width - 2, Button1.Height - 2)
+                img.Dispose()
 
-                Button1.Image = PZ2
+                Button1.Image = copyimage
             Catch ex As Exception
 
             End Try
@@ -248,12 +248,12 @@ Partial Public Class Form2
         Dim OleCn As New System.Data.OleDb.OleDbConnection
         OleCn.ConnectionString = DB_CnStr()
         OleCn.Open()
-        Dim path = Application.StartupPath
+        Dim StartPath = Application.StartupPath
         Dim PathStr As String = OpenFileDialog1.FileName
         ' A sound under the startup folder is stored as a relative path; a cancelled dialog
         ' gives an empty path and nothing is saved.
-        If Strings.Left(PathStr, Len(path) + 1) = path & IO.Path.DirectorySeparatorChar Then
-            PathStr = Strings.Right(Replace(PathStr, path, ""), Len(Replace(PathStr, path, "")) - 1)
+        If Strings.Left(PathStr, Len(StartPath) + 1) = StartPath & IO.Path.DirectorySeparatorChar Then
+            PathStr = Strings.Right(Replace(PathStr, StartPath, ""), Len(Replace(PathStr, StartPath, "")) - 1)
         End If
         If PathStr <> "" Then
             Dim YSCm As New System.Data.OleDb.OleDbCommand

@@ -307,9 +307,9 @@ Partial Public Class Forma2
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.Filter = "Wav　文件(*.wav)|*.wav"
         OpenFileDialog1.ShowDialog()
-        Dim path = Application.StartupPath
+        Dim StartPath = Application.StartupPath
         Dim PathStr As String = OpenFileDialog1.FileName
-        If Strings.Left(PathStr, Len(path) + 1) = path & IO.Path.DirectorySeparatorChar Then PathStr = Mid(PathStr, Len(path) + 2)
+        If Strings.Left(PathStr, Len(StartPath) + 1) = StartPath & IO.Path.DirectorySeparatorChar Then PathStr = Mid(PathStr, Len(StartPath) + 2)
         If PathStr <> "" Then
             JXSave(sender, "q3", PathStr)
             PlayFile(PathStr)
@@ -348,12 +348,12 @@ Partial Public Class Forma2
     ' shrunk into images/.
     Private Sub JX11_click(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            Dim LPMC As String = XuanTu()
-            If LPMC = "" Then Exit Sub
-            Dim bmp As Image = Image.FromFile(Application.StartupPath & "/" & LPMC)
+            Dim PathStr As String = XuanTu()
+            If PathStr = "" Then Exit Sub
+            Dim bmp As Image = Image.FromFile(Application.StartupPath & "/" & PathStr)
             sender.BackgroundImage = New Bitmap(bmp)
             bmp.Dispose()
-            JXSave(sender, "q11", LPMC)
+            JXSave(sender, "q11", PathStr)
         Catch ex As Exception
             MsgBox(ex.Message + vbNewLine + "请关闭抽奖界面后重试。" + vbNewLine + vbNewLine + LianXi)
         End Try
