@@ -301,17 +301,17 @@ Partial Public Class Form2
                         ' A comma always splits fields, so no field, family name included, can
                         ' contain one. Fewer than ten fields throws IndexOutOfRangeException on
                         ' the reads below, and fields beyond the tenth are ignored.
-                        Dim a() As Object = Split(qnbase("Q21"), ",")
-                        Dim Q21_1 As String = a(0)
-                        Dim Q21_2 As String = a(1)
-                        Dim Q21_3 As String = a(2)
-                        Dim Q21_4 As String = a(3)
-                        Dim Q21_5 As String = a(4)
-                        Dim Q21_6 As String = a(5)
-                        Dim Q21_7 As String = a(6)
-                        Dim Q21_8 As String = a(7)
-                        Dim Q21_9 As String = a(8)
-                        Dim Q21_10 As String = a(9)
+                        Dim ziDuan() As Object = Split(qnbase("Q21"), ",")
+                        Dim Q21_1 As String = ziDuan(0)
+                        Dim Q21_2 As String = ziDuan(1)
+                        Dim Q21_3 As String = ziDuan(2)
+                        Dim Q21_4 As String = ziDuan(3)
+                        Dim Q21_5 As String = ziDuan(4)
+                        Dim Q21_6 As String = ziDuan(5)
+                        Dim Q21_7 As String = ziDuan(6)
+                        Dim Q21_8 As String = ziDuan(7)
+                        Dim Q21_9 As String = ziDuan(8)
+                        Dim Q21_10 As String = ziDuan(9)
 
                         ' ColorTranslator.FromHtml accepts "#RRGGBB" and named colours. The colour
                         ' is applied before the font is built, so if a later field fails, the
@@ -391,29 +391,29 @@ Partial Public Class Form2
                     Else
 
 
-                        ' The Q21_ locals here hold the fields of Q26.
-                        Dim a() As Object = Split(qnbase("Q26"), ",")
-                        Dim Q21_1 As String = a(0)
-                        Dim Q21_2 As String = a(1)
-                        Dim Q21_3 As String = a(2)
-                        Dim Q21_4 As String = a(3)
-                        Dim Q21_5 As String = a(4)
-                        Dim Q21_6 As String = a(5)
-                        Dim Q21_7 As String = a(6)
-                        Dim Q21_8 As String = a(7)
-                        Dim Q21_9 As String = a(8)
-                        Dim Q21_10 As String = a(9)
+                        ' Q26_1 to Q26_10 hold the ten fields of Q26, in the order given for Q21.
+                        Dim ziDuan() As Object = Split(qnbase("Q26"), ",")
+                        Dim Q26_1 As String = ziDuan(0)
+                        Dim Q26_2 As String = ziDuan(1)
+                        Dim Q26_3 As String = ziDuan(2)
+                        Dim Q26_4 As String = ziDuan(3)
+                        Dim Q26_5 As String = ziDuan(4)
+                        Dim Q26_6 As String = ziDuan(5)
+                        Dim Q26_7 As String = ziDuan(6)
+                        Dim Q26_8 As String = ziDuan(7)
+                        Dim Q26_9 As String = ziDuan(8)
+                        Dim Q26_10 As String = ziDuan(9)
 
-                        Dim myColor As Color = ColorTranslator.FromHtml(Q21_1)
+                        Dim myColor As Color = ColorTranslator.FromHtml(Q26_1)
                         B26.ForeColor = myColor
-                        Dim fml As New FontFamily(Q21_2)
+                        Dim fml As New FontFamily(Q26_2)
                         Dim fs As FontStyle = FontStyle.Regular
-                        If Q21_7 = 1 Then fs = fs Or FontStyle.Bold
-                        If Q21_8 = 1 Then fs = fs Or FontStyle.Italic
-                        If Q21_9 = 1 Then fs = fs Or FontStyle.Underline
-                        If Q21_10 = 1 Then fs = fs Or FontStyle.Strikeout
-                        Dim gu As GraphicsUnit = CInt(Q21_4)
-                        B26.Font = New Font(fml, CSng(Q21_3), fs, gu, CByte(Q21_5), CBool(Q21_6))
+                        If Q26_7 = 1 Then fs = fs Or FontStyle.Bold
+                        If Q26_8 = 1 Then fs = fs Or FontStyle.Italic
+                        If Q26_9 = 1 Then fs = fs Or FontStyle.Underline
+                        If Q26_10 = 1 Then fs = fs Or FontStyle.Strikeout
+                        Dim gu As GraphicsUnit = CInt(Q26_4)
+                        B26.Font = New Font(fml, CSng(Q26_3), fs, gu, CByte(Q26_5), CBool(Q26_6))
                     End If
                 End If
             Catch ex As Exception
@@ -820,29 +820,29 @@ Partial Public Class Form2
                     Else
 
 
-                        ' The Q21_ locals here hold the fields of Q64.
-                        Dim a() As Object = Split(qnbase("Q64"), ",")
-                        Dim Q21_1 As String = a(0)
-                        Dim Q21_2 As String = a(1)
-                        Dim Q21_3 As String = a(2)
-                        Dim Q21_4 As String = a(3)
-                        Dim Q21_5 As String = a(4)
-                        Dim Q21_6 As String = a(5)
-                        Dim Q21_7 As String = a(6)
-                        Dim Q21_8 As String = a(7)
-                        Dim Q21_9 As String = a(8)
-                        Dim Q21_10 As String = a(9)
+                        ' Q64_1 to Q64_10 hold the ten fields of Q64, in the order given for Q21.
+                        Dim ziDuan() As Object = Split(qnbase("Q64"), ",")
+                        Dim Q64_1 As String = ziDuan(0)
+                        Dim Q64_2 As String = ziDuan(1)
+                        Dim Q64_3 As String = ziDuan(2)
+                        Dim Q64_4 As String = ziDuan(3)
+                        Dim Q64_5 As String = ziDuan(4)
+                        Dim Q64_6 As String = ziDuan(5)
+                        Dim Q64_7 As String = ziDuan(6)
+                        Dim Q64_8 As String = ziDuan(7)
+                        Dim Q64_9 As String = ziDuan(8)
+                        Dim Q64_10 As String = ziDuan(9)
 
-                        Dim myColor As Color = ColorTranslator.FromHtml(Q21_1)
+                        Dim myColor As Color = ColorTranslator.FromHtml(Q64_1)
                         T64.ForeColor = myColor
-                        Dim fml As New FontFamily(Q21_2)
+                        Dim fml As New FontFamily(Q64_2)
                         Dim fs As FontStyle = FontStyle.Regular
-                        If Q21_7 = 1 Then fs = fs Or FontStyle.Bold
-                        If Q21_8 = 1 Then fs = fs Or FontStyle.Italic
-                        If Q21_9 = 1 Then fs = fs Or FontStyle.Underline
-                        If Q21_10 = 1 Then fs = fs Or FontStyle.Strikeout
-                        Dim gu As GraphicsUnit = CInt(Q21_4)
-                        T64.Font = New Font(fml, CSng(Q21_3), fs, gu, CByte(Q21_5), CBool(Q21_6))
+                        If Q64_7 = 1 Then fs = fs Or FontStyle.Bold
+                        If Q64_8 = 1 Then fs = fs Or FontStyle.Italic
+                        If Q64_9 = 1 Then fs = fs Or FontStyle.Underline
+                        If Q64_10 = 1 Then fs = fs Or FontStyle.Strikeout
+                        Dim gu As GraphicsUnit = CInt(Q64_4)
+                        T64.Font = New Font(fml, CSng(Q64_3), fs, gu, CByte(Q64_5), CBool(Q64_6))
                     End If
                 End If
             Catch ex As Exception
@@ -1079,29 +1079,29 @@ Partial Public Class Form2
                     Else
 
 
-                        ' The Q21_ locals here hold the fields of Q90.
-                        Dim a() As Object = Split(qnbase("Q90"), ",")
-                        Dim Q21_1 As String = a(0)
-                        Dim Q21_2 As String = a(1)
-                        Dim Q21_3 As String = a(2)
-                        Dim Q21_4 As String = a(3)
-                        Dim Q21_5 As String = a(4)
-                        Dim Q21_6 As String = a(5)
-                        Dim Q21_7 As String = a(6)
-                        Dim Q21_8 As String = a(7)
-                        Dim Q21_9 As String = a(8)
-                        Dim Q21_10 As String = a(9)
+                        ' Q90_1 to Q90_10 hold the ten fields of Q90, in the order given for Q21.
+                        Dim ziDuan() As Object = Split(qnbase("Q90"), ",")
+                        Dim Q90_1 As String = ziDuan(0)
+                        Dim Q90_2 As String = ziDuan(1)
+                        Dim Q90_3 As String = ziDuan(2)
+                        Dim Q90_4 As String = ziDuan(3)
+                        Dim Q90_5 As String = ziDuan(4)
+                        Dim Q90_6 As String = ziDuan(5)
+                        Dim Q90_7 As String = ziDuan(6)
+                        Dim Q90_8 As String = ziDuan(7)
+                        Dim Q90_9 As String = ziDuan(8)
+                        Dim Q90_10 As String = ziDuan(9)
 
-                        Dim myColor As Color = ColorTranslator.FromHtml(Q21_1)
+                        Dim myColor As Color = ColorTranslator.FromHtml(Q90_1)
                         T90.ForeColor = myColor
-                        Dim fml As New FontFamily(Q21_2)
+                        Dim fml As New FontFamily(Q90_2)
                         Dim fs As FontStyle = FontStyle.Regular
-                        If Q21_7 = 1 Then fs = fs Or FontStyle.Bold
-                        If Q21_8 = 1 Then fs = fs Or FontStyle.Italic
-                        If Q21_9 = 1 Then fs = fs Or FontStyle.Underline
-                        If Q21_10 = 1 Then fs = fs Or FontStyle.Strikeout
-                        Dim gu As GraphicsUnit = CInt(Q21_4)
-                        T90.Font = New Font(fml, CSng(Q21_3), fs, gu, CByte(Q21_5), CBool(Q21_6))
+                        If Q90_7 = 1 Then fs = fs Or FontStyle.Bold
+                        If Q90_8 = 1 Then fs = fs Or FontStyle.Italic
+                        If Q90_9 = 1 Then fs = fs Or FontStyle.Underline
+                        If Q90_10 = 1 Then fs = fs Or FontStyle.Strikeout
+                        Dim gu As GraphicsUnit = CInt(Q90_4)
+                        T90.Font = New Font(fml, CSng(Q90_3), fs, gu, CByte(Q90_5), CBool(Q90_6))
                     End If
                 End If
             Catch ex As Exception
@@ -1143,29 +1143,29 @@ Partial Public Class Form2
                     Else
 
 
-                        ' The Q21_ locals here hold the fields of Q94.
-                        Dim a() As Object = Split(qnbase("Q94"), ",")
-                        Dim Q21_1 As String = a(0)
-                        Dim Q21_2 As String = a(1)
-                        Dim Q21_3 As String = a(2)
-                        Dim Q21_4 As String = a(3)
-                        Dim Q21_5 As String = a(4)
-                        Dim Q21_6 As String = a(5)
-                        Dim Q21_7 As String = a(6)
-                        Dim Q21_8 As String = a(7)
-                        Dim Q21_9 As String = a(8)
-                        Dim Q21_10 As String = a(9)
+                        ' Q94_1 to Q94_10 hold the ten fields of Q94, in the order given for Q21.
+                        Dim ziDuan() As Object = Split(qnbase("Q94"), ",")
+                        Dim Q94_1 As String = ziDuan(0)
+                        Dim Q94_2 As String = ziDuan(1)
+                        Dim Q94_3 As String = ziDuan(2)
+                        Dim Q94_4 As String = ziDuan(3)
+                        Dim Q94_5 As String = ziDuan(4)
+                        Dim Q94_6 As String = ziDuan(5)
+                        Dim Q94_7 As String = ziDuan(6)
+                        Dim Q94_8 As String = ziDuan(7)
+                        Dim Q94_9 As String = ziDuan(8)
+                        Dim Q94_10 As String = ziDuan(9)
 
-                        Dim myColor As Color = ColorTranslator.FromHtml(Q21_1)
+                        Dim myColor As Color = ColorTranslator.FromHtml(Q94_1)
                         T94.ForeColor = myColor
-                        Dim fml As New FontFamily(Q21_2)
+                        Dim fml As New FontFamily(Q94_2)
                         Dim fs As FontStyle = FontStyle.Regular
-                        If Q21_7 = 1 Then fs = fs Or FontStyle.Bold
-                        If Q21_8 = 1 Then fs = fs Or FontStyle.Italic
-                        If Q21_9 = 1 Then fs = fs Or FontStyle.Underline
-                        If Q21_10 = 1 Then fs = fs Or FontStyle.Strikeout
-                        Dim gu As GraphicsUnit = CInt(Q21_4)
-                        T94.Font = New Font(fml, CSng(Q21_3), fs, gu, CByte(Q21_5), CBool(Q21_6))
+                        If Q94_7 = 1 Then fs = fs Or FontStyle.Bold
+                        If Q94_8 = 1 Then fs = fs Or FontStyle.Italic
+                        If Q94_9 = 1 Then fs = fs Or FontStyle.Underline
+                        If Q94_10 = 1 Then fs = fs Or FontStyle.Strikeout
+                        Dim gu As GraphicsUnit = CInt(Q94_4)
+                        T94.Font = New Font(fml, CSng(Q94_3), fs, gu, CByte(Q94_5), CBool(Q94_6))
                     End If
                 End If
             Catch ex As Exception
