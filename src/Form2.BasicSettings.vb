@@ -240,17 +240,17 @@ Partial Public Class Form2
             Dim TmpInt As Integer
             If IsDBNull(T14.Text) Then
                 TmpInt = 4
-                T14.Text = CInt(4)
+                T14.Text = 4
             Else
                 If Not IsNumeric(T14.Text) OrElse Math.Abs(CDbl(T14.Text)) >= Integer.MaxValue Then
                     TmpInt = 4
-                    T14.Text = CInt(4)
+                    T14.Text = 4
                 Else
                     ' Negative or non-numeric text, including an emptied box, is replaced by 4.
                     ' Zero and larger values are rounded, so "7.6" becomes 8.
                     If CDbl(T14.Text) < 0.0 Then
                         TmpInt = 4
-                        T14.Text = CInt(4)
+                        T14.Text = 4
                     Else
                         TmpInt = CInt(T14.Text)
                         T14.Text = CInt(T14.Text)
@@ -275,11 +275,11 @@ Partial Public Class Form2
             Dim TmpInt As Integer
             If IsDBNull(T15.Text) Then
                 TmpInt = 70
-                T15.Text = CInt(70)
+                T15.Text = 70
             Else
                 If Not IsNumeric(T15.Text) Then
                     TmpInt = 70
-                    T15.Text = CInt(70)
+                    T15.Text = 70
                 Else
                     ' The value is clamped to 1..200, with 70 for non-numeric text. "250" becomes
                     ' 200, "0" or "-5" becomes 1, and "abc" or an emptied box becomes 70. Because
@@ -287,14 +287,14 @@ Partial Public Class Form2
                     ' at once.
                     If CDbl(T15.Text) >= 200 Then
                         TmpInt = 200
-                        T15.Text = CInt(200)
+                        T15.Text = 200
                     Else
                         If CDbl(T15.Text) <= 1 Then
                             TmpInt = 1
-                            T15.Text = CInt(1)
+                            T15.Text = 1
                         Else
                             TmpInt = CInt(T15.Text)
-                            T15.Text = CInt(CInt(T15.Text))
+                            T15.Text = CInt(T15.Text)
                         End If
                     End If
                 End If
