@@ -45,7 +45,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             ' qnbase keeps these settings in the row where q0 = 1. If that row is missing, the
             ' UPDATE changes no rows and no error is raised.
             Dim SQLStr As String = "update qnbase set [q2]=? where [q0]=1"
@@ -78,7 +78,7 @@ Partial Public Class Form2
             ' the text already normalised, so it stops after one level, but the row is written
             ' twice.
             T4.Text = TmpStr
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             ' The value goes in as a text literal. After normalising it is only an optional minus
             ' sign and digits, or empty.
             Dim SQLStr As String = "update qnbase set [q4]='" & T4.Text & "' where [q0]=1"
@@ -103,7 +103,7 @@ Partial Public Class Form2
                 If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T5.Text = TmpStr
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q5]='" & T5.Text & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -126,7 +126,7 @@ Partial Public Class Form2
                 If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T6.Text = TmpStr
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q6]='" & T6.Text & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -149,7 +149,7 @@ Partial Public Class Form2
                 If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T7.Text = TmpStr
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q7]='" & T7.Text & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -172,7 +172,7 @@ Partial Public Class Form2
                 If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T12.Text = TmpStr
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q12]='" & T12.Text & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -199,7 +199,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q13]='" & Tmp & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -214,7 +214,7 @@ Partial Public Class Form2
         '设置连接字符串
         myDBConn.ConnectionString = DB_CnStr()
         myDBConn.Open()
-        Dim MyDBCmd As New OleDbCommand
+        Dim MyDBCmd As OleDbCommand
         ' Inserts a new prize row with the default sound, Q8 set to 9999, Q9 set to the creation
         ' time as "yyyy-MM-dd HH:mm:ss", Q10 set to "0" and the default image. Q4, which ZJS sums,
         ' is not set here.
@@ -257,7 +257,7 @@ Partial Public Class Form2
                     End If
                 End If
             End If
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q14]='" & TmpInt & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -299,7 +299,7 @@ Partial Public Class Form2
                     End If
                 End If
             End If
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q15]='" & TmpInt & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -314,7 +314,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q16]=? where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             ' The combo box text, not its index, is what gets saved.
@@ -437,7 +437,7 @@ Partial Public Class Form2
             ' The saved q21 string is colour, name, size, unit, charset and vertical flag, then
             ' bold, italic, underline and strikeout as 1 or 0. For example, bold 9-point Arial in
             ' red gives "Red,Arial,9,3,1,0,1,0,0,0".
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q21]=? where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.Parameters.AddWithValue("@q21", TmpStr)
@@ -456,7 +456,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q20]=? where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             ' Free text is saved as typed, with one UPDATE per keystroke and no length or format
@@ -482,7 +482,7 @@ Partial Public Class Form2
                 If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T23.Text = TmpStr
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q23]='" & T23.Text & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -505,7 +505,7 @@ Partial Public Class Form2
                 If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T24.Text = TmpStr
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q24]='" & T24.Text & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -520,7 +520,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q25]=? where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             ' Same as T20, saving to q25.
@@ -573,7 +573,7 @@ Partial Public Class Form2
             Else
                 TmpStr = TmpStr & ",0"
             End If
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q26]=? where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.Parameters.AddWithValue("@q26", TmpStr)
@@ -600,7 +600,7 @@ Partial Public Class Form2
                 If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T28.Text = TmpStr
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q28]='" & T28.Text & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -623,7 +623,7 @@ Partial Public Class Form2
                 If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T29.Text = TmpStr
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q29]='" & T29.Text & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -645,7 +645,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q22]='" & Tmp & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -667,7 +667,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q27]='" & Tmp & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -692,7 +692,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update shuru set [q11]='" & Tmp & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -713,7 +713,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update shuru set [q11]='" & Tmp & "' where [q0]=2"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -734,7 +734,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update shuru set [q11]='" & Tmp & "' where [q0]=3"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -755,7 +755,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update shuru set [q11]='" & Tmp & "' where [q0]=4"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()

@@ -17,7 +17,6 @@ Partial Public Class Form2
             Conn.ConnectionString = DB_CnStr()
             Conn.Open()
 
-            cmd = New System.Data.OleDb.OleDbCommand
 
             Dim query As String
 
@@ -66,7 +65,6 @@ Partial Public Class Form2
                 sender.text = CInt(sender.text)
             End If
 
-            cmd = New System.Data.OleDb.OleDbCommand
 
             query = "update jiangxiang set [q8]=" & shuZhi & " where [q0]=" & words(1) & ""
             cmd = New System.Data.OleDb.OleDbCommand(query, Conn)
@@ -96,7 +94,6 @@ Partial Public Class Form2
             Conn.ConnectionString = DB_CnStr()
             Conn.Open()
 
-            cmd = New System.Data.OleDb.OleDbCommand
 
             Dim query As String
 
@@ -123,7 +120,7 @@ Partial Public Class Form2
 
         Dim Conn As OleDb.OleDbConnection
         Dim cmd As OleDb.OleDbCommand
-        Dim da As New OleDb.OleDbDataAdapter
+        Dim da As OleDb.OleDbDataAdapter
         Dim row As DataRow
         Dim ds As New DataSet
 
@@ -137,8 +134,7 @@ Partial Public Class Form2
 
         da = New OleDb.OleDbDataAdapter(cmd)
         da.Fill(ds, "shuju")
-        Dim dt As New DataTable
-        dt = ds.Tables(0)
+        Dim dt As DataTable = ds.Tables(0)
         row = dt.NewRow
         ' The list shows Q1, and SelectedValue gives Q0 in ascending Q0 order. The filled
         ' DataTable stays bound after the connection closes.

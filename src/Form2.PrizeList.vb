@@ -12,7 +12,6 @@ Partial Public Class Form2
         Dim strSQL As String
         conn.ConnectionString = DB_CnStr()
         conn.Open()
-        cmd = New OleDbCommand
         strSQL = "update jiangxiang set [q2]=" & SXid & ",[q8]=" & SXid & " where [q0]=" & id & ""
         cmd = New OleDbCommand(strSQL, conn)
         cmd.ExecuteNonQuery()
@@ -214,7 +213,6 @@ Partial Public Class Form2
             ShXuanze = sender.text
             sender.text = CInt(sender.text)
         End If
-        cmd = New OleDbCommand
         ' OleDb placeholders are positional. The parameters must be added in the same order as the
         ' "?" marks, and their names are ignored.
         strSQL = "update jiangxiang set [q10]=? where [q0]=?"
@@ -316,7 +314,6 @@ Partial Public Class Form2
             conn.ConnectionString = DB_CnStr()
             conn.Open()
 
-            cmd = New OleDbCommand
             strSQL = "update jiangxiang set [q11]=? where [q0]=?"
             cmd = New OleDbCommand(strSQL, conn)
             cmd.Parameters.AddWithValue("@q11", PathStr)

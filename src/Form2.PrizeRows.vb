@@ -100,7 +100,7 @@ Partial Public Class Form2
         OleCn.ConnectionString = DB_CnStr()
 
         OleCn.Open()
-        Dim YSCm As New System.Data.OleDb.OleDbCommand
+        Dim YSCm As System.Data.OleDb.OleDbCommand
         YSCm = New System.Data.OleDb.OleDbCommand("update qnbase set [" & IdStr & "]=? where [q0]=" & IdInt, OleCn)
         YSCm.Parameters.AddWithValue("@NameStr", If(NameStr, ""))
         Try
@@ -118,7 +118,7 @@ Partial Public Class Form2
         Dim OleCn As New System.Data.OleDb.OleDbConnection
         OleCn.ConnectionString = DB_CnStr()
         OleCn.Open()
-        Dim YSCm As New System.Data.OleDb.OleDbCommand
+        Dim YSCm As System.Data.OleDb.OleDbCommand
 
 
         ' Saves the prize name on every text change, not only when focus leaves.
@@ -165,7 +165,7 @@ Partial Public Class Form2
 
     Sub KuaiJieJian()
         Dim OleCn As New System.Data.OleDb.OleDbConnection
-        Dim OleDA As New System.Data.OleDb.OleDbDataAdapter
+        Dim OleDA As System.Data.OleDb.OleDbDataAdapter
         Dim OleDR As System.Data.DataRow
         Dim OleDS As New System.Data.DataSet
         OleCn.ConnectionString = DB_CnStr()
@@ -176,8 +176,7 @@ Partial Public Class Form2
         YSCm.CommandText = "select Q0,Q1 from jiangxiang order by Q0 asc"
         OleDA = New System.Data.OleDb.OleDbDataAdapter(YSCm)
         OleDA.Fill(OleDS, "shuju")
-        Dim OleDT As New System.Data.DataTable
-        OleDT = OleDS.Tables(0)
+        Dim OleDT As System.Data.DataTable = OleDS.Tables(0)
 
 
         ' A blank row with Q0 "0" is put at the top so the list can show no prize selected.
@@ -208,7 +207,7 @@ Partial Public Class Form2
             Dim OleCn As New System.Data.OleDb.OleDbConnection
             OleCn.ConnectionString = DB_CnStr()
             OleCn.Open()
-            Dim YSCm As New System.Data.OleDb.OleDbCommand
+            Dim YSCm As System.Data.OleDb.OleDbCommand
             Dim shuZhi As Integer
             ' Empty, non-numeric or negative input is stored as 1; zero is kept.
             If IsDBNull(sender.text) Then
@@ -256,7 +255,7 @@ Partial Public Class Form2
             PathStr = Strings.Right(Replace(PathStr, StartPath, ""), Len(Replace(PathStr, StartPath, "")) - 1)
         End If
         If PathStr <> "" Then
-            Dim YSCm As New System.Data.OleDb.OleDbCommand
+            Dim YSCm As System.Data.OleDb.OleDbCommand
             YSCm = New System.Data.OleDb.OleDbCommand("update jiangxiang set [q3]=? where [q0]=" & words(1) & "", OleCn)
             YSCm.Parameters.AddWithValue("@q3", PathStr)
             YSCm.ExecuteNonQuery()
@@ -276,7 +275,7 @@ Partial Public Class Form2
         Dim OleCn As New System.Data.OleDb.OleDbConnection
         OleCn.ConnectionString = DB_CnStr()
         OleCn.Open()
-        Dim YSCm As New System.Data.OleDb.OleDbCommand
+        Dim YSCm As System.Data.OleDb.OleDbCommand
         Dim shuZhi As Integer
         ' Empty, non-numeric or negative counts become 0. Decimals are rounded to Integer, and
         ' the box is rewritten to the rounded value, e.g. "2.6" becomes "3".
@@ -312,7 +311,7 @@ Partial Public Class Form2
         Dim OleCn As New System.Data.OleDb.OleDbConnection
         OleCn.ConnectionString = DB_CnStr()
         OleCn.Open()
-        Dim YSCm As New System.Data.OleDb.OleDbCommand
+        Dim YSCm As System.Data.OleDb.OleDbCommand
         Dim shuZhi As Integer
         ' Unlike q4, a negative value is saved in q5 as it is; only empty or non-numeric input
         ' becomes 0.
