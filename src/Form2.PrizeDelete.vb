@@ -121,7 +121,6 @@ Partial Public Class Form2
         Dim Conn As OleDb.OleDbConnection
         Dim cmd As OleDb.OleDbCommand
         Dim da As OleDb.OleDbDataAdapter
-        Dim row As DataRow
         Dim ds As New DataSet
 
         Conn = New OleDb.OleDbConnection
@@ -135,7 +134,6 @@ Partial Public Class Form2
         da = New OleDb.OleDbDataAdapter(cmd)
         da.Fill(ds, "shuju")
         Dim dt As DataTable = ds.Tables(0)
-        row = dt.NewRow
         ' The list shows Q1, and SelectedValue gives Q0 in ascending Q0 order. The filled
         ' DataTable stays bound after the connection closes.
         ComboBox3.DataSource = dt

@@ -26,8 +26,7 @@ Partial Public Class Form2
     Public Sub ShowJX()
         isFirstPostBack = False
         ShowJXGLbool = False
-        Dim SAB, zongShu, xuHao As Integer
-        SAB = (SAB = T130.Value * 2 + (T129.Value - 2) * 2)
+        Dim zongShu, xuHao As Integer
         Dim conn As New OleDbConnection
         Dim cmd As OleDbCommand
         Dim reader As OleDbDataReader
@@ -193,24 +192,19 @@ Partial Public Class Form2
         Dim conn As New OleDbConnection
         Dim cmd As OleDbCommand
         Dim strSQL As String
-        Dim ShXuanze As Integer
         conn.ConnectionString = DB_CnStr()
         conn.Open()
         ' Null, non-numeric or negative text becomes 0. CInt rounds decimals, so "3.7" is saved as
         ' 4.
         If IsDBNull(sender.text) Then
-            ShXuanze = 0
             ' Changing the text can raise this handler once more. The second pass sees a valid
             ' number and writes again.
             sender.text = 0
         ElseIf Not IsNumeric(sender.text) OrElse Math.Abs(CDbl(sender.text)) >= Integer.MaxValue Then
-            ShXuanze = 0
             sender.text = 0
         ElseIf sender.text < 0 Then
-            ShXuanze = 0
             sender.text = 0
         Else
-            ShXuanze = sender.text
             sender.text = CInt(sender.text)
         End If
         ' OleDb placeholders are positional. The parameters must be added in the same order as the
@@ -230,7 +224,6 @@ Partial Public Class Form2
         ' controls.
         If ShowJXGLbool = False Then Exit Sub
         Dim zongShu As Integer
-        Dim xuHao As Integer
         Dim conn As New OleDbConnection
         Dim cmd As OleDbCommand
         Dim reader As OleDbDataReader
@@ -239,7 +232,6 @@ Partial Public Class Form2
         cmd = New OleDbCommand("select * from jiangxiang order by Q8 asc,Q0 asc", conn)
         reader = cmd.ExecuteReader
         While reader.Read = True
-            xuHao += 1
             Panel1.Controls.Item("JX4_" & reader("Q0")).text = reader("Q4").ToString '概率
             Panel1.Controls.Item("JX5_" & reader("Q0")).text = reader("Q5").ToString '库存
             If T16.Text = "按概率出奖" Then
