@@ -34,8 +34,7 @@ Partial Public Class Form2
     ''' </summary>
     Function DB_CnStr() As String
         '打开数据库
-        Dim CnStr As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "/images/sys/db.mdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
-        Return CnStr
+        Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "/images/sys/db.mdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
     End Function
     Private Sub T2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T2.SelectedIndexChanged
         ' Every settings handler saves only while isFirstPostBack is True. While it is False,
