@@ -34,8 +34,7 @@ Partial Public Class Form2
     ''' </summary>
     Function DB_CnStr() As String
         '打开数据库
-        Dim CnStr As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "/images/sys/db.mdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
-        Return CnStr
+        Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "/images/sys/db.mdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
     End Function
     Private Sub T2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T2.SelectedIndexChanged
         ' Every settings handler saves only while isFirstPostBack is True. While it is False,
@@ -45,7 +44,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             ' qnbase keeps these settings in the row where q0 = 1. If that row is missing, the
             ' UPDATE changes no rows and no error is raised.
             Dim SQLStr As String = "update qnbase set [q2]=? where [q0]=1"
@@ -78,7 +77,7 @@ Partial Public Class Form2
             ' the text already normalised, so it stops after one level, but the row is written
             ' twice.
             T4.Text = TmpStr
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             ' The value goes in as a text literal. After normalising it is only an optional minus
             ' sign and digits, or empty.
             Dim SQLStr As String = "update qnbase set [q4]='" & T4.Text & "' where [q0]=1"
@@ -103,7 +102,7 @@ Partial Public Class Form2
                 If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T5.Text = TmpStr
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q5]='" & T5.Text & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -126,7 +125,7 @@ Partial Public Class Form2
                 If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T6.Text = TmpStr
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q6]='" & T6.Text & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -149,7 +148,7 @@ Partial Public Class Form2
                 If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T7.Text = TmpStr
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q7]='" & T7.Text & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -172,7 +171,7 @@ Partial Public Class Form2
                 If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T12.Text = TmpStr
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q12]='" & T12.Text & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -199,7 +198,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q13]='" & Tmp & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -214,7 +213,7 @@ Partial Public Class Form2
         '设置连接字符串
         myDBConn.ConnectionString = DB_CnStr()
         myDBConn.Open()
-        Dim MyDBCmd As New OleDbCommand
+        Dim MyDBCmd As OleDbCommand
         ' Inserts a new prize row with the default sound, Q8 set to 9999, Q9 set to the creation
         ' time as "yyyy-MM-dd HH:mm:ss", Q10 set to "0" and the default image. Q4, which ZJS sums,
         ' is not set here.
@@ -240,24 +239,24 @@ Partial Public Class Form2
             Dim TmpInt As Integer
             If IsDBNull(T14.Text) Then
                 TmpInt = 4
-                T14.Text = CInt(4)
+                T14.Text = 4
             Else
                 If Not IsNumeric(T14.Text) OrElse Math.Abs(CDbl(T14.Text)) >= Integer.MaxValue Then
                     TmpInt = 4
-                    T14.Text = CInt(4)
+                    T14.Text = 4
                 Else
                     ' Negative or non-numeric text, including an emptied box, is replaced by 4.
                     ' Zero and larger values are rounded, so "7.6" becomes 8.
                     If CDbl(T14.Text) < 0.0 Then
                         TmpInt = 4
-                        T14.Text = CInt(4)
+                        T14.Text = 4
                     Else
                         TmpInt = CInt(T14.Text)
                         T14.Text = CInt(T14.Text)
                     End If
                 End If
             End If
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q14]='" & TmpInt & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -275,11 +274,11 @@ Partial Public Class Form2
             Dim TmpInt As Integer
             If IsDBNull(T15.Text) Then
                 TmpInt = 70
-                T15.Text = CInt(70)
+                T15.Text = 70
             Else
                 If Not IsNumeric(T15.Text) Then
                     TmpInt = 70
-                    T15.Text = CInt(70)
+                    T15.Text = 70
                 Else
                     ' The value is clamped to 1..200, with 70 for non-numeric text. "250" becomes
                     ' 200, "0" or "-5" becomes 1, and "abc" or an emptied box becomes 70. Because
@@ -287,19 +286,19 @@ Partial Public Class Form2
                     ' at once.
                     If CDbl(T15.Text) >= 200 Then
                         TmpInt = 200
-                        T15.Text = CInt(200)
+                        T15.Text = 200
                     Else
                         If CDbl(T15.Text) <= 1 Then
                             TmpInt = 1
-                            T15.Text = CInt(1)
+                            T15.Text = 1
                         Else
                             TmpInt = CInt(T15.Text)
-                            T15.Text = CInt(CInt(T15.Text))
+                            T15.Text = CInt(T15.Text)
                         End If
                     End If
                 End If
             End If
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q15]='" & TmpInt & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -314,7 +313,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q16]=? where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             ' The combo box text, not its index, is what gets saved.
@@ -337,21 +336,21 @@ Partial Public Class Form2
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = "Wav　文件(*.wav)|*.wav"
             OpenFileDialog1.ShowDialog()
-            Dim TmpDir As String = Application.StartupPath
-            Dim TmpPath As String = OpenFileDialog1.FileName
-            If TmpPath <> "" Then
+            Dim StartPath As String = Application.StartupPath
+            Dim PathStr As String = OpenFileDialog1.FileName
+            If PathStr <> "" Then
                 ' A file already under the program folder is stored relative to it. After the
                 ' prefix and its separator are cut, "C:\App\sound\a.wav" becomes "sound\a.wav".
-                If Strings.Left(TmpPath, Len(TmpDir) + 1) = TmpDir & IO.Path.DirectorySeparatorChar Then
-                    TmpPath = Strings.Right(Replace(TmpPath, TmpDir, ""), Len(Replace(TmpPath, TmpDir, "")) - 1)
+                If Strings.Left(PathStr, Len(StartPath) + 1) = StartPath & IO.Path.DirectorySeparatorChar Then
+                    PathStr = Strings.Right(Replace(PathStr, StartPath, ""), Len(Replace(PathStr, StartPath, "")) - 1)
                 Else
                     ' Any other file is copied into the sound folder, replacing a file of the same
                     ' name there, and stored as "sound/<name>".
-                    File.Copy(TmpPath, Application.StartupPath & "/sound/" & Path.GetFileName(OpenFileDialog1.FileName), True)
-                    TmpPath = "sound/" & Path.GetFileName(OpenFileDialog1.FileName)
+                    File.Copy(PathStr, Application.StartupPath & "/sound/" & Path.GetFileName(OpenFileDialog1.FileName), True)
+                    PathStr = "sound/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If
-                Call EditTextSub(TmpPath, "q17", 1)
-                Call PlayFile(TmpPath)
+                Call EditTextSub(PathStr, "q17", 1)
+                Call PlayFile(PathStr)
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & "请关闭抽奖界面后重试。" & vbCrLf & vbCrLf & LianXi)
@@ -437,7 +436,7 @@ Partial Public Class Form2
             ' The saved q21 string is colour, name, size, unit, charset and vertical flag, then
             ' bold, italic, underline and strikeout as 1 or 0. For example, bold 9-point Arial in
             ' red gives "Red,Arial,9,3,1,0,1,0,0,0".
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q21]=? where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.Parameters.AddWithValue("@q21", TmpStr)
@@ -456,7 +455,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q20]=? where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             ' Free text is saved as typed, with one UPDATE per keystroke and no length or format
@@ -482,7 +481,7 @@ Partial Public Class Form2
                 If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T23.Text = TmpStr
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q23]='" & T23.Text & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -505,7 +504,7 @@ Partial Public Class Form2
                 If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T24.Text = TmpStr
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q24]='" & T24.Text & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -520,7 +519,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q25]=? where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             ' Same as T20, saving to q25.
@@ -573,7 +572,7 @@ Partial Public Class Form2
             Else
                 TmpStr = TmpStr & ",0"
             End If
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q26]=? where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.Parameters.AddWithValue("@q26", TmpStr)
@@ -600,7 +599,7 @@ Partial Public Class Form2
                 If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T28.Text = TmpStr
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q28]='" & T28.Text & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -623,7 +622,7 @@ Partial Public Class Form2
                 If Not IsNumeric(TmpStr) OrElse Math.Abs(CDbl(TmpStr)) >= Integer.MaxValue Then TmpStr = "" Else TmpStr = CInt(TmpStr)
             End If
             T29.Text = TmpStr
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q29]='" & T29.Text & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -645,7 +644,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q22]='" & Tmp & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -667,7 +666,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update qnbase set [q27]='" & Tmp & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -692,7 +691,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update shuru set [q11]='" & Tmp & "' where [q0]=1"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -713,7 +712,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update shuru set [q11]='" & Tmp & "' where [q0]=2"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -734,7 +733,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update shuru set [q11]='" & Tmp & "' where [q0]=3"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()
@@ -755,7 +754,7 @@ Partial Public Class Form2
             '设置连接字符串
             myDBConn.ConnectionString = DB_CnStr()
             myDBConn.Open()
-            Dim MyDBCmd As New OleDbCommand
+            Dim MyDBCmd As OleDbCommand
             Dim SQLStr As String = "update shuru set [q11]='" & Tmp & "' where [q0]=4"
             MyDBCmd = New OleDbCommand(SQLStr, myDBConn)
             MyDBCmd.ExecuteNonQuery()

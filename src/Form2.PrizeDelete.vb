@@ -17,7 +17,6 @@ Partial Public Class Form2
             Conn.ConnectionString = DB_CnStr()
             Conn.Open()
 
-            cmd = New System.Data.OleDb.OleDbCommand
 
             Dim query As String
 
@@ -47,28 +46,27 @@ Partial Public Class Form2
             Conn.Open()
 
             Dim query As String
-            Dim sl As Integer
+            Dim shuZhi As Integer
 
 
             ' Empty or non-numeric text, or a number beyond the Integer range, is saved as 0 and
             ' the box is reset to "0". Numeric text is rounded to an Integer. For example, "12.7"
             ' saves 13 and shows "13".
             If IsDBNull(sender.text) Then
-                sl = 0
+                shuZhi = 0
                 sender.text = 0
             ElseIf Not IsNumeric(sender.text) OrElse Math.Abs(CDbl(sender.text)) >= Integer.MaxValue Then
-                sl = 0
+                shuZhi = 0
                 sender.text = 0
             Else
-                sl = sender.text
+                shuZhi = sender.text
                 ' Assigning the text fires TextChanged again. This stops once the text is already
                 ' a whole number.
                 sender.text = CInt(sender.text)
             End If
 
-            cmd = New System.Data.OleDb.OleDbCommand
 
-            query = "update jiangxiang set [q8]=" & sl & " where [q0]=" & words(1) & ""
+            query = "update jiangxiang set [q8]=" & shuZhi & " where [q0]=" & words(1) & ""
             cmd = New System.Data.OleDb.OleDbCommand(query, Conn)
             cmd.ExecuteNonQuery()
             Conn.Close()
@@ -96,7 +94,6 @@ Partial Public Class Form2
             Conn.ConnectionString = DB_CnStr()
             Conn.Open()
 
-            cmd = New System.Data.OleDb.OleDbCommand
 
             Dim query As String
 
@@ -123,8 +120,7 @@ Partial Public Class Form2
 
         Dim Conn As OleDb.OleDbConnection
         Dim cmd As OleDb.OleDbCommand
-        Dim da As New OleDb.OleDbDataAdapter
-        Dim row As DataRow
+        Dim da As OleDb.OleDbDataAdapter
         Dim ds As New DataSet
 
         Conn = New OleDb.OleDbConnection
@@ -137,9 +133,7 @@ Partial Public Class Form2
 
         da = New OleDb.OleDbDataAdapter(cmd)
         da.Fill(ds, "shuju")
-        Dim dt As New DataTable
-        dt = ds.Tables(0)
-        row = dt.NewRow
+        Dim dt As DataTable = ds.Tables(0)
         ' The list shows Q1, and SelectedValue gives Q0 in ascending Q0 order. The filled
         ' DataTable stays bound after the connection closes.
         ComboBox3.DataSource = dt
