@@ -812,19 +812,19 @@ Partial Public Class Form2
             Dim Command1 As OleDbCommand
             Dim accessConnection As OleDbConnection = New OleDbConnection
             Dim SQL As String
-            Dim kaiGuanZhi As String
+            Dim tf As String
             If T45.Checked = True Then
-                kaiGuanZhi = "0"
+                tf = "0"
             Else
-                kaiGuanZhi = "1"
+                tf = "1"
             End If
-            ' Here the connection is opened only after kaiGuanZhi is chosen, so no database work happens
+            ' Here the connection is opened only after tf is chosen, so no database work happens
             ' before the value is known.
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
-            ' kaiGuanZhi is always one of the two literals set above. It is quoted into the statement as
+            ' tf is always one of the two literals set above. It is quoted into the statement as
             ' text, so q45 receives the string "0" or "1".
-            SQL = "update qnbase set [q45]='" & kaiGuanZhi & "' where [q0]=1"
+            SQL = "update qnbase set [q45]='" & tf & "' where [q0]=1"
             Command1 = New OleDbCommand(SQL, accessConnection)
             ' As with the SR handlers, a missing row with q0 = 1 makes this update change nothing,
             ' and no error is raised.
@@ -845,23 +845,23 @@ Partial Public Class Form2
             Dim Command1 As OleDbCommand
             Dim accessConnection As OleDbConnection = New OleDbConnection
             Dim SQL As String
-            Dim kaiGuanZhi As String
+            Dim tf As String
             If T46.Checked = True Then
-                kaiGuanZhi = "0"
+                tf = "0"
                 ' The boxes are switched before the database is opened, so their enabled state
                 ' changes even when the write that follows fails.
                 T47.Enabled = False
                 T48.Enabled = False
             Else
-                kaiGuanZhi = "1"
+                tf = "1"
                 T47.Enabled = True
                 T48.Enabled = True
             End If
             accessConnection.ConnectionString = DB_CnStr()
             accessConnection.Open()
-            ' kaiGuanZhi is always "0" or "1" from the branch above and is written to q46 as a quoted
+            ' tf is always "0" or "1" from the branch above and is written to q46 as a quoted
             ' text value.
-            SQL = "update qnbase set [q46]='" & kaiGuanZhi & "' where [q0]=1"
+            SQL = "update qnbase set [q46]='" & tf & "' where [q0]=1"
             Command1 = New OleDbCommand(SQL, accessConnection)
             Command1.ExecuteNonQuery()
             accessConnection.Close()

@@ -237,18 +237,18 @@ Partial Public Class Form2
     ''' </summary>
     Private Sub T30_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T30.CheckedChanged
         If Not isFirstPostBack Then Exit Sub
-        Dim kaiGuanZhi As String
+        Dim tf As String
         If T30.Checked = True Then
-            kaiGuanZhi = "0"
+            tf = "0"
         Else
-            kaiGuanZhi = "1"
+            tf = "1"
         End If
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim Command As OleDb.OleDbCommand
         Dim sql As String
-        sql = "update qnbase set [q30]='" & kaiGuanZhi & "' where [q0]=1"
+        sql = "update qnbase set [q30]='" & tf & "' where [q0]=1"
         Command = New OleDb.OleDbCommand(sql, cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -257,18 +257,18 @@ Partial Public Class Form2
 
     Private Sub T31_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T31.CheckedChanged
         If Not isFirstPostBack Then Exit Sub
-        Dim kaiGuanZhi As String
+        Dim tf As String
         If T31.Checked = True Then
-            kaiGuanZhi = "0"
+            tf = "0"
         Else
-            kaiGuanZhi = "1"
+            tf = "1"
         End If
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim Command As OleDb.OleDbCommand
         Dim sql As String
-        sql = "update qnbase set [q31]='" & kaiGuanZhi & "' where [q0]=1"
+        sql = "update qnbase set [q31]='" & tf & "' where [q0]=1"
         Command = New OleDb.OleDbCommand(sql, cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -330,18 +330,18 @@ Partial Public Class Form2
     ''' </summary>
     Private Sub T34_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T34.CheckedChanged
         If Not isFirstPostBack Then Exit Sub
-        Dim kaiGuanZhi As String
+        Dim tf As String
         If T34.Checked = True Then
-            kaiGuanZhi = "0"
+            tf = "0"
         Else
-            kaiGuanZhi = "1"
+            tf = "1"
         End If
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim Command As OleDb.OleDbCommand
         Dim sql As String
-        sql = "update qnbase set [q34]='" & kaiGuanZhi & "' where [q0]=1"
+        sql = "update qnbase set [q34]='" & tf & "' where [q0]=1"
         Command = New OleDb.OleDbCommand(sql, cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -372,12 +372,12 @@ Partial Public Class Form2
     ''' </summary>
     Private Sub T36_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T36.CheckedChanged
         If Not isFirstPostBack Then Exit Sub
-        Dim kaiGuanZhi As String
+        Dim tf As String
         If T36.Checked = True Then
-            kaiGuanZhi = "0"
+            tf = "0"
             T37.Enabled = True
         Else
-            kaiGuanZhi = "1"
+            tf = "1"
             T37.Enabled = False
         End If
         Dim cn As OleDbConnection = New OleDbConnection
@@ -385,7 +385,7 @@ Partial Public Class Form2
         cn.Open()
         Dim Command As OleDb.OleDbCommand
         Dim sql As String
-        sql = "update qnbase set [q36]='" & kaiGuanZhi & "' where [q0]=1"
+        sql = "update qnbase set [q36]='" & tf & "' where [q0]=1"
         Command = New OleDb.OleDbCommand(sql, cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -576,18 +576,18 @@ Partial Public Class Form2
     ''' </summary>
     Private Sub SR5_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SR5.CheckedChanged
         If Not isFirstPostBack Then Exit Sub
-        Dim kaiGuanZhi As String
+        Dim tf As String
         If SR5.Checked = True Then
-            kaiGuanZhi = "0"
+            tf = "0"
         Else
-            kaiGuanZhi = "1"
+            tf = "1"
         End If
         Dim cn As OleDbConnection = New OleDbConnection
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim Command As OleDb.OleDbCommand
         Dim sql As String
-        sql = "update shuru set [q11]='" & kaiGuanZhi & "' where [q0]=5"
+        sql = "update shuru set [q11]='" & tf & "' where [q0]=5"
         Command = New OleDb.OleDbCommand(sql, cn)
         Command.ExecuteNonQuery()
         cn.Close()
@@ -686,46 +686,46 @@ Partial Public Class Form2
             cn.Open()
             SR1d.Font = FontDialog1.Font
             SR1d.ForeColor = FontDialog1.Color
-            Dim ziTiStr As String, jianZhi() As Object
+            Dim ziTiJiLu As String, jianZhi() As Object
             ' ToHtml gives "Red" for a named colour and "#0A141E" for any other, without the
             ' commas that would shift the fields after it; FromHtml reads both back.
-            ziTiStr = ColorTranslator.ToHtml(FontDialog1.Color)
-            Dim ziTiXiang() As Object
+            ziTiJiLu = ColorTranslator.ToHtml(FontDialog1.Color)
+            Dim shuXing() As Object
             ' Font.ToString looks like "[Font: Name=Arial, Size=12, Units=3, GdiCharSet=1,
             ' GdiVerticalFont=False]". Mid strips the outer brackets, and the split gives five
             ' "key=value" parts.
-            ziTiXiang = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
-            For a As Object = LBound(ziTiXiang) To UBound(ziTiXiang)
-                jianZhi = Split(ziTiXiang(a), "=")
+            shuXing = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+            For a As Object = LBound(shuXing) To UBound(shuXing)
+                jianZhi = Split(shuXing(a), "=")
                 ' Only the value after "=" is kept, with True/False turned into 1/0. The example
                 ' above adds ",Arial,12,3,1,0".
-                ziTiStr = ziTiStr & "," & Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
+                ziTiJiLu = ziTiJiLu & "," & Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
             Next a
             ' Four style flags follow in a fixed order: Bold, Italic, Underline, Strikeout. A bold
             ' red Arial 12 font is saved as "Red,Arial,12,3,1,0,1,0,0,0".
             If FontDialog1.Font.Bold = True Then
-                ziTiStr = ziTiStr & ",1"
+                ziTiJiLu = ziTiJiLu & ",1"
             Else
-                ziTiStr = ziTiStr & ",0"
+                ziTiJiLu = ziTiJiLu & ",0"
             End If
             If FontDialog1.Font.Italic = True Then
-                ziTiStr = ziTiStr & ",1"
+                ziTiJiLu = ziTiJiLu & ",1"
             Else
-                ziTiStr = ziTiStr & ",0"
+                ziTiJiLu = ziTiJiLu & ",0"
             End If
             If FontDialog1.Font.Underline = True Then
-                ziTiStr = ziTiStr & ",1"
+                ziTiJiLu = ziTiJiLu & ",1"
             Else
-                ziTiStr = ziTiStr & ",0"
+                ziTiJiLu = ziTiJiLu & ",0"
             End If
             If FontDialog1.Font.Strikeout = True Then
-                ziTiStr = ziTiStr & ",1"
+                ziTiJiLu = ziTiJiLu & ",1"
             Else
-                ziTiStr = ziTiStr & ",0"
+                ziTiJiLu = ziTiJiLu & ",0"
             End If
             Dim Command As OleDb.OleDbCommand
             Command = New OleDb.OleDbCommand("update shuru set [q2]=? where [q0]=1", cn)
-            Command.Parameters.AddWithValue("@q2", ziTiStr)
+            Command.Parameters.AddWithValue("@q2", ziTiJiLu)
             Command.ExecuteNonQuery()
             cn.Close()
             cn = Nothing

@@ -261,40 +261,40 @@ Partial Public Class Form2
             T64.ForeColor = FontDialog1.Color
             ' ToHtml gives "Gray" for a named colour and "#0A141E" for any other, with no commas
             ' to shift the fields after it.
-            Dim ziTiStr As String = ColorTranslator.ToHtml(FontDialog1.Color)
+            Dim ziTiJiLu As String = ColorTranslator.ToHtml(FontDialog1.Color)
 
             ' Font.ToString has the form "[Font: Name=Arial, Size=9, Units=3, GdiCharSet=1,
             ' GdiVerticalFont=False]". Mid drops the brackets, and each comma-separated part keeps
             ' only the text after "=". With True/False turned into 1/0, that appends
             ' ",Arial,9,3,1,0" after the colour.
-            Dim ziTiXiang As String() = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
-            For i As Object = LBound(ziTiXiang) To UBound(ziTiXiang)
-                Dim jianZhi As String() = Split(ziTiXiang(i), "=")
-                ziTiStr = ziTiStr + "," + Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
+            Dim shuXing As String() = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+            For i As Object = LBound(shuXing) To UBound(shuXing)
+                Dim jianZhi As String() = Split(shuXing(i), "=")
+                ziTiJiLu = ziTiJiLu + "," + Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
             Next
 
             ' Style flags follow in a fixed order: bold, italic, underline, strikeout. A full
             ' value reads like "Gray,Arial,9,3,1,0,1,0,0,0", and whatever reads q64 depends on
             ' this field order.
             If FontDialog1.Font.Bold = True Then
-                ziTiStr = ziTiStr + ",1"
+                ziTiJiLu = ziTiJiLu + ",1"
             Else
-                ziTiStr = ziTiStr + ",0"
+                ziTiJiLu = ziTiJiLu + ",0"
             End If
             If FontDialog1.Font.Italic = True Then
-                ziTiStr = ziTiStr + ",1"
+                ziTiJiLu = ziTiJiLu + ",1"
             Else
-                ziTiStr = ziTiStr + ",0"
+                ziTiJiLu = ziTiJiLu + ",0"
             End If
             If FontDialog1.Font.Underline = True Then
-                ziTiStr = ziTiStr + ",1"
+                ziTiJiLu = ziTiJiLu + ",1"
             Else
-                ziTiStr = ziTiStr + ",0"
+                ziTiJiLu = ziTiJiLu + ",0"
             End If
             If FontDialog1.Font.Strikeout = True Then
-                ziTiStr = ziTiStr + ",1"
+                ziTiJiLu = ziTiJiLu + ",1"
             Else
-                ziTiStr = ziTiStr + ",0"
+                ziTiJiLu = ziTiJiLu + ",0"
             End If
 
             selectCmd = New OleDbCommand
@@ -302,7 +302,7 @@ Partial Public Class Form2
             ' matching.
             Dim szSQL As String = ("update qnbase set [q64]=? where [q0]=1")
             selectCmd = New OleDbCommand(szSQL, cn)
-            selectCmd.Parameters.AddWithValue("?", ziTiStr)
+            selectCmd.Parameters.AddWithValue("?", ziTiJiLu)
             selectCmd.ExecuteNonQuery()
             cn.Close()
             cn = Nothing

@@ -662,53 +662,53 @@ Partial Public Class Form2
             T90.Font = FontDialog1.Font
             T90.ForeColor = FontDialog1.Color
 
-            Dim ziTiStr As String
-            Dim ziTiXiang() As String
+            Dim ziTiJiLu As String
+            Dim shuXing() As String
             ' Named colors are stored as "Red", others as "#0A141E", with no commas of their own.
-            ziTiStr = ColorTranslator.ToHtml(FontDialog1.Color)
+            ziTiJiLu = ColorTranslator.ToHtml(FontDialog1.Color)
 
             ' Font.ToString gives "[Font: Name=Arial, Size=9, Units=3, GdiCharSet=134,
             ' GdiVerticalFont=False]". Dropping the brackets and splitting on commas leaves one
             ' "key=value" item per field.
-            ziTiXiang = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+            shuXing = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
             Dim i As Object
 
             ' Only the part after "=" is kept, in the order Font.ToString lists the fields. Bold
             ' Arial 9 in red gives "Red,Arial,9,3,134,0" before the style flags below.
-            For Each i In ziTiXiang
+            For Each i In shuXing
                 Dim jianZhi As Object = Split(i, "=")
                 ' True and False become 1 and 0, so the vertical-font flag uses the same form as
                 ' the style flags.
-                ziTiStr = ziTiStr & "," & Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
+                ziTiJiLu = ziTiJiLu & "," & Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
             Next
             ' Four style flags follow in fixed order: bold, italic, underline, strikeout. Bold
             ' only adds "1,0,0,0".
             If FontDialog1.Font.Bold = True Then
-                ziTiStr = ziTiStr & ",1"
+                ziTiJiLu = ziTiJiLu & ",1"
             Else
-                ziTiStr = ziTiStr & ",0"
+                ziTiJiLu = ziTiJiLu & ",0"
             End If
             If FontDialog1.Font.Italic = True Then
-                ziTiStr = ziTiStr & ",1"
+                ziTiJiLu = ziTiJiLu & ",1"
             Else
-                ziTiStr = ziTiStr & ",0"
+                ziTiJiLu = ziTiJiLu & ",0"
             End If
             If FontDialog1.Font.Underline = True Then
-                ziTiStr = ziTiStr & ",1"
+                ziTiJiLu = ziTiJiLu & ",1"
             Else
-                ziTiStr = ziTiStr & ",0"
+                ziTiJiLu = ziTiJiLu & ",0"
             End If
             If FontDialog1.Font.Strikeout = True Then
-                ziTiStr = ziTiStr & ",1"
+                ziTiJiLu = ziTiJiLu & ",1"
             Else
-                ziTiStr = ziTiStr & ",0"
+                ziTiJiLu = ziTiJiLu & ",0"
             End If
 
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q90]=? where [q0]=1"
             Cmd = New OleDbCommand(sql, Cn)
-            Cmd.Parameters.AddWithValue("?", ziTiStr)
+            Cmd.Parameters.AddWithValue("?", ziTiJiLu)
             Cmd.ExecuteNonQuery()
             Cn.Close()
             Cn = Nothing
@@ -735,43 +735,43 @@ Partial Public Class Form2
             T94.Font = FontDialog1.Font
             T94.ForeColor = FontDialog1.Color
 
-            Dim ziTiStr As String
-            Dim ziTiXiang() As String
-            ziTiStr = ColorTranslator.ToHtml(FontDialog1.Color)
+            Dim ziTiJiLu As String
+            Dim shuXing() As String
+            ziTiJiLu = ColorTranslator.ToHtml(FontDialog1.Color)
 
-            ziTiXiang = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
+            shuXing = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
             Dim i As Object
 
-            For Each i In ziTiXiang
+            For Each i In shuXing
                 Dim jianZhi As Object = Split(i, "=")
-                ziTiStr = ziTiStr & "," & Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
+                ziTiJiLu = ziTiJiLu & "," & Replace(Replace(jianZhi(1), "True", "1"), "False", "0")
             Next
             If FontDialog1.Font.Bold = True Then
-                ziTiStr = ziTiStr & ",1"
+                ziTiJiLu = ziTiJiLu & ",1"
             Else
-                ziTiStr = ziTiStr & ",0"
+                ziTiJiLu = ziTiJiLu & ",0"
             End If
             If FontDialog1.Font.Italic = True Then
-                ziTiStr = ziTiStr & ",1"
+                ziTiJiLu = ziTiJiLu & ",1"
             Else
-                ziTiStr = ziTiStr & ",0"
+                ziTiJiLu = ziTiJiLu & ",0"
             End If
             If FontDialog1.Font.Underline = True Then
-                ziTiStr = ziTiStr & ",1"
+                ziTiJiLu = ziTiJiLu & ",1"
             Else
-                ziTiStr = ziTiStr & ",0"
+                ziTiJiLu = ziTiJiLu & ",0"
             End If
             If FontDialog1.Font.Strikeout = True Then
-                ziTiStr = ziTiStr & ",1"
+                ziTiJiLu = ziTiJiLu & ",1"
             Else
-                ziTiStr = ziTiStr & ",0"
+                ziTiJiLu = ziTiJiLu & ",0"
             End If
 
             Dim Cmd As New OleDbCommand
             Dim sql As String
             sql = "update qnbase set [q94]=? where [q0]=1"
             Cmd = New OleDbCommand(sql, Cn)
-            Cmd.Parameters.AddWithValue("?", ziTiStr)
+            Cmd.Parameters.AddWithValue("?", ziTiJiLu)
             Cmd.ExecuteNonQuery()
             Cn.Close()
             Cn = Nothing

@@ -291,18 +291,18 @@ Partial Public Class Forma2
     ''' The flag is stored inverted: checked writes "0" and unchecked writes "1".
     ''' </summary>
     Private Sub T45_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T45.CheckedChanged
-        Dim biaoZhi As String
+        Dim tf As String
         If T45.Checked Then
-            biaoZhi = "0"
+            tf = "0"
         Else
-            biaoZhi = "1"
+            tf = "1"
         End If
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
         Dim myinsert As OleDb.OleDbCommand
-        ' biaoZhi is only ever "0" or "1" from the branch above, and it goes into q45 as quoted text.
-        Dim mystr As String = "update qnbase set [q45]='" & biaoZhi & "'" & " where [q0]=1"
+        ' tf is only ever "0" or "1" from the branch above, and it goes into q45 as quoted text.
+        Dim mystr As String = "update qnbase set [q45]='" & tf & "'" & " where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.ExecuteNonQuery()
         dbconn.Close()
@@ -314,13 +314,13 @@ Partial Public Class Forma2
     ''' turns editing back on. Either way, the two boxes keep their stored values.
     ''' </summary>
     Private Sub T46_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T46.CheckedChanged
-        Dim biaoZhi As String
+        Dim tf As String
         If T46.Checked Then
-            biaoZhi = "0"
+            tf = "0"
             T47.Enabled = False
             T48.Enabled = False
         Else
-            biaoZhi = "1"
+            tf = "1"
             T47.Enabled = True
             T48.Enabled = True
         End If
@@ -328,7 +328,7 @@ Partial Public Class Forma2
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
         Dim myinsert As OleDb.OleDbCommand
-        Dim mystr As String = "update qnbase set [q46]='" & biaoZhi & "'" & " where [q0]=1"
+        Dim mystr As String = "update qnbase set [q46]='" & tf & "'" & " where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.ExecuteNonQuery()
         dbconn.Close()
@@ -667,17 +667,17 @@ Partial Public Class Forma2
     ''' Stored inverted like T45: checked writes "0" to q57 and unchecked writes "1".
     ''' </summary>
     Private Sub T57_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T57.CheckedChanged
-        Dim biaoZhi As String
+        Dim tf As String
         If T57.Checked Then
-            biaoZhi = "0"
+            tf = "0"
         Else
-            biaoZhi = "1"
+            tf = "1"
         End If
         Dim dbconn As New OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()
         dbconn.Open()
         Dim myinsert As OleDb.OleDbCommand
-        Dim mystr As String = "update qnbase set [q57]='" & biaoZhi & "'" & " where [q0]=1"
+        Dim mystr As String = "update qnbase set [q57]='" & tf & "'" & " where [q0]=1"
         myinsert = New OleDb.OleDbCommand(mystr, dbconn)
         myinsert.ExecuteNonQuery()
         dbconn.Close()

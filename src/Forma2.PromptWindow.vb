@@ -51,13 +51,13 @@ Partial Public Class Forma2
     ''' Saves the state of T63 to q63 each time it toggles.
     ''' </summary>
     Private Sub T63_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T63.CheckedChanged
-        Dim zhuangTai As String
+        Dim tf As String
         ' Checked is stored as "0" and unchecked as "1". Code reading q63 must use this inverted
         ' mapping.
         If T63.Checked Then
-            zhuangTai = "0"
+            tf = "0"
         Else
-            zhuangTai = "1"
+            tf = "1"
         End If
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
@@ -65,7 +65,7 @@ Partial Public Class Forma2
         Dim cmd As OleDbCommand
         Dim sqlStr As String
         cmd = New OleDbCommand
-        sqlStr = "update qnbase set [q63]='" & zhuangTai & "' where [q0]=1"
+        sqlStr = "update qnbase set [q63]='" & tf & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
@@ -389,12 +389,12 @@ Partial Public Class Forma2
     End Sub
 
     Private Sub T72_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T72.CheckedChanged
-        Dim zhuangTai As String
+        Dim tf As String
         ' Same inverted mapping as q63: checked gives "0".
         If T72.Checked Then
-            zhuangTai = "0"
+            tf = "0"
         Else
-            zhuangTai = "1"
+            tf = "1"
         End If
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
@@ -402,7 +402,7 @@ Partial Public Class Forma2
         Dim cmd As OleDbCommand
         Dim sqlStr As String
         cmd = New OleDbCommand
-        sqlStr = "update qnbase set [q72]='" & zhuangTai & "' where [q0]=1"
+        sqlStr = "update qnbase set [q72]='" & tf & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
@@ -410,11 +410,11 @@ Partial Public Class Forma2
     End Sub
 
     Private Sub T73_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T73.CheckedChanged
-        Dim zhuangTai As String
+        Dim tf As String
         If T73.Checked Then
-            zhuangTai = "0"
+            tf = "0"
         Else
-            zhuangTai = "1"
+            tf = "1"
         End If
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
@@ -422,7 +422,7 @@ Partial Public Class Forma2
         Dim cmd As OleDbCommand
         Dim sqlStr As String
         cmd = New OleDbCommand
-        sqlStr = "update qnbase set [q73]='" & zhuangTai & "' where [q0]=1"
+        sqlStr = "update qnbase set [q73]='" & tf & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
@@ -433,14 +433,14 @@ Partial Public Class Forma2
     ''' Saves T74 to q74 and keeps T38 and T39 usable only while T74 is unchecked.
     ''' </summary>
     Private Sub T74_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T74.CheckedChanged
-        Dim zhuangTai As String
+        Dim tf As String
         If T74.Checked Then
-            zhuangTai = "0"
+            tf = "0"
             ' While T74 is checked, T38 and T39 cannot be edited. Unchecking enables them again.
             T38.Enabled = False
             T39.Enabled = False
         Else
-            zhuangTai = "1"
+            tf = "1"
             T38.Enabled = True
             T39.Enabled = True
         End If
@@ -450,7 +450,7 @@ Partial Public Class Forma2
         Dim cmd As OleDbCommand
         Dim sqlStr As String
         cmd = New OleDbCommand
-        sqlStr = "update qnbase set [q74]='" & zhuangTai & "' where [q0]=1"
+        sqlStr = "update qnbase set [q74]='" & tf & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
@@ -512,11 +512,11 @@ Partial Public Class Forma2
     End Sub
 
     Private Sub T76_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T76.CheckedChanged
-        Dim zhuangTai As String
+        Dim tf As String
         If T76.Checked Then
-            zhuangTai = "0"
+            tf = "0"
         Else
-            zhuangTai = "1"
+            tf = "1"
         End If
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
@@ -524,7 +524,7 @@ Partial Public Class Forma2
         Dim cmd As OleDbCommand
         Dim sqlStr As String
         cmd = New OleDbCommand
-        sqlStr = "update qnbase set [q76]='" & zhuangTai & "' where [q0]=1"
+        sqlStr = "update qnbase set [q76]='" & tf & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
@@ -672,11 +672,11 @@ Partial Public Class Forma2
     End Sub
 
     Private Sub T82_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T82.CheckedChanged
-        Dim zhuangTai As String
+        Dim tf As String
         If T82.Checked Then
-            zhuangTai = "0"
+            tf = "0"
         Else
-            zhuangTai = "1"
+            tf = "1"
         End If
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = DB_CnStr()
@@ -684,7 +684,7 @@ Partial Public Class Forma2
         Dim cmd As OleDbCommand
         Dim sqlStr As String
         cmd = New OleDbCommand
-        sqlStr = "update qnbase set [q82]='" & zhuangTai & "' where [q0]=1"
+        sqlStr = "update qnbase set [q82]='" & tf & "' where [q0]=1"
         cmd = New OleDbCommand(sqlStr, cn)
         cmd.ExecuteNonQuery()
         cn.Close()
